@@ -1,0 +1,16 @@
+Option Strict On
+Option Explicit On
+
+
+
+Partial Public Class Application
+    Inherits System.Windows.Application
+    
+    <Global.System.Diagnostics.DebuggerHidden()> _
+    Friend ReadOnly Property Info() As Global.Microsoft.VisualBasic.ApplicationServices.AssemblyInfo
+        Get
+            Return New Global.Microsoft.VisualBasic.ApplicationServices.AssemblyInfo(Global.System.Reflection.Assembly.GetExecutingAssembly())
+        End Get
+    End Property
+    
+End Class

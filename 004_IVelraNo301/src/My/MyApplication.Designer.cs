@@ -1,0 +1,18 @@
+#pragma warning disable 1591
+
+namespace IVelraNo_3_0_1.My {
+    
+    
+    /// <summary>
+    /// MyApplication
+    /// </summary>
+    [global::System.CodeDom.Compiler.GeneratedCodeAttribute("MyTemplate", "11.0.0.0")]
+    [global::System.ComponentModel.EditorBrowsableAttribute(global::System.ComponentModel.EditorBrowsableState.Never)]
+    internal class MyApplication : global::Microsoft.VisualBasic.ApplicationServices.ApplicationBase {
+        
+        public MyApplication() {
+        }
+    }
+}
+
+#pragma warning restore 1591

@@ -1,0 +1,69 @@
+using System;
+using TwainGarmeViaPreview;
+using System.IO;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace DigitalizacionGarmeViaPreview
+{
+    sealed class ModSubMain
+    {
+        [STAThreadAttribute()]
+
+        public static void Main()
+        {
+            string sRuta = string.Empty;
+
+            try
+            {
+                string sParametro = string.Empty;
+
+                ManejadorLineaComando mlc = new ManejadorLineaComando();
+                mlc.Ejecutar(ref sParametro);
+
+                // Creates the COM component by its ProgID through late binding; this fails if it
+                // is not registered, and the catch below shows the error.
+                object objGarmeVia = Interaction.CreateObject("ObmezaGarmeVia.ClsOpcGarmeVia");
+
+                string sRutaCarpetaSinProcesar = string.Empty;
+
+                bool escanerMostrarFormulario = true;
+
+                sRutaCarpetaSinProcesar = Conversions.ToString(NewLateBinding.LateGet(objGarmeVia, null, "GetCarpetaSinProcesarObmeza", new object[0], null, null, null));
+                escanerMostrarFormulario = Conversions.ToBoolean(Interaction.IIf(Conversions.ToBoolean(NewLateBinding.LateGet(objGarmeVia, null, "GetMostrarConfgEscanerDigiPreviewntn", new object[0], null, null, null)), true, false));
+
+                Procesar objDigitalizar = new Procesar();
+                objDigitalizar.EscanerMostrarFormulario = escanerMostrarFormulario;
+                objDigitalizar.EscanerMostrarVentanaConfiguracion = false;
+
+                // Hour, minute and second are not zero-padded, so 09:05:07 yields "957" and
+                // different times can produce the same name, e.g. 1:15:00 and 11:5:00.
+                sRutaCarpetaSinProcesar = Path.Combine(sRutaCarpetaSinProcesar, Strings.Format(DateAndTime.Now, "yyyyMMdd") + "-" + Conversions.ToString(DateAndTime.Hour(DateAndTime.Now)) + Conversions.ToString(DateAndTime.Minute(DateAndTime.Now)) + Conversions.ToString(DateAndTime.Second(DateAndTime.Now)) + ".tif");
+
+                // The path is passed by ref, so the scanner can change the name that is later
+                // handed to the viewer.
+                IResultado retornar = objDigitalizar.DigitalizarMultiTIFF(ref sRutaCarpetaSinProcesar);
+
+                if (retornar.Codigo == EResultado.Ok)
+                {
+                    sRuta = Conversions.ToString(NewLateBinding.LateGet(objGarmeVia, null, "GetRutaInstalacionGarmeViaObmeza", new object[0], null, null, null));
+                    sRuta = Path.Combine(sRuta, "DigiPreview.exe");
+
+                    // The viewer gets the quoted TIFF path, followed by /I and the parameter only
+                    // when one was supplied.
+                    if (Operators.CompareString(sParametro, "", false) != 0)
+                        System.Diagnostics.Process.Start(sRuta, "\"" + sRutaCarpetaSinProcesar + "\"" + " /I " + sParametro);
+                    else
+                    {
+                        System.Diagnostics.Process.Start(sRuta, "\"" + sRutaCarpetaSinProcesar + "\"");
+                    }
+                }
+
+            }
+            catch (Exception ex)
+            {
+                System.Windows.MessageBox.Show(ex.Message, "Digitalización GarmeVia Preview", System.Windows.MessageBoxButton.OK, System.Windows.MessageBoxImage.Information);
+            }
+        }
+    }
+}
