@@ -71,8 +71,9 @@ Public Class ClsIni
     ''' [nombre de la sección]
     ''' clave=valor
     ''' si lpKeyName es NULL se borrará la sección entera incluyendo todas las entradas dentro de la sección. 
-    ''' Si lpString es NULL, la clave (identificada por lpKeyName) se borrará</remarks>
-    Private Declare Ansi Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Int32
+    ''' Si lpString es NULL, la clave (identificada por lpKeyName) se borrará.
+    ''' Los parámetros son sólo de entrada (LPStr): así un NULL llega como tal.</remarks>
+    Private Declare Ansi Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpApplicationName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) As Int32
 
     ''' <summary>
     ''' Crea un objeto sin archivo INI asociado
