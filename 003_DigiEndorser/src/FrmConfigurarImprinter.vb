@@ -390,7 +390,7 @@ Friend Class FrmConfigurarImprinter
     End Function
 
     ''' <summary>
-    ''' Builds the path of ObmezaImprinter.ini from Application.ExecutablePath. Returns "" when
+    ''' Builds the path of ObmezaImprinter.ini in the folder of Application.ExecutablePath. Returns "" when
     ''' that path is empty or an exception occurs.
     ''' </summary>
     Public Function strArchIni() As String
@@ -400,9 +400,9 @@ Friend Class FrmConfigurarImprinter
         archivoini = ""
 
         Try
-            Path = Application.ExecutablePath
+            Path = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
             If Not String.IsNullOrEmpty(Path) Then
-                If Path.Last() = "\" Then
+                If Path.Last() <> "\" Then
                     Path += "\"
                 End If
 
