@@ -57,7 +57,8 @@ Public Class GdPictureImaging
                 For i As Integer = 0 To origen.GetFrameCount(FrameDimension.Page) - 1
                     origen.SelectActiveFrame(FrameDimension.Page, i)
                     Dim pagina As New Bitmap(origen.Width, origen.Height, PixelFormat.Format32bppArgb)
-                    pagina.SetResolution(origen.HorizontalResolution, origen.VerticalResolution)
+                    ' A file that gives no resolution is taken as 96 dpi.
+                    pagina.SetResolution(If(origen.HorizontalResolution > 0, origen.HorizontalResolution, 96), If(origen.VerticalResolution > 0, origen.VerticalResolution, 96))
                     Using g As Graphics = Graphics.FromImage(pagina)
                         g.DrawImage(origen, 0, 0, origen.Width, origen.Height)
                     End Using
