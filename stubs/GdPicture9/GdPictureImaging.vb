@@ -243,11 +243,11 @@ Public Class GdPictureImaging
                         Array.Clear(fila, 0, fila.Length)
                         For x As Integer = 0 To w - 1
                             Dim c = argb(y * w + x)
-                            Dim r = (c >> 16) And &HFF, v = (c >> 8) And &HFF, a = c And &HFF
+                            Dim rojo = (c >> 16) And &HFF, verde = (c >> 8) And &HFF, azul = c And &HFF
                             If bitonal Then
-                                If r * 299 + v * 587 + a * 114 < 128000 Then fila(x >> 3) = fila(x >> 3) Or CByte(&H80 >> (x And 7))
+                                If rojo * 299 + verde * 587 + azul * 114 < 128000 Then fila(x >> 3) = fila(x >> 3) Or CByte(&H80 >> (x And 7))
                             Else
-                                fila(x * 3) = CByte(r) : fila(x * 3 + 1) = CByte(v) : fila(x * 3 + 2) = CByte(a)
+                                fila(x * 3) = CByte(rojo) : fila(x * 3 + 1) = CByte(verde) : fila(x * 3 + 2) = CByte(azul)
                             End If
                         Next
                         tif.WriteScanline(fila, y)
