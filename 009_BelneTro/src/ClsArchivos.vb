@@ -198,7 +198,7 @@ Public Class ClsArchivos
                     ByVal strDirectorioInicial As String, _
                     ByVal fileTypeFilter As String _
                           ) As String _
-  Implements IBelneTro.ClsArchivos.SeleccionarArchivo, IVelraNo_3_0_0.IArchivos.SeleccionarArchivo, IVelraNo_3_0_1.IArchivos.SeleccionarArchivo
+  Implements IBelneTro.ClsArchivos.SeleccionarArchivo, IVelraNo_3_0_0.IArchivos.SeleccionarArchivo
     Return _obj.SeleccionarArchivo(strDirectorioInicial, fileTypeFilter, "")
   End Function
 

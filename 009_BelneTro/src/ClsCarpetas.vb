@@ -4,11 +4,9 @@ Option Strict On
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' The Guid here, ClassId and the first ComClass argument are the same value. Registered COM
+''' ClassId and the first ComClass argument are the same value. Registered COM
 ''' clients find the class by it, so changing any one of them breaks existing callers.
 ''' </summary>
-<Guid("D35349FC-9B13-4499-90D9-7CC08D8E8BAD")> _
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass("D35349FC-9B13-4499-90D9-7CC08D8E8BAD", "D891F994-5FF5-44BD-8F3F-45F806DA091D", _
           "F7C2E679-7544-4C0E-9DF3-D966D48E2CC6")> _
 Public Class ClsCarpetas

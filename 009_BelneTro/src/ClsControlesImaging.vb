@@ -39,10 +39,10 @@ Public Class ClsControlesImaging
     Public Function DesactivarCompatibilidadTodos_2_0_1() As Boolean Implements IBelneTro.ClsControlesImaging.DesactivarCompatibilidadTodos
         Return DesactivarCompatibilidadTodos()
     End Function
-    Public Function EsCompatible_2_0_1(ByVal control As IBelneTro.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean
+    Public Function EsCompatible_2_0_1(ByVal control As IBelneTro.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean Implements IBelneTro.ClsControlesImaging.EsCompatible
         Return EsCompatible(Converters.AsTargetType(control), bCompatible)
     End Function
-    Public Function TodosCompatibles_2_0_1(ByRef bCompatible As Boolean) As Boolean
+    Public Function TodosCompatibles_2_0_1(ByRef bCompatible As Boolean) As Boolean Implements IBelneTro.ClsControlesImaging.TodosCompatibles
         Return TodosCompatibles(bCompatible)
     End Function
 
@@ -55,7 +55,7 @@ Public Class ClsControlesImaging
     Public Function DesactivarCompatibilidad_3_0_0(ByVal control As IVelraNo_3_0_0.ControlImagingEnum) As Boolean Implements IVelraNo_3_0_0.IControlesImaging.DesactivarCompatibilidad
         Return DesactivarCompatibilidad(Converters.AsTargetType(control))
     End Function
-    Public Function EsCompatible_3_0_0(ByVal control As IVelraNo_3_0_0.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean
+    Public Function EsCompatible_3_0_0(ByVal control As IVelraNo_3_0_0.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean Implements IVelraNo_3_0_0.IControlesImaging.EsCompatible
         Return EsCompatible(Converters.AsTargetType(control), bCompatible)
     End Function
     Public Function ActivarCompatibilidadTodos_3_0_0() As Boolean Implements IVelraNo_3_0_0.IControlesImaging.ActivarCompatibilidadTodos
@@ -64,7 +64,7 @@ Public Class ClsControlesImaging
     Public Function DesactivarCompatibilidadTodos_3_0_0() As Boolean Implements IVelraNo_3_0_0.IControlesImaging.DesactivarCompatibilidadTodos
         Return DesactivarCompatibilidadTodos()
     End Function
-    Public Function TodosCompatibles_3_0_0(ByRef bCompatible As Boolean) As Boolean
+    Public Function TodosCompatibles_3_0_0(ByRef bCompatible As Boolean) As Boolean Implements IVelraNo_3_0_0.IControlesImaging.TodosCompatibles
         Return TodosCompatibles(bCompatible)
     End Function
 
@@ -77,7 +77,7 @@ Public Class ClsControlesImaging
     Public Function DesactivarCompatibilidad_3_0_1(ByVal control As IVelraNo_3_0_1.ControlImagingEnum) As Boolean Implements IVelraNo_3_0_1.IControlesImaging.DesactivarCompatibilidad
         Return DesactivarCompatibilidad(Converters.AsTargetType(control))
     End Function
-    Public Function EsCompatible_3_0_1(ByVal control As IVelraNo_3_0_1.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean
+    Public Function EsCompatible_3_0_1(ByVal control As IVelraNo_3_0_1.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean Implements IVelraNo_3_0_1.IControlesImaging.EsCompatible
         Return EsCompatible(Converters.AsTargetType(control), bCompatible)
     End Function
     Public Function ActivarCompatibilidadTodos_3_0_1() As Boolean Implements IVelraNo_3_0_1.IControlesImaging.ActivarCompatibilidadTodos
@@ -86,7 +86,7 @@ Public Class ClsControlesImaging
     Public Function DesactivarCompatibilidadTodos_3_0_1() As Boolean Implements IVelraNo_3_0_1.IControlesImaging.DesactivarCompatibilidadTodos
         Return DesactivarCompatibilidadTodos()
     End Function
-    Public Function TodosCompatibles_3_0_1(ByRef bCompatible As Boolean) As Boolean
+    Public Function TodosCompatibles_3_0_1(ByRef bCompatible As Boolean) As Boolean Implements IVelraNo_3_0_1.IControlesImaging.TodosCompatibles
         Return TodosCompatibles(bCompatible)
     End Function
 
@@ -140,7 +140,7 @@ Public Class ClsControlesImaging
     Public Function DesactivarCompatibilidad_3_0_2(ByVal control As IVelraNo_3_0_2.ControlImagingEnum) As Boolean Implements IVelraNo_3_0_2.IControlesImaging.DesactivarCompatibilidad
         Return DesactivarCompatibilidad(Converters.AsTargetType(control))
     End Function
-    Public Function EsCompatible_3_0_2(ByVal control As IVelraNo_3_0_2.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean
+    Public Function EsCompatible_3_0_2(ByVal control As IVelraNo_3_0_2.ControlImagingEnum, ByRef bCompatible As Boolean) As Boolean Implements IVelraNo_3_0_2.IControlesImaging.EsCompatible
         Return EsCompatible(Converters.AsTargetType(control), bCompatible)
     End Function
     Public Function ActivarCompatibilidadTodos_3_0_2() As Boolean Implements IVelraNo_3_0_2.IControlesImaging.ActivarCompatibilidadTodos
@@ -149,7 +149,7 @@ Public Class ClsControlesImaging
     Public Function DesactivarCompatibilidadTodos_3_0_2() As Boolean Implements IVelraNo_3_0_2.IControlesImaging.DesactivarCompatibilidadTodos
         Return DesactivarCompatibilidadTodos()
     End Function
-    Public Function TodosCompatibles_3_0_2(ByRef bCompatible As Boolean) As Boolean
+    Public Function TodosCompatibles_3_0_2(ByRef bCompatible As Boolean) As Boolean Implements IVelraNo_3_0_2.IControlesImaging.TodosCompatibles
         Return TodosCompatibles(bCompatible)
     End Function
 
