@@ -41,19 +41,19 @@ Public Class RegistroWindows
         ' COM callers can pass any integer as HKEY, so Case Else is what rejects values outside
         ' the seven listed keys.
         Select Case outerRootKey
-            Case OutEnvars.HKEY.HKEY_CLASSES_ROOT
+            Case OutEnvars.HKEY.CLASSES_ROOT
                 innerRootKey = Microsoft.Win32.RegistryHive.ClassesRoot
-            Case OutEnvars.HKEY.HKEY_CURRENT_USER
+            Case OutEnvars.HKEY.CURRENT_USER
                 innerRootKey = Microsoft.Win32.RegistryHive.CurrentUser
-            Case OutEnvars.HKEY.HKEY_LOCAL_MACHINE
+            Case OutEnvars.HKEY.LOCAL_MACHINE
                 innerRootKey = Microsoft.Win32.RegistryHive.LocalMachine
-            Case OutEnvars.HKEY.HKEY_USERS
+            Case OutEnvars.HKEY.USERS
                 innerRootKey = Microsoft.Win32.RegistryHive.Users
-            Case OutEnvars.HKEY.HKEY_PERFORMANCE_DATA
+            Case OutEnvars.HKEY.PERFORMANCE_DATA
                 innerRootKey = Microsoft.Win32.RegistryHive.PerformanceData
-            Case OutEnvars.HKEY.HKEY_CURRENT_CONFIG
+            Case OutEnvars.HKEY.CURRENT_CONFIG
                 innerRootKey = Microsoft.Win32.RegistryHive.CurrentConfig
-            Case OutEnvars.HKEY.HKEY_DYN_DATA
+            Case OutEnvars.HKEY.DYN_DATA
                 innerRootKey = Microsoft.Win32.RegistryHive.DynData
             Case Else
                 ' Goes through the property, which writes into the inner object's
