@@ -13,13 +13,21 @@ Public Class FtpServer
     Public ReadOnly Puerto As Integer
     Private ReadOnly _proceso As Process
 
+    ''' <summary>
+    ''' pyftpdlib refuses SIZE in ASCII mode, and Mono's FtpWebRequest asks SIZE before it sends
+    ''' TYPE I. Like IIS and vsftpd, the server here answers it (in binary mode) whatever the type.
+    ''' </summary>
+    Private Const SizeEnAscii As String = "from pyftpdlib.handlers import FTPHandler as H; " &
+        "H.ftp_SIZE = lambda self, path, s=H.ftp_SIZE: (setattr(self, '_current_type', 'i'), s(self, path))[1]; " &
+        "from pyftpdlib.__main__ import main; main()"
+
     Public Sub New()
         Dim l As New TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
         Puerto = DirectCast(l.LocalEndpoint, Net.IPEndPoint).Port
         l.Stop()
         _proceso = Process.Start(New ProcessStartInfo("/usr/bin/python3",
-            $"-m pyftpdlib -i 127.0.0.1 -p {Puerto} -w -d ""{Carpeta}"" -u {Usuario} -P {Clave}") With {.UseShellExecute = False, .RedirectStandardError = True})
+            $"-c ""{SizeEnAscii}"" -i 127.0.0.1 -p {Puerto} -w -d ""{Carpeta}"" -u {Usuario} -P {Clave}") With {.UseShellExecute = False, .RedirectStandardError = True})
         _proceso.BeginErrorReadLine()
         For i = 1 To 100
             Try

@@ -18,7 +18,7 @@ Public Class ClsProcesos
     End Function
 
     ''' <summary>
-    ''' The name is the process name without ".exe", compared without regard to case.
+    ''' The name is the process name without ".exe".
     ''' </summary>
     Public Function GetProcessesByName(ByVal processName As String) As List(Of Process)
         Return DeEstaSesion(GetAllProcessesByName(processName).ToArray)
@@ -29,7 +29,7 @@ Public Class ClsProcesos
     End Function
 
     Public Function GetAllProcessesByName(ByVal processName As String) As List(Of Process)
-        Return Process.GetProcesses().Where(Function(p) String.Equals(p.ProcessName, processName, StringComparison.OrdinalIgnoreCase)).ToList
+        Return Process.GetProcessesByName(processName).ToList
     End Function
 
     ''' <summary>
