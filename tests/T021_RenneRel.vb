@@ -78,6 +78,34 @@ Public Class T021_RenneRel
     End Sub
 
     <Fact>
+    Public Sub ControlesImaging_ActivaYDesactivaElKillBit()
+        Dim reg As New R.RegistroWindows
+        Dim clsid = Guid.NewGuid().ToString("B")
+        Dim flags = "SOFTWARE\Microsoft\Internet Explorer\ActiveX Compatibility\" & clsid
+        Assert.True(reg.RegEntry_SetValueSZ(R.HKEY.CLASSES_ROOT, "Imaging.AdminCtrl\CLSID", "", clsid))
+        Try
+            Dim ci As New R.ControlesImaging
+            Dim compatible As Boolean
+            Assert.True(ci.EsCompatible(R.ControlImagingEnum.Admin, compatible))
+            Assert.True(compatible)
+            Assert.True(ci.DesactivarCompatibilidad(R.ControlImagingEnum.Admin))
+            Dim valor As UInteger
+            Assert.True(reg.RegEntry_GetValueDWORD(R.HKEY.LOCAL_MACHINE, flags, "Compatibility Flags", valor))
+            Assert.Equal(&H400UI, valor)
+            Assert.True(ci.EsCompatible(R.ControlImagingEnum.Admin, compatible))
+            Assert.False(compatible)
+            Assert.True(ci.ActivarCompatibilidad(R.ControlImagingEnum.Admin))
+            Assert.True(ci.EsCompatible(R.ControlImagingEnum.Admin, compatible))
+            Assert.True(compatible)
+            Assert.False(ci.EsCompatible(R.ControlImagingEnum.Edit, compatible))
+            Assert.False(ci.TodosCompatibles(compatible))
+        Finally
+            reg.RegKey_Delete(R.HKEY.CLASSES_ROOT, "Imaging.AdminCtrl")
+            reg.RegKey_Delete(R.HKEY.LOCAL_MACHINE, flags)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ComputerInfo_YUniqueID_IdentificanLaMaquina()
         Dim ci As New R.ComputerInfo
         Dim id = ci.GetUniqueID()
