@@ -10,7 +10,7 @@ namespace IVelraNo_3_0_2
     /// Process-wide log: every call appends to one file per process per day, and the directory is
     /// created on demand before each write.
     /// </summary>
-    class SimpleLog
+    public class SimpleLog
     {
         private static string _logFilePath = string.Empty;
         public SimpleLog()
