@@ -10,38 +10,22 @@ Public Class ClsHash
     Inherits DalneRel.ClsHash
 
     Public Function ComputeSha512(ByVal strPath As String) As String
-
-        Using proveedor As New SHA512Managed, fs As New FileStream(strPath, FileMode.Open, FileAccess.Read)
-            Return Hex(proveedor.ComputeHash(fs))
-        End Using
-
+        Return HashDeArchivo(New SHA512Managed, strPath)
     End Function
 
-    Public Function ComputeSha256(ByVal strPath As String) As String
-
-        Using proveedor As New SHA256Managed, fs As New FileStream(strPath, FileMode.Open, FileAccess.Read)
-            Return Hex(proveedor.ComputeHash(fs))
-        End Using
-
+    Private Function ComputeSha256(ByVal strPath As String) As String
+        Return HashDeArchivo(New SHA256Managed, strPath)
     End Function
 
     ''' <summary>
     ''' The text is hashed as its UTF-8 bytes.
     ''' </summary>
     Public Function ComputeStringSha1(ByVal strText As String) As String
-
-        Using proveedor As New SHA1Managed
-            Return Hex(proveedor.ComputeHash(Encoding.UTF8.GetBytes(strText)))
-        End Using
-
+        Return HashDeTexto(New SHA1Managed, strText)
     End Function
 
     Public Function ComputeStringSha512(ByVal strText As String) As String
-
-        Using proveedor As New SHA512Managed
-            Return Hex(proveedor.ComputeHash(Encoding.UTF8.GetBytes(strText)))
-        End Using
-
+        Return HashDeTexto(New SHA512Managed, strText)
     End Function
 
     ''' <summary>
@@ -76,6 +60,18 @@ Public Class ClsHash
 
     Public Function VerififyFileSha512(ByVal filePath As String, ByVal expectedSha512 As String) As Boolean
         Return String.Equals(ComputeSha512(filePath), expectedSha512, StringComparison.OrdinalIgnoreCase)
+    End Function
+
+    Private Shared Function HashDeArchivo(ByVal proveedor As HashAlgorithm, ByVal strPath As String) As String
+        Using proveedor, fs As New FileStream(strPath, FileMode.Open, FileAccess.Read)
+            Return Hex(proveedor.ComputeHash(fs))
+        End Using
+    End Function
+
+    Private Shared Function HashDeTexto(ByVal proveedor As HashAlgorithm, ByVal strText As String) As String
+        Using proveedor
+            Return Hex(proveedor.ComputeHash(Encoding.UTF8.GetBytes(strText)))
+        End Using
     End Function
 
     Private Shared Function Hex(ByVal resultado As Byte()) As String
