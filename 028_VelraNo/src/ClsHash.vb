@@ -63,8 +63,10 @@ Public Class ClsHash
     End Function
 
     Private Shared Function HashDeArchivo(ByVal proveedor As HashAlgorithm, ByVal strPath As String) As String
-        Using proveedor, fs As New FileStream(strPath, FileMode.Open, FileAccess.Read)
-            Return Hex(proveedor.ComputeHash(fs))
+        Using proveedor
+            Using fs As New FileStream(strPath, FileMode.Open, FileAccess.Read)
+                Return Hex(proveedor.ComputeHash(fs))
+            End Using
         End Using
     End Function
 
