@@ -13,15 +13,10 @@ Partial Public Class ClsIsxdl
     End Enum
 
     ''' <summary>
-    ''' The names isxdl.dll takes for each EnumIdxdlOption, as SetOption maps them.
+    ''' The scope that COM wrappers import for the download options (021's Isxdl); the options
+    ''' themselves are EnumIdxdlOption, and SetOption maps each to the name the DLL expects.
     ''' </summary>
     Public NotInheritable Class IsxdlOptions
-        Public Const Title As String = "title"
-        Public Const Simple As String = "simple"
-        Public Const Label As String = "label"
-        Public Const Description As String = "description"
-        Public Const Language As String = "language"
-        Public Const Smallwizardimage As String = "smallwizardimage"
     End Class
 
 End Class
