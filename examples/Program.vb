@@ -10,8 +10,9 @@ Module Program
             Case "dalnerel" : DalneRelExample.Run(carpeta)
             Case "lorvara" : LorvaRaExample.Run(carpeta)
             Case "digiendorser" : DigiEndorserExample.Run(carpeta)
+            Case "rennerel" : RenneRelExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel")
                 Return 1
         End Select
         Return 0
