@@ -4,4 +4,12 @@
 Public Class ClsLog
     Inherits DalneRel.ClsLog
 
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Sub New(ByVal strPath2Log As String)
+        MyBase.New(strPath2Log)
+    End Sub
+
 End Class
