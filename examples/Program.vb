@@ -9,8 +9,9 @@ Module Program
         Select Case If(args.Length > 0, args(0).ToLowerInvariant(), "")
             Case "dalnerel" : DalneRelExample.Run(carpeta)
             Case "lorvara" : LorvaRaExample.Run(carpeta)
+            Case "velrano" : VelraNoExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|velrano")
                 Return 1
         End Select
         Return 0
