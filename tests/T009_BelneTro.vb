@@ -13,7 +13,7 @@ Public Class T009_BelneTro
     End Sub
 
     <Fact>
-    Public Sub ClsVelraNo_EntregaIniHashYVersionesQueTrabajan()
+    Public Sub ClsVelraNo_EntregaIniHashVersionesYRutasQueTrabajan()
         Dim velrano As New ClsVelraNo()
         Dim ini = velrano.NewClsIni(Path.Combine(_dir, "Notarnet.ini"))
         ini.WriteEntry("General", "Copias", "2")
@@ -22,6 +22,7 @@ Public Class T009_BelneTro
 
         Assert.Equal(New DalneRel.ClsHash().ComputeSha1(ini.Path), velrano.NewClsHash().ComputeSha1(ini.Path))
         Assert.True(velrano.NewClsVersionString().MayorQue("3.0.10", "3.0.9"))
+        Assert.Equal("Notarnet", velrano.NewClsPath().GetFileNameWithoutExtension(ini.Path))
     End Sub
 
     <Fact>
