@@ -37,12 +37,20 @@ Public Class T009_BelneTro
     End Sub
 
     <Fact>
-    Public Sub ClsVelraNo_FtpSubeUnArchivo()
+    Public Sub ClsVelraNo_FtpSubeYDescargaEIsxdlDescarga()
         Dim local = Path.Combine(_dir, "subir.txt")
         File.WriteAllText(local, "escritura 009")
+        Dim velrano As New ClsVelraNo()
+        Dim ftp = velrano.NewClsFtp()
         Dim mensaje As String = Nothing
-        Assert.True(New ClsVelraNo().NewClsFtp().Upload2Ftp(local, _ftp.Url("d009.txt"), FtpServer.Usuario, FtpServer.Clave, mensaje), mensaje)
-        Assert.Equal("escritura 009", File.ReadAllText(Path.Combine(_ftp.Carpeta, "d009.txt")))
+        Assert.True(ftp.Upload2Ftp(local, _ftp.Url("d009.txt"), FtpServer.Usuario, FtpServer.Clave, mensaje), mensaje)
+        Dim bajado = Path.Combine(_dir, "bajado.txt")
+        Assert.True(ftp.DownloadFromFtp(_ftp.Url("d009.txt"), bajado, mensaje, FtpServer.Usuario, FtpServer.Clave), mensaje)
+        Assert.Equal("escritura 009", File.ReadAllText(bajado))
+
+        Dim paquete = Path.Combine(_dir, "paquete.exe")
+        Assert.True(velrano.NewClsIsxdl().DescargarArchivo(New Uri(local).AbsoluteUri, paquete))
+        Assert.Equal("escritura 009", File.ReadAllText(paquete))
     End Sub
 
     <Fact>
