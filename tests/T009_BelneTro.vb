@@ -13,7 +13,7 @@ Public Class T009_BelneTro
     End Sub
 
     <Fact>
-    Public Sub ClsVelraNo_EntregaIniHashVersionesYRutasQueTrabajan()
+    Public Sub ClsVelraNo_EntregaIniHashVersionesRutasYLogQueTrabajan()
         Dim velrano As New ClsVelraNo()
         Dim ini = velrano.NewClsIni(Path.Combine(_dir, "Notarnet.ini"))
         ini.WriteEntry("General", "Copias", "2")
@@ -23,6 +23,11 @@ Public Class T009_BelneTro
         Assert.Equal(New DalneRel.ClsHash().ComputeSha1(ini.Path), velrano.NewClsHash().ComputeSha1(ini.Path))
         Assert.True(velrano.NewClsVersionString().MayorQue("3.0.10", "3.0.9"))
         Assert.Equal("Notarnet", velrano.NewClsPath().GetFileNameWithoutExtension(ini.Path))
+
+        Dim log = velrano.NewClsLog()
+        log.Path2Log = _dir & "\Log\VelraNo.log"
+        log.Log("Copias escritas")
+        Assert.Contains("Copias escritas", File.ReadAllText(log.Path2Log))
     End Sub
 
     <Fact>
