@@ -20,7 +20,8 @@ Public Class T009_BelneTro
         Assert.Equal("2", ini.ReadEntry("General", "Copias"))
         Assert.Equal({"General"}, ini.ReadSections())
 
-        Assert.Equal(New DalneRel.ClsHash().ComputeSha1(ini.Path), velrano.NewClsHash().ComputeSha1(ini.Path))
+        Dim sha1 = BitConverter.ToString(Security.Cryptography.SHA1.Create().ComputeHash(File.ReadAllBytes(ini.Path))).Replace("-", "")
+        Assert.Equal(sha1, velrano.NewClsHash().ComputeSha1(ini.Path), ignoreCase:=True)
         Assert.True(velrano.NewClsVersionString().MayorQue("3.0.10", "3.0.9"))
         Assert.Equal("Notarnet", velrano.NewClsPath().GetFileNameWithoutExtension(ini.Path))
 
