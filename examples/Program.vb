@@ -11,8 +11,9 @@ Module Program
             Case "lorvara" : LorvaRaExample.Run(carpeta)
             Case "digiendorser" : DigiEndorserExample.Run(carpeta)
             Case "rennerel" : RenneRelExample.Run(carpeta)
+            Case "velrano" : VelraNoExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano")
                 Return 1
         End Select
         Return 0
