@@ -28,4 +28,6 @@ public static class HKResourceKeys
     public static string Configurar { get { return "Configurar"; } }
     public static string ObtenerDesdePortapapales { get { return "ObtenerDesdePortapapales"; } }
     public static string NumeroDocumento { get { return "NumeroDocumento"; } }
+    public static string Titulo { get { return "Titulo"; } }
+    public static string SelectImageFolderdescription { get { return "SelectImageFolderdescription"; } }
 }

@@ -167,6 +167,12 @@ namespace Lorvivex.GarmeVia.Localization.HotKeys {
             }
         }
         
+        public static string FilesExtensionTitle {
+            get {
+                return ResourceManager.GetString("FilesExtensionTitle", resourceCulture);
+            }
+        }
+        
         public static string IdentificadorExpediente {
             get {
                 return ResourceManager.GetString("IdentificadorExpediente", resourceCulture);
