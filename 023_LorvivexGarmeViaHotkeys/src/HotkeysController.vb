@@ -41,14 +41,14 @@ Public Class HotkeysController
                 AbrirPanelControlGarmeVia()
                 Return
             End If
-            Dim DiGenDocumentado As Object = ntnGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn(LecturaActual)
+            Dim DiGenDocumentado As Object = obmezaGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn(LecturaActual)
             ' An empty result means the record has no digitized file, so the panel opens
             ' prefilled with the number so it can be handled there.
             If (DiGenDocumentado = "") Then
                 AbrirPanelControlGarmeVia(LecturaActual)
 
             Else
-                ntnGarmeViaV3.clsGarmeVia.visualizardi(LecturaActual, 1)
+                obmezaGarmeViaV3.clsGarmeVia.visualizardi(LecturaActual, 1)
 
             End If
 
@@ -78,12 +78,12 @@ Public Class HotkeysController
             If Not LecturaActualValida Then
                 AbrirPanelControlGarmeVia()
             Else
-                Dim DiGenDocumentado As Object = ntnGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn(strClip)
+                Dim DiGenDocumentado As Object = obmezaGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn(strClip)
                 If (DiGenDocumentado = "") Then
                     AbrirPanelControlGarmeVia(strClip)
 
                 Else
-                    ntnGarmeViaV3.clsGarmeVia.visualizardi(strClip, 1)
+                    obmezaGarmeViaV3.clsGarmeVia.visualizardi(strClip, 1)
 
 
                 End If
@@ -117,7 +117,7 @@ Public Class HotkeysController
     End Sub
     Public Sub AbrirConfiguradorGarmeVia()
         Try
-            ntnGarmeViaV3.opcGarmeVia.AbrirOpciones()
+            obmezaGarmeViaV3.opcGarmeVia.AbrirOpciones()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "GarmeVia HotKeys AbrirConfiguradorGarmeVia", MessageBoxButton.OK, MessageBoxImage.Information)
         End Try
@@ -166,7 +166,7 @@ Public Class HotkeysController
     Public Function ObtenerNoUsarNuevaInterfaz() As Integer
         Dim valor As Integer = 0
         Try
-            valor = ntnGarmeViaV3.opcGarmeVia.GetNoUsarNuevaInterfazNtn
+            valor = obmezaGarmeViaV3.opcGarmeVia.GetNoUsarNuevaInterfazNtn
         Catch ex As Exception
             MessageBox.Show(ex.Message, "GarmeVia HotKeys AbrirPanelControlGarmeVia", MessageBoxButton.OK, MessageBoxImage.Information)
         End Try

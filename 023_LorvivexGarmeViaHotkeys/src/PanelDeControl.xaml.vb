@@ -34,7 +34,7 @@ Public Class PanelDeControl
         Dim lstTask As Task(Of List(Of String))
         lstTask = Task.Factory.StartNew(
             Function()
-                Return Me.getExpedientes(ntnGarmeViaV3.clsGarmeVia)
+                Return Me.getExpedientes(obmezaGarmeViaV3.clsGarmeVia)
             End Function)
         Return lstTask
     End Function
@@ -65,7 +65,7 @@ Public Class PanelDeControl
                 Exit Sub
             End If
 
-            If ntnGarmeViaV3.DigitalizarconGarmeVia(accbStates.Text.ToString) Then
+            If obmezaGarmeViaV3.DigitalizarconGarmeVia(accbStates.Text.ToString) Then
                 Me.Close()
             Else
                 Me.Visibility = Windows.Visibility.Visible
@@ -87,7 +87,7 @@ Public Class PanelDeControl
                 Exit Sub
             End If
 
-            If ntnGarmeViaV3.EnviarAGarmevia(accbStates.Text.ToString) Then
+            If obmezaGarmeViaV3.EnviarAGarmevia(accbStates.Text.ToString) Then
                 Me.Close()
             Else
                 Me.Visibility = Windows.Visibility.Visible
@@ -108,13 +108,13 @@ Public Class PanelDeControl
             End If
 
             ' An empty string from this call is treated as "case file not found".
-            If ntnGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn(accbStates.Text.ToString) = "" Then
+            If obmezaGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn(accbStates.Text.ToString) = "" Then
                 MessageBox.Show("Expediente no encontrado en el repositorio actual.", "Expediente no encontrado", MessageBoxButton.OK, MessageBoxImage.Information)
                 Me.Visibility = Windows.Visibility.Visible
                 Exit Sub
             End If
 
-            If ntnGarmeViaV3.clsGarmeVia.visualizardi(accbStates.Text.ToString, 1) Then
+            If obmezaGarmeViaV3.clsGarmeVia.visualizardi(accbStates.Text.ToString, 1) Then
                 Me.Close()
             Else
                 Me.Visibility = Windows.Visibility.Visible
