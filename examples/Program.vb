@@ -12,6 +12,7 @@ Module Program
             Case "digiendorser" : DigiEndorserExample.Run(carpeta)
             Case "rennerel" : RenneRelExample.Run(carpeta)
             Case "velrano" : VelraNoExample.Run(carpeta)
+            Case "licencias" : LicenciasExample.Run()
             Case Else
                 Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano")
                 Return 1

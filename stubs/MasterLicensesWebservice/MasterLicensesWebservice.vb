@@ -16,7 +16,7 @@ Imports Lorvivex.LicenseManagementSystem.ServiceProxy.Lorvivex.LicenseManagement
 Public Class MasterLicensesWebservice
     Implements IMasterLicensesWebservice
 
-    Public Const Rechazo As String = "Licence refused: this licence service grants nothing."
+    Public Const Rechazo As String = "Refused: this licence service grants no licence file, login or request."
 
     ''' <summary>
     ''' Opens the service on the endpoint that a client reads from its configuration; the caller
