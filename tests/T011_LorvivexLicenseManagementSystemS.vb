@@ -4,13 +4,23 @@ Imports Lorvivex.LicenseManagementSystem.ServiceProxy.Lorvivex.LicenseManagement
 
 ''' <summary>
 ''' 011's licence service client, made from the endpoint of the configuration (011's app.config, on
-''' 127.0.0.1), against the stand-in service of stubs/MasterLicensesWebservice, which always refuses.
+''' 127.0.0.1) with a free port, against the stand-in service of stubs/MasterLicensesWebservice, which
+''' always refuses.
 ''' </summary>
 Public Class T011_LorvivexLicenseManagementSystemS
 
+    ' The configured endpoint on a port that nothing else uses, so that no other run meets this one.
+    Private Shared Function NuevoCliente() As MasterLicensesWebserviceClient
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim puerto = DirectCast(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Return New MasterLicensesWebserviceClient("BasicHttpBinding_IMasterLicensesWebservice", $"http://127.0.0.1:{puerto}/MasterLicensesWebservice.svc")
+    End Function
+
     ' Opens the stand-in on the client's endpoint, runs the calls, then closes the client and the host.
     Private Shared Sub ContraElServicio(llamadas As Action(Of MasterLicensesWebserviceClient))
-        Dim cliente As New MasterLicensesWebserviceClient()
+        Dim cliente = NuevoCliente()
         Dim host = MasterLicensesWebservice.Iniciar(cliente.Endpoint)
         Try
             llamadas(cliente)
@@ -43,7 +53,7 @@ Public Class T011_LorvivexLicenseManagementSystemS
 
     <Fact>
     Public Sub ServicioInalcanzable_LaLlamadaLanzaCommunicationException()
-        Dim cliente As New MasterLicensesWebserviceClient()
+        Dim cliente = NuevoCliente()
         Try
             Assert.ThrowsAny(Of CommunicationException)(Function() cliente.CheckService())
         Finally
