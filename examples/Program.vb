@@ -13,6 +13,7 @@ Module Program
             Case "rennerel" : RenneRelExample.Run(carpeta)
             Case "velrano" : VelraNoExample.Run(carpeta)
             Case "licencias" : LicenciasExample.Run()
+            Case "localization" : LocalizationExample.Run()
             Case Else
                 Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano")
                 Return 1

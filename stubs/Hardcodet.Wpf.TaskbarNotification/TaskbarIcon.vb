@@ -1,5 +1,6 @@
 ' Compile-time stand-in for Hardcodet's TaskbarIcon (not to be had): the tray icon of 023 as its XAML
-' and code use it. No tray is drawn: a balloon handed to it is kept as the one shown.
+' and code use it: the menu and tooltip it shows, and custom balloons. No tray is drawn: a balloon
+' handed to it is kept as the one shown.
 Imports System.Windows
 Imports System.Windows.Controls.Primitives
 Imports System.Windows.Markup
@@ -8,6 +9,10 @@ Imports System.Windows.Markup
 
 Public Class TaskbarIcon
     Inherits FrameworkElement
+
+    Public Property TrayPopup As UIElement
+
+    Public Property TrayToolTip As UIElement
 
     Public ReadOnly Property CustomBalloon As UIElement
 
