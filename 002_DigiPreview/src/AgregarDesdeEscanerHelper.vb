@@ -35,7 +35,7 @@ Module AgregarDesdeEscanerHelper
         Try
             Dim PrepararPDF As Boolean = False
             ' Any format other than TIF is treated as PDF.
-            If Main.TipoArchivoOriginal <> DocumentoFormato.TIF Then
+            If Main.TipoArchivoOriginal <> EnumFormatosImagen.TIFF Then
                 PrepararPDF = True
                 formato = ".PDF"
             End If

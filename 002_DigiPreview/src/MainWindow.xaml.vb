@@ -1,5 +1,5 @@
 Imports GdPicture9
-Imports NtnAgent.Interfaces
+Imports Lorvivex.LicenseManagementSystem.NtnAgent.Interfaces
 Imports System.IO
 
 Partial Public Class MainWindow

@@ -266,7 +266,7 @@ Module ntnGarmeViaV3
         Try
             Dim TipoOriginal As Boolean = False
             ' Any type other than TIF counts as PDF for the dialog.
-            If Main.TipoArchivoOriginal <> NtnEnumTipoArchivo.Tif Then
+            If Main.TipoArchivoOriginal <> EnumFormatosImagen.TIFF Then
                 'Es PDF
                 TipoOriginal = True
             End If
@@ -436,7 +436,7 @@ Module ntnGarmeViaV3
                     IntResultado = IntResultado - 5
 
                     Dim ExtensionV = ".TIF"
-                    If Main.TipoArchivoOriginal <> NtnEnumTipoArchivo.Tif Then 'vemos el tipo
+                    If Main.TipoArchivoOriginal <> EnumFormatosImagen.TIFF Then 'vemos el tipo
                         ExtensionV = ".PDF"
                     End If
                     Return AgregarPaginasArchivoHelper.AgregarDesdeArchivo(Main, IntResultado, ExtensionV, "")
