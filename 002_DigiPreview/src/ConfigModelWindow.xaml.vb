@@ -82,7 +82,7 @@ Public Class ConfigModelWindow
                 RutaImagenesTextBox.Text = RepositorioGarmeViaHelper.RutaCarpetaImagenesSinProcesar()
             End If
 
-            obmezaGarmeViaV3.ObtenerMostarEscnaerFormPreview()
+            ntnGarmeViaV3.ObtenerMostarEscnaerFormPreview()
             ' Setting the text boxes and radio buttons above raises their TextChanged and Checked
             ' handlers, which mark the dialog as modified. The flag must therefore be cleared
             ' here, after all loading is done.
@@ -227,9 +227,9 @@ Public Class ConfigModelWindow
 
         ' The folder paths are not kept in PrincipalSettings. They are handed on here, after the
         ' settings have been saved.
-        obmezaGarmeViaV3.GuardarMostarEscnaerFormPreview()
-        obmezaGarmeViaV3.GuardarRutaSinProcesar(RutaImagenesTextBox.Text)
-        obmezaGarmeViaV3.GuardarRutaExpedientesDigigGen(RutaExpdientesTextBox.Text)
+        ntnGarmeViaV3.GuardarMostarEscnaerFormPreview()
+        ntnGarmeViaV3.GuardarRutaSinProcesar(RutaImagenesTextBox.Text)
+        ntnGarmeViaV3.GuardarRutaExpedientesDigigGen(RutaExpdientesTextBox.Text)
 
         Me.Close()
     End Sub
@@ -288,7 +288,7 @@ Public Class ConfigModelWindow
     End Sub
     Private Sub AbrirOpcionesEndorserButton_Click(sender As Object, e As RoutedEventArgs)
         Try
-            obmezaDiGiEndorserGarmeVia.AbrirConfiguradpr()
+            ntnDiGiEndorserGarmeVia.AbrirConfiguradpr()
         Catch ex As Exception
             System.Windows.MessageBox.Show(ex.Message, "Lorvivex.DigiPreview", MessageBoxButton.OK, MessageBoxImage.Asterisk)
             Return
@@ -297,7 +297,7 @@ Public Class ConfigModelWindow
 
     Private Sub Button_Click(sender As Object, e As RoutedEventArgs)
         ' Seleccionar Certificado
-        Dim CerntificadoSeleccionado = obmezaGarmeViaV3.AbrirPantallaSeleccionCertificado()
+        Dim CerntificadoSeleccionado = ntnGarmeViaV3.AbrirPantallaSeleccionCertificado()
         ' The flag is set only when the selection returns True.
         If CerntificadoSeleccionado Then
             _configuracionModificada = True

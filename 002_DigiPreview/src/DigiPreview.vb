@@ -33,7 +33,7 @@ End Class
 Module RepositorioGarmeViaHelper
     Public Function RutaCarpetaImagenesSinProcesar() As String
         Dim res As String = String.Empty
-        res = obmezaGarmeViaV3.RutaSinProcesarGarmeVia()
+        res = ntnGarmeViaV3.RutaSinProcesarGarmeVia()
         ' An empty setting is reported to the user and returned empty, so callers must check
         ' before building paths.
         If String.IsNullOrEmpty(res) Then
@@ -48,11 +48,11 @@ Module RepositorioGarmeViaHelper
         Return res
     End Function
     Public Sub GuardarRutaCarpetaImagenesSinProcesar(RutaCarpeta As String)
-        obmezaGarmeViaV3.GuardarRutaSinProcesar(RutaCarpeta)
+        ntnGarmeViaV3.GuardarRutaSinProcesar(RutaCarpeta)
     End Sub
     Public Function RutaCarpetaExpedientes() As String
         Dim res As String = String.Empty
-        res = obmezaGarmeViaV3.RutaExpedietnesGarmeVia()
+        res = ntnGarmeViaV3.RutaExpedietnesGarmeVia()
         If String.IsNullOrEmpty(res) Then
             MessageBox.Show("Vaya al configurador y asigne la Ruta de la carpeta de Expeditentes.", "Error de configuración", MessageBoxButton.OK, MessageBoxImage.Information)
             Return res
@@ -161,7 +161,7 @@ Module SolicitarNombreHelper
         Try
 
             Dim RutaSinProcesar As String
-            RutaSinProcesar = obmezaGarmeViaV3.RutaSinProcesarGarmeVia.ToLower()
+            RutaSinProcesar = ntnGarmeViaV3.RutaSinProcesarGarmeVia.ToLower()
             Dim Nomcandidato As String
 
             If PrincipalSettings.Default.NoSolicitarNombre AndAlso PrincipalSettings.Default.NoIndexarGarmeVia Then
@@ -192,12 +192,12 @@ Module SolicitarNombreHelper
                 If (RutaDocumentolOriginal.Contains("(") OrElse (RutaDocumentolOriginal.Contains("_-") AndAlso RutaDocumentolOriginal.Contains("-_"))) AndAlso Vresolicitar = False AndAlso System.IO.Path.GetExtension(RutaDocumentolOriginal).ToUpper = ".PDF" Then
                     If RutaDocumentolOriginal.Contains("(") = False Then
                         ext = "_-"
-                        obmezaGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentolOriginal, IdExpediente, NombreDocumentoGarmeVia, ext, True)
+                        ntnGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentolOriginal, IdExpediente, NombreDocumentoGarmeVia, ext, True)
                     Else
-                        obmezaGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentolOriginal, IdExpediente, NombreDocumentoGarmeVia, ext, True)
+                        ntnGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentolOriginal, IdExpediente, NombreDocumentoGarmeVia, ext, True)
                     End If
 
-                    RutaDocumentoProcesadoGarmeVia = obmezaGarmeViaV3.ConstruirNombreCompletoProcesado(IdExpediente, NombreDocumentoGarmeVia, "pdf", False, False)
+                    RutaDocumentoProcesadoGarmeVia = ntnGarmeViaV3.ConstruirNombreCompletoProcesado(IdExpediente, NombreDocumentoGarmeVia, "pdf", False, False)
                     NombreDocumentoCompletoGarmeVia = IO.Path.GetFileName(RutaDocumentolOriginal)
                     RutaPdfSalidaSinProcesar = System.IO.Path.Combine(RutaSinProcesar, FormatearDocumentoSinProcesar(NombreDocumentoCompletoGarmeVia))
                     Return True
@@ -226,7 +226,7 @@ Module SolicitarNombreHelper
                 End If
 
 
-                RutaDocumentoProcesadoGarmeVia = obmezaGarmeViaV3.clsGarmeVia.SolicitarNombreObmeza(IdExpediente, "", 1)
+                RutaDocumentoProcesadoGarmeVia = ntnGarmeViaV3.clsGarmeVia.SolicitarNombreObmeza(IdExpediente, "", 1)
 
 
                 If String.IsNullOrEmpty(RutaDocumentoProcesadoGarmeVia) Then
@@ -274,7 +274,7 @@ Module SolicitarNombreHelper
                     ' The dialog result has no extension. The full name is taken before ".pdf" is
                     ' appended, so NombreDocumentoCompletoGarmeVia lacks the extension while
                     ' RutaDocumentoProcesadoGarmeVia has it.
-                    obmezaGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentoProcesadoGarmeVia, IdExpediente, NombreDocumentoGarmeVia, "(", False)
+                    ntnGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentoProcesadoGarmeVia, IdExpediente, NombreDocumentoGarmeVia, "(", False)
                     NombreDocumentoCompletoGarmeVia = IO.Path.GetFileName(RutaDocumentoProcesadoGarmeVia)
                     RutaDocumentoProcesadoGarmeVia += ".pdf"
                     ' ".pdf" is added after cleaning the name so the filter cannot strip it.
@@ -294,7 +294,7 @@ Module SolicitarNombreHelper
                                 Dim NombreCorrecto As Boolean = False
 
                                 While NombreCorrecto = False
-                                    RutaDocumentoProcesadoGarmeVia = obmezaGarmeViaV3.clsGarmeVia.SolicitarNombreObmeza(IdExpediente, "", 1)
+                                    RutaDocumentoProcesadoGarmeVia = ntnGarmeViaV3.clsGarmeVia.SolicitarNombreObmeza(IdExpediente, "", 1)
 
                                     If String.IsNullOrEmpty(RutaDocumentoProcesadoGarmeVia) Then
                                         ' A cancel inside this loop returns True, unlike the first
@@ -319,7 +319,7 @@ Module SolicitarNombreHelper
 
                                     End If
 
-                                    obmezaGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentoProcesadoGarmeVia, IdExpediente, NombreDocumentoGarmeVia, "(", False)
+                                    ntnGarmeViaV3.ObtenerIdExpNombyval(RutaDocumentoProcesadoGarmeVia, IdExpediente, NombreDocumentoGarmeVia, "(", False)
 
                                     NombreDocumentoCompletoGarmeVia = IO.Path.GetFileName(RutaDocumentoProcesadoGarmeVia)
                                     RutaDocumentoProcesadoGarmeVia += ".pdf"
@@ -444,7 +444,7 @@ Module SolicitarNombreHelper
     End Function
     Public Function DocumentoOriginalEstaEnSinProcesar(stROriginal As String) As Boolean
         ' A case-insensitive substring test against the configured unprocessed folder.
-        If stROriginal.ToLower.Contains(obmezaGarmeViaV3.RutaSinProcesarGarmeVia.ToLower) Then
+        If stROriginal.ToLower.Contains(ntnGarmeViaV3.RutaSinProcesarGarmeVia.ToLower) Then
             Return True
         Else
             Return False
