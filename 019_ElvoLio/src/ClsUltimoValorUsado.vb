@@ -4,10 +4,8 @@ Option Strict On
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' The Guid literal must stay equal to ClassId below.
+''' The ComClass identifiers are the constants below.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
-<Guid("7b846fed-0c7c-436c-9309-ee3e5d56fa37")> _
 <ComClass(ElvoLio.ClsUltimoValorUsado.ClassId, _
           ElvoLio.ClsUltimoValorUsado.InterfaceId, _
           ElvoLio.ClsUltimoValorUsado.EventsId)> _

@@ -4,10 +4,8 @@ Option Strict On
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' The literal in Guid and ComClass must stay equal to the ClassId constant below.
+''' The literals in ComClass must stay equal to the constants below.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
-<Guid("9bf90ea6-4fa0-46df-9225-30ae282f6c11")> _
 <ComClass("9bf90ea6-4fa0-46df-9225-30ae282f6c11", "2abd61b5-7961-46af-90af-df02d57259fa", "07f2a302-8bde-40aa-ad1f-b83477b8947e")> _
 Public Class ClsVerificaciones
     Public Const ClassId As String = "9bf90ea6-4fa0-46df-9225-30ae282f6c11"

@@ -463,7 +463,7 @@ End Class
 ''' Thrown while loading or repairing the file. Only the message of the underlying exception is
 ''' kept.
 ''' </summary>
-Class CamposException
+Public Class CamposException
     Inherits SystemException
 
     Public Sub New(ByVal strMensaje As String)
