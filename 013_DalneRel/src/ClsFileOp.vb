@@ -16,10 +16,11 @@ Public Class ClsFileOP
     '  copiar, mover, borrar y renombrar archivos
 #Region "Estructuras y declaraciones de API"
     ''' <summary>
-    ''' Passed by reference to SHFileOperationA, so the field order must match the shell's
+    ''' Passed by reference to SHFileOperationW, so the field order must match the shell's
     ''' structure. Reordering, adding or removing a field would shift every later field the shell
-    ''' reads.
+    ''' reads. The strings go as UTF-16, which keeps every name of a NUL-separated list.
     ''' </summary>
+    <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential, CharSet:=System.Runtime.InteropServices.CharSet.Unicode)>
     Private Structure SHFILEOPSTRUCT
         Dim hwnd As Integer
         Dim wFunc As Integer
@@ -32,10 +33,9 @@ Public Class ClsFileOP
     End Structure
 
     ''' <summary>
-    ''' Declare without a charset is ANSI in VB, which matches the "A" entry point. pFrom, pTo and
-    ''' lpszProgressTitle are sent as ANSI strings.
+    ''' The "W" entry point: pFrom, pTo and lpszProgressTitle are sent as UTF-16 strings.
     ''' </summary>
-    Private Declare Function SHFileOperation Lib "shell32.dll" Alias "SHFileOperationA" (ByRef lpFileOp As SHFILEOPSTRUCT) As Integer
+    Private Declare Unicode Function SHFileOperation Lib "shell32.dll" Alias "SHFileOperationW" (ByRef lpFileOp As SHFILEOPSTRUCT) As Integer
 
     '- wFunc
     Private Const FO_MOVE As Short = &H1S

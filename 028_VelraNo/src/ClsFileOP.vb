@@ -8,9 +8,11 @@ Option Explicit On
 Public Class ClsFileOP
 
     ''' <summary>
-    ''' Field order and sizes mirror the native structure that SHFileOperationA reads. Reordering or
-    ''' resizing a field shifts every field after it.
+    ''' Field order and sizes mirror the native structure that SHFileOperationW reads. Reordering or
+    ''' resizing a field shifts every field after it. The strings go as UTF-16, which keeps every
+    ''' name of a NUL-separated list.
     ''' </summary>
+    <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential, CharSet:=System.Runtime.InteropServices.CharSet.Unicode)>
     Private Structure SHFILEOPSTRUCT
 
         Dim hwnd As IntPtr
@@ -69,8 +71,8 @@ Public Class ClsFileOP
     Private m_DestFiles As New List(Of String)
 
     ' Shell API definition
-    Private Declare Function SHFileOperation Lib "shell32.dll" Alias _
-"SHFileOperationA" (ByRef lpFileOp As SHFILEOPSTRUCT) As Integer
+    Private Declare Unicode Function SHFileOperation Lib "shell32.dll" Alias _
+"SHFileOperationW" (ByRef lpFileOp As SHFILEOPSTRUCT) As Integer
 
     Public Sub New()
 

@@ -14,8 +14,11 @@
  * packed as on 32-bit Windows) and with an IntPtr hwnd (the 64-bit layout). The stand-in reads
  * whichever it is given: in the first wFunc (1 to 4) follows hwnd at offset 4.
  *
- * Mono hands a string to native code only up to its first NUL, so of the lists pFrom and pTo only
- * the first name arrives (the bytes past it are not the caller's): the stand-in reads that one.
+ * Mono hands an ANSI string to native code only up to its first NUL, so of the lists pFrom and pTo
+ * that SHFileOperationA receives only the first name arrives (the bytes past it are not the
+ * caller's): the stand-in reads that one. A UTF-16 string (LPWStr) reaches native code whole, so
+ * SHFileOperationW receives every name of its lists: a caller that queues several files declares
+ * its structure with CharSet.Unicode and calls SHFileOperationW, as Windows' shell32 offers it too.
  */
 #include <dirent.h>
 #include <errno.h>
@@ -76,17 +79,19 @@ static void free_list(List *l)
 static int is_dir(const char *p) { struct stat st; return stat(p, &st) == 0 && S_ISDIR(st.st_mode); }
 static int exists(const char *p) { struct stat st; return lstat(p, &st) == 0; }
 
-/* The first name of a list, backslashes turned into slashes, trailing ones cut. */
-static List split(const char *multi)
+/* The first name of a list (every name of a whole double-NUL list), backslashes turned into
+   slashes, trailing ones cut. */
+static List split(const char *multi, int whole)
 {
     List l = { NULL, 0 };
-    if (multi && *multi) {
+    while (multi && *multi) {
         char *s = strdup(multi), *c;
         for (c = s; *c; c++) if (*c == '\\') *c = '/';
         size_t n = strlen(s);
         while (n > 1 && s[n - 1] == '/') s[--n] = 0;
         add(&l, s);
         free(s);
+        multi = whole ? multi + strlen(multi) + 1 : NULL;
     }
     return l;
 }
@@ -250,9 +255,9 @@ static int copy_or_move(int func, List *src, List *dst, int flags)
     return 0;
 }
 
-static int do_operation(int func, const char *pFrom, const char *pTo, int flags, int32_t *aborted)
+static int do_operation(int func, const char *pFrom, const char *pTo, int flags, int32_t *aborted, int whole)
 {
-    List from = split(pFrom), to = split(pTo), src = expand(&from, flags & FOF_FILESONLY);
+    List from = split(pFrom, whole), to = split(pTo, whole), src = expand(&from, flags & FOF_FILESONLY);
     int r = 0;
     *aborted = 0;
     if (src.n == 0) r = 2;
@@ -277,8 +282,50 @@ int SHFileOperationA(void *op)
     int32_t second = ((int32_t *)op)[1];
     if (second >= FO_MOVE && second <= FO_RENAME) {
         OpStruct32 *o = op;
-        return do_operation(o->wFunc, o->pFrom, o->pTo, (uint16_t)o->fFlags, &o->fAnyOperationsAborted);
+        return do_operation(o->wFunc, o->pFrom, o->pTo, (uint16_t)o->fFlags, &o->fAnyOperationsAborted, 0);
     }
     OpStruct64 *o = op;
-    return do_operation(o->wFunc, o->pFrom, o->pTo, (uint16_t)o->fFlags, &o->fAnyOperationsAborted);
+    return do_operation(o->wFunc, o->pFrom, o->pTo, (uint16_t)o->fFlags, &o->fAnyOperationsAborted, 0);
+}
+
+/* A double-NUL list of UTF-16 names as the same list in UTF-8. */
+static char *utf8_list(const uint16_t *w)
+{
+    size_t n = 0;
+    if (!w) return NULL;
+    if (w[0]) while (w[n] || w[n + 1]) n++;     /* each name of the callers' lists ends in a NUL */
+    char *r = malloc(3 * n + 8), *o = r;
+    for (size_t i = 0; i <= n; i++) {
+        uint32_t c = w[i];
+        if (c >= 0xD800 && c < 0xDC00 && i < n && w[i + 1] >= 0xDC00 && w[i + 1] < 0xE000)
+            c = 0x10000 + ((c - 0xD800) << 10) + (w[++i] - 0xDC00);
+        if (c < 0x80) *o++ = c;
+        else if (c < 0x800) { *o++ = 0xC0 | c >> 6; *o++ = 0x80 | (c & 0x3F); }
+        else if (c < 0x10000) { *o++ = 0xE0 | c >> 12; *o++ = 0x80 | (c >> 6 & 0x3F); *o++ = 0x80 | (c & 0x3F); }
+        else { *o++ = 0xF0 | c >> 18; *o++ = 0x80 | (c >> 12 & 0x3F); *o++ = 0x80 | (c >> 6 & 0x3F); *o++ = 0x80 | (c & 0x3F); }
+    }
+    *o++ = 0;
+    *o = 0;
+    return r;
+}
+
+int SHFileOperationW(void *op)
+{
+    int32_t second = ((int32_t *)op)[1];
+    int func, flags, r;
+    int32_t *aborted;
+    char *from, *to;
+    if (second >= FO_MOVE && second <= FO_RENAME) {
+        OpStruct32 *o = op;
+        func = o->wFunc; flags = (uint16_t)o->fFlags; aborted = &o->fAnyOperationsAborted;
+        from = utf8_list((const uint16_t *)o->pFrom); to = utf8_list((const uint16_t *)o->pTo);
+    } else {
+        OpStruct64 *o = op;
+        func = o->wFunc; flags = (uint16_t)o->fFlags; aborted = &o->fAnyOperationsAborted;
+        from = utf8_list((const uint16_t *)o->pFrom); to = utf8_list((const uint16_t *)o->pTo);
+    }
+    r = do_operation(func, from, to, flags, aborted, 1);
+    free(from);
+    free(to);
+    return r;
 }
