@@ -96,9 +96,10 @@ Public Class frmConfDirectorios
         ' Opens the dialog at the path already shown in the box.
         FolderBrowserDialog1.SelectedPath = cuadroTexto.Text
         If Me.FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Only the text box changes; the folder property is not written here, and on Cancel
-            ' the box keeps its previous text.
+            ' The box and the folder property take the chosen folder; on Cancel both keep their
+            ' previous value.
             cuadroTexto.Text = Me.FolderBrowserDialog1.SelectedPath
+            inf.PropiedadCarpeta.SetValue(inf.ObjetoCarpetas, cuadroTexto.Text, Nothing)
         End If
     End Sub
 End Class
