@@ -38,7 +38,7 @@ Public Class Procesar
 
     Public Sub New()
         ' GdPicture is unlocked once per instance, before any of this class's imaging calls.
-        obmezaGdPicture.DesbloquearGdPicture()
+        ntnGdPicture.DesbloquearGdPicture()
     End Sub
 
     Public Function Digitalizar() As IResultado
@@ -52,7 +52,7 @@ Public Class Procesar
     ''' EResultado.General with the exception message.
     ''' </summary>
     Public Function DigitalizarMultiTIFF(ByRef strRutaTiff As String) As IResultado Implements IProcesar.DigitalizarMultiTIFF
-        Dim oObmezaTwainIdentidad As New obmezaTwainIdentidad(gHandlerVentana)
+        Dim oObmezaTwainIdentidad As New ntnTwainIdentidad(gHandlerVentana)
         Dim oResultado As New Resultado()
 
         oResultado.Codigo = EResultado.Correcto
@@ -96,7 +96,7 @@ Public Class Procesar
     ''' shown.
     ''' </summary>
     Public Function DigitalizarEnArrayIdGdPicture(ByRef ArrayIdGdPicture() As Integer) As IResultado Implements IProcesar.DigitalizarEnArrayIdGdPicture
-        Dim oObmezaTwainIdentidad As New obmezaTwainIdentidad(gHandlerVentana)
+        Dim oObmezaTwainIdentidad As New ntnTwainIdentidad(gHandlerVentana)
         Dim oResultado As New Resultado()
 
         oResultado.Codigo = EResultado.Correcto
@@ -132,7 +132,7 @@ Public Class Procesar
     ''' </summary>
     Public Function DigitalizarAgregarPaginasTifImageID(ImageIDOriigen As Integer) As IResultado Implements IProcesar.DigitalizarAgregarPaginasTifImageID
         Dim oImageID() As Integer = Nothing
-        Dim oObmezaTwainIdentidad As New obmezaTwainIdentidad(gHandlerVentana)
+        Dim oObmezaTwainIdentidad As New ntnTwainIdentidad(gHandlerVentana)
         Dim oResultado As New Resultado()
 
         oResultado.Codigo = EResultado.Correcto
@@ -203,7 +203,7 @@ Public Class Procesar
     ''' overrides colour, paper source and the driver-window and progress flags. Any dialog result
     ''' other than True gives RC_CANCEL.
     ''' </summary>
-    Private Function MostrarFijarOpciones(EscanerControl As obmezaTwainIdentidad) As Resultado
+    Private Function MostrarFijarOpciones(EscanerControl As ntnTwainIdentidad) As Resultado
         Dim Resultado As New Resultado
         Resultado.Codigo = EResultado.Correcto
         Try

@@ -84,42 +84,42 @@ Class obmezaRotarImagen
         oRes.Codigo = EResultado.Correcto
         Dim Extension = IO.Path.GetExtension(sRutaCompleta)
         'Rotamos la imagen
-        obmezaGdPicture.oGdPictureImaging.Rotate(_ImageId, System.Drawing.RotateFlipType.Rotate180FlipNone)
+        ntnGdPicture.oGdPictureImaging.Rotate(_ImageId, System.Drawing.RotateFlipType.Rotate180FlipNone)
         ' The comparison is exact, so any other extension is written as uncompressed TIFF.
         If Extension = ".jpg" Then
             'Reemplazamos la imagen original
-            obmezaGdPicture.oGdPictureImaging.SaveAsJPEG(_ImageId, sRutaCompleta, 100)
+            ntnGdPicture.oGdPictureImaging.SaveAsJPEG(_ImageId, sRutaCompleta, 100)
             ' GetStat reports the last GdPicture call, so it is read straight after each save.
-            If obmezaGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
+            If ntnGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
                 'Salvamos con otro nombre
                 Dim NewRuta As String = sRutaCompleta.Replace(".jpg", "_rotada.jpg")
-                obmezaGdPicture.oGdPictureImaging.SaveAsJPEG(_ImageId, NewRuta, 100)
-                If obmezaGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
+                ntnGdPicture.oGdPictureImaging.SaveAsJPEG(_ImageId, NewRuta, 100)
+                If ntnGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
                     'Hay un error de lectura de la imagen con lo que la saltamos.
                     oRes.Codigo = EResultado.ErrorImagen
-                    oRes.Texto = obmezaGdPicture.oGdPictureImaging.GetStat.ToString & ". No se ha podido Rotar la Imagen"
+                    oRes.Texto = ntnGdPicture.oGdPictureImaging.GetStat.ToString & ". No se ha podido Rotar la Imagen"
                 Else
                     ' The image is reloaded from the new file so _ImageId and sRutaCompleta both
                     ' refer to what was actually saved.
-                    obmezaGdPicture.oGdPictureImaging.ReleaseGdPictureImage(_ImageId)
-                    _ImageId = obmezaGdPicture.oGdPictureImaging.CreateGdPictureImageFromFile(NewRuta)
+                    ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(_ImageId)
+                    _ImageId = ntnGdPicture.oGdPictureImaging.CreateGdPictureImageFromFile(NewRuta)
                     sRutaCompleta = NewRuta
                     oRes.Codigo = EResultado.Correcto
                 End If
             End If
         Else
-            obmezaGdPicture.oGdPictureImaging.SaveAsTIFF(_ImageId, sRutaCompleta, GdPicture9.TiffCompression.TiffCompressionNONE)
-            If obmezaGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
+            ntnGdPicture.oGdPictureImaging.SaveAsTIFF(_ImageId, sRutaCompleta, GdPicture9.TiffCompression.TiffCompressionNONE)
+            If ntnGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
                 'Salvamos con otro nombre
                 Dim NewRuta As String = sRutaCompleta.Replace(".tif", "_rotada.tif")
-                obmezaGdPicture.oGdPictureImaging.SaveAsTIFF(_ImageId, NewRuta, GdPicture9.TiffCompression.TiffCompressionNONE)
-                If obmezaGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
+                ntnGdPicture.oGdPictureImaging.SaveAsTIFF(_ImageId, NewRuta, GdPicture9.TiffCompression.TiffCompressionNONE)
+                If ntnGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
                     'Hay un error de lectura de la imagen con lo que la saltamos.
                     oRes.Codigo = EResultado.ErrorImagen
-                    oRes.Texto = obmezaGdPicture.oGdPictureImaging.GetStat.ToString & ". No se ha podido Rotar la Imagen"
+                    oRes.Texto = ntnGdPicture.oGdPictureImaging.GetStat.ToString & ". No se ha podido Rotar la Imagen"
                 Else
-                    obmezaGdPicture.oGdPictureImaging.ReleaseGdPictureImage(_ImageId)
-                    _ImageId = obmezaGdPicture.oGdPictureImaging.CreateGdPictureImageFromFile(NewRuta)
+                    ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(_ImageId)
+                    _ImageId = ntnGdPicture.oGdPictureImaging.CreateGdPictureImageFromFile(NewRuta)
                     sRutaCompleta = NewRuta
                     oRes.Codigo = EResultado.Correcto
                 End If
