@@ -44,7 +44,7 @@ namespace DigitalizacionGarmeViaPreview
                 // handed to the viewer.
                 IResultado retornar = objDigitalizar.DigitalizarMultiTIFF(ref sRutaCarpetaSinProcesar);
 
-                if (retornar.Codigo == EResultado.Ok)
+                if (retornar.Codigo == EResultado.Correcto)
                 {
                     sRuta = Conversions.ToString(NewLateBinding.LateGet(objGarmeVia, null, "GetRutaInstalacionGarmeViaObmeza", new object[0], null, null, null));
                     sRuta = Path.Combine(sRuta, "DigiPreview.exe");
