@@ -205,10 +205,10 @@ namespace DigitalizacionGarmeViaPreview
             intReturn = GetPrivateProfileSection(ref sSection, ref sBuffer, sBuffer.Length, ref _strIniFile);
             if (intReturn > 0)
             {
-                // Dropping two characters removes the closing nulls; splitting on both '\0' and
+                // The count leaves out the final null, so dropping one character removes the closing null; splitting on both '\0' and
                 // '=' gives a flat array alternating key and value, e.g. "a=1\0b=2" becomes
                 // {"a","1","b","2"}.
-                sBuffer = sBuffer.Substring(0, (intReturn - 2)).TrimEnd();
+                sBuffer = sBuffer.Substring(0, (intReturn - 1)).TrimEnd();
                 valorDev = sBuffer.Split(new char[] { '\0', '=' });
             }
             // When the section is empty or missing, the result is a one-element array holding
