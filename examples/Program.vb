@@ -14,8 +14,9 @@ Module Program
             Case "velrano" : VelraNoExample.Run(carpeta)
             Case "licencias" : LicenciasExample.Run()
             Case "localization" : LocalizationExample.Run()
+            Case "twain" : TwainExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|twain")
                 Return 1
         End Select
         Return 0
