@@ -3,22 +3,7 @@ Namespace Textos
 
 <System.Runtime.InteropServices.Guid("3AA755F1-7935-4186-9477-8F5EF14575B7")> _
 Public Interface ClsCamposCompVent
-
-    ''' <summary>
-    ''' Fields can be reached by name through this default property, by Short id, or by the typed
-    ''' properties below.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-
-    ''' <summary>
-    ''' The id here is Short while ClsCampoTextos.Id is Integer, so ids above 32767 can't be looked
-    ''' up this way.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Short) As ClsCampoTextos
-
-    ReadOnly Property NumeroCampos() As Integer
-
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' Most fields come in _Codigo/_Descripcion pairs. Keep new fields paired the same way.

@@ -3,21 +3,7 @@ Namespace Textos
 
 <System.Runtime.InteropServices.Guid("A82144A8-3C1B-4EC5-8471-A9A695693CE5")> _
 Public Interface ClsCamposDecHer
-
-    ''' <summary>
-    ''' Fields can be reached by name through this default property, by Short id, or by the typed
-    ''' properties below.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-
-    ''' <summary>
-    ''' The Short id caps lookup at 32767, although ClsCampoTextos.Id is an Integer.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Short) As ClsCampoTextos
-
-    ReadOnly Property NumeroCampos() As Integer
-
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ReadOnly Property DHConyuge() As ClsCampoTextos
 

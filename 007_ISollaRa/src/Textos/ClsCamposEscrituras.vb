@@ -3,24 +3,7 @@ Namespace Textos
 
 <System.Runtime.InteropServices.Guid("9E77A32C-89BF-4529-8A2C-336163CB5E03")> _
 Public Interface ClsCamposEscrituras
-
-    ''' <summary>
-    ''' Fields can be reached by name through this default property, by Short id, or by the typed
-    ''' properties below.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-
-    ''' <summary>
-    ''' The Short id caps lookup at 32767, although ClsCampoTextos.Id is an Integer.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Short) As ClsCampoTextos
-
-    ReadOnly Property NumeroCampos() As Integer
-
-    ''' <summary>
-    ''' Each field group exposes its constant as a String.
-    ''' </summary>
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ReadOnly Property TipoDocumento() As ClsCampoTextos
     ReadOnly Property Bases() As ClsCampoTextos

@@ -3,21 +3,7 @@ Namespace Textos
 
 <System.Runtime.InteropServices.Guid("F8A98757-682C-4CC3-BAFF-46C7D63A8C67")> _
 Public Interface ClsCamposLegitimaciones
-
-    ''' <summary>
-    ''' Fields can be reached by name through this default property, by Short id, or by the typed
-    ''' properties below.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-
-    ''' <summary>
-    ''' The Short id caps lookup at 32767.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Short) As ClsCampoTextos
-
-    ReadOnly Property NumeroCampos() As Integer
-
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ReadOnly Property DNIRepresentado1() As ClsCampoTextos
 

@@ -3,21 +3,7 @@ Namespace Textos
 
 <System.Runtime.InteropServices.Guid("845F7B57-9050-4A28-A078-2FF5C7245F45")> _
 Public Interface ClsCamposM198
-
-    ''' <summary>
-    ''' Fields can be reached by name through this default property, by Short id, or by the typed
-    ''' properties below.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-
-    ''' <summary>
-    ''' The Short id caps lookup at 32767, although ClsCampoTextos.Id is an Integer.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Short) As ClsCampoTextos
-
-    ReadOnly Property NumeroCampos() As Integer
-
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' Unlike the other groups, every member here carries the M198 prefix. Keep it for new members.

@@ -3,21 +3,7 @@ Namespace Textos
 
 <System.Runtime.InteropServices.Guid("C2BA3743-5CBF-4623-BDF8-712BC4120610")> _
 Public Interface ClsCamposObjetos
-
-    ''' <summary>
-    ''' Fields can be reached by name through this default property, by Short id, or by the typed
-    ''' properties below.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-
-    ''' <summary>
-    ''' The Short id caps lookup at 32767, although ClsCampoTextos.Id is an Integer.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Short) As ClsCampoTextos
-
-    ReadOnly Property NumeroCampos() As Integer
-
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' Short names such as Aj, C50, Os and Tp are COM member names, so keep them as they are.

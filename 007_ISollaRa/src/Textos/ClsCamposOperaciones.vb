@@ -3,21 +3,7 @@ Namespace Textos
 
 <System.Runtime.InteropServices.Guid("A307D10A-5E4A-4217-9BE9-9F87CD9C6F81")> _
 Public Interface ClsCamposOperaciones
-
-    ''' <summary>
-    ''' Fields can be reached by name through this default property, by Short id, or by the typed
-    ''' properties below.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-
-    ''' <summary>
-    ''' The Short id caps lookup at 32767, although ClsCampoTextos.Id is an Integer.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Short) As ClsCampoTextos
-
-    ReadOnly Property NumeroCampos() As Integer
-
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ReadOnly Property Autorizadas() As ClsCampoTextos
 

@@ -6,19 +6,7 @@ Namespace Textos
 ''' </summary>
 <Guid("95A4B503-B179-4959-94A4-275C9198D3EB")>
 Public Interface ClsCamposOtorgantes
-
-    ''' <summary>
-    ''' This interface repeats the members of ClsCamposTextos without inheriting it. Code written
-    ''' against ClsCamposTextos only accepts this object if its class implements both interfaces.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-    ''' <summary>
-    ''' The Int16 id limits lookups to ids from -32768 to 32767, while NumeroCampos can report a
-    ''' larger Integer count.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Int16) As ClsCampoTextos
-    ReadOnly Property NumeroCampos() As Integer
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' Members are listed alphabetically. With the fixed Guid and COM exposure, the declared order

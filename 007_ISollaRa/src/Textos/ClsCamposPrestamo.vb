@@ -6,19 +6,7 @@ Namespace Textos
 ''' </summary>
 <Guid("AF204D02-4661-4CB2-AC8A-6A94735F16F0")>
 Public Interface ClsCamposPrestamo
-
-    ''' <summary>
-    ''' Because CampoPorNombre is the Default property, a caller can write campos("Capital") instead
-    ''' of calling it by name.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-    ''' <summary>
-    ''' The id is an Int16, so ids above 32767 cannot be requested. NumeroCampos, an Integer, can
-    ''' still report a larger count, e.g. 40000.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Int16) As ClsCampoTextos
-    ReadOnly Property NumeroCampos() As Integer
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' Members are listed alphabetically. If exposed to COM under the fixed Guid, the declared

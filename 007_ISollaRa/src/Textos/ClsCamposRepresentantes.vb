@@ -6,18 +6,7 @@ Namespace Textos
 ''' </summary>
 <Guid("975997A2-CF5E-44D7-921C-BEB99F60CDA5")>
 Public Interface ClsCamposRepresentantes
-
-    ''' <summary>
-    ''' This interface repeats the members of ClsCamposTextos without inheriting it. Its class must
-    ''' implement both for it to be usable where ClsCamposTextos is expected.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-    ''' <summary>
-    ''' The Int16 id caps lookups at 32767, while NumeroCampos is an Integer.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Int16) As ClsCampoTextos
-    ReadOnly Property NumeroCampos() As Integer
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' Members are listed alphabetically. When exposed to COM under the fixed Guid, the declared

@@ -6,19 +6,7 @@ Namespace Textos
 ''' </summary>
 <Guid("908D11AA-C7D4-4D77-88FE-DA9CB32EA482")>
 Public Interface ClsCamposSociedades
-
-    ''' <summary>
-    ''' These four members repeat those of ClsCamposTextos, but the interface does not inherit it.
-    ''' An object of this type is therefore not a ClsCamposTextos unless its class implements both.
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-    ''' <summary>
-    ''' The id is an Int16, so any id above 32767 cannot be passed, even though NumeroCampos is an
-    ''' Integer.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Int16) As ClsCampoTextos
-    ReadOnly Property NumeroCampos() As Integer
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' Members are kept in alphabetical order. When exposed to COM under the fixed Guid, the

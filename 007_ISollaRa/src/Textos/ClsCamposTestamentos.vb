@@ -6,19 +6,7 @@ Namespace Textos
 ''' </summary>
 <Guid("2D3CB95C-61CD-431F-932D-0BD8AD0E8025")>
 Public Interface ClsCamposTestamentos
-
-    ''' <summary>
-    ''' Because this is the Default property, a caller can write campos("Sexo") instead of
-    ''' campos.CampoPorNombre("Sexo").
-    ''' </summary>
-    Default ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As ClsCampoTextos
-    ''' <summary>
-    ''' The id is an Int16, so only ids from -32768 to 32767 can be requested. NumeroCampos is an
-    ''' Integer, so a set of 40000 fields could report its count but could not reach id 39999.
-    ''' </summary>
-    ReadOnly Property CampoPorId(ByVal id As Int16) As ClsCampoTextos
-    ReadOnly Property NumeroCampos() As Integer
-    ReadOnly Property ConstanteAsociada() As String
+    Inherits ClsCamposTextos
 
     ''' <summary>
     ''' The named properties are shortcuts into the same field set. Put new ones at the end: if the

@@ -31,6 +31,8 @@ Public Interface ClsCamposTextos
 
     ReadOnly Property ConstanteAsociada() As String
 
+    Function GetEnumerator() As System.Collections.IEnumerator
+
 End Interface
 
 End Namespace
