@@ -22,7 +22,7 @@ Public Class ClsActiveX
     End Sub
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisNotarnet
         Get
             InisLorvivex = Me._parent.InisLorvivex
         End Get

@@ -24,7 +24,7 @@ Public Class ClsAdministradorDirectorios
     End Property
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _Parent.InisLorvivex
         End Get

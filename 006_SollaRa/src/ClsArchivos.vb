@@ -11,12 +11,12 @@ Imports BelneTro
 Public Class ClsArchivos
     Implements ISollaRa.ClsArchivos
 
-    Private _parent As ClsEnlaceNotarnet = Nothing
+    Private _parent As ClsEnlaceLorvivex = Nothing
     ''' <summary>
     ''' Friend, so instances are created only inside this assembly, always with a parent that
     ''' supplies folders and INI files.
     ''' </summary>
-    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
         _parent = parent
     End Sub
 
@@ -26,7 +26,7 @@ Public Class ClsArchivos
     <ComVisible(False)> _
     Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _parent.InisNotarnet
+            Return _parent.InisLorvivex
         End Get
     End Property
 

@@ -41,7 +41,7 @@ Public Class ClsCarpetas
        ''' Kept off the COM class interface, so only .NET callers reach it.
        ''' </summary>
        <ComVisible(False)>
-	Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+	Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
 		Get
 			Return _parent.InisLorvivex
 		End Get
@@ -116,10 +116,10 @@ Public Class ClsCarpetas
 		Get
 			' Section "Otros", key "rutadatos". An absent entry reads as "", which makes
 			' RaizServidor throw.
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "rutadatos", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "rutadatos", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "rutadatos", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "rutadatos", value)
 		End Set
 	End Property
        '********************************************************************************************
@@ -129,10 +129,10 @@ Public Class ClsCarpetas
        '********************************************************************************************
        Public Property Fax() As String Implements [ISollaRa].ClsCarpetas.Fax
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaFax", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaFax", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaFax", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaFax", value)
 		End Set
 	End Property
 	
@@ -140,7 +140,7 @@ Public Class ClsCarpetas
 	''' "" doubles as "missing": the path is returned only when the Peticion subfolder already
 	''' exists under Fax.
 	''' </summary>
-	Public ReadOnly Property Peticiones() As String
+	Public ReadOnly Property Peticiones() As String Implements ISollaRa.ClsCarpetas.Peticiones
 		Get
 			Dim path As String = IO.Path.Combine(Me.Fax, "Peticion")
 			If (IO.Directory.Exists(path)) Then
@@ -153,7 +153,7 @@ Public Class ClsCarpetas
 	''' <summary>
 	''' Same rule, for the Remision subfolder.
 	''' </summary>
-	Public ReadOnly Property Remisiones() As String
+	Public ReadOnly Property Remisiones() As String Implements ISollaRa.ClsCarpetas.Remisiones
 		Get
 			Dim path As String = IO.Path.Combine(Me.Fax, "Remision")
 			If (IO.Directory.Exists(path)) Then
@@ -170,10 +170,10 @@ Public Class ClsCarpetas
 	'********************************************************************************************
 	Public Property Protocolos() As String Implements [ISollaRa].ClsCarpetas.Protocolos
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaProtocolos", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaProtocolos", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaProtocolos", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaProtocolos", value)
 		End Set
 	End Property
 	Public ReadOnly Property Windows() As String Implements [ISollaRa].ClsCarpetas.Windows
@@ -185,99 +185,99 @@ Public Class ClsCarpetas
 	End Property
 	Public Property Gestion() As String Implements [ISollaRa].ClsCarpetas.Gestion
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaGestion", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaGestion", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaGestion", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaGestion", value)
 		End Set
 	End Property
 	Public Property DocumentosPreparacion() As String Implements [ISollaRa].ClsCarpetas.DocumentosPreparacion
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaDocumentosPreparacion", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaDocumentosPreparacion", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaDocumentosPreparacion", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaDocumentosPreparacion", value)
 		End Set
 	End Property
 	Public Property Procuradores() As String Implements [ISollaRa].ClsCarpetas.Procuradores
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaProcuradores", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaProcuradores", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaProcuradores", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaProcuradores", value)
 		End Set
 	End Property
 	Public Property Bancos() As String Implements [ISollaRa].ClsCarpetas.Bancos
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaBancos", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaBancos", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaBancos", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaBancos", value)
 		End Set
 	End Property
 	Public Property Sociedades() As String Implements [ISollaRa].ClsCarpetas.Sociedades
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaSociedades", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaSociedades", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaSociedades", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaSociedades", value)
 		End Set
 	End Property
 	Public Property Apoderados() As String Implements [ISollaRa].ClsCarpetas.Apoderados
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaApoderados", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaApoderados", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaApoderados", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaApoderados", value)
 		End Set
 	End Property
 	Public Property DocumentosComun() As String Implements [ISollaRa].ClsCarpetas.DocumentosComun
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaDocumentosComun", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaDocumentosComun", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaDocumentosComun", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaDocumentosComun", value)
 		End Set
 	End Property
 	Public Property Trabajo() As String Implements [ISollaRa].ClsCarpetas.Trabajo
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaTrabajo", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaTrabajo", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaTrabajo", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaTrabajo", value)
 		End Set
 	End Property
 	Public Property InisWeb() As String Implements [ISollaRa].ClsCarpetas.InisWeb
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaInisWeb", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaInisWeb", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaInisWeb", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaInisWeb", value)
 		End Set
 	End Property
 	
 	Public Property Estatutos() As String Implements [ISollaRa].ClsCarpetas.Estatutos
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaEstatutos", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaEstatutos", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaEstatutos", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaEstatutos", value)
 		End Set
 	End Property
 	Public Property CopiasAutorizadas() As String Implements [ISollaRa].ClsCarpetas.CopiasAutorizadas
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaCopiasAutorizadas", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaCopiasAutorizadas", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaCopiasAutorizadas", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaCopiasAutorizadas", value)
 		End Set
 	End Property
 	Public Property Ayuda() As String Implements [ISollaRa].ClsCarpetas.Ayuda
 		Get
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaAyuda", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "RutaAyuda", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaAyuda", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "RutaAyuda", value)
 		End Set
 	End Property
 	
@@ -319,10 +319,10 @@ Public Class ClsCarpetas
 		Get
 			' Stored under key "rutaconsejo". TextosInicioWord looks for its "Inicio"
 			' subfolder.
-			Return Me.InisLorvivex.Lorvivex.ReadEntry("Otros", "rutaconsejo", "")
+			Return Me.InisLorvivex.Notarnet.ReadEntry("Otros", "rutaconsejo", "")
 		End Get
 		Set(ByVal value As String)
-			Me.InisLorvivex.Lorvivex.WriteEntry("Otros", "rutaconsejo", value)
+			Me.InisLorvivex.Notarnet.WriteEntry("Otros", "rutaconsejo", value)
 		End Set
 	End Property
 	Public ReadOnly Property OVC() As String Implements [ISollaRa].ClsCarpetas.OVC

@@ -18,7 +18,7 @@ Public Class ClsCarpetasDocUni
     End Sub
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisNotarnet
         Get
             InisLorvivex = Me._Parent.InisLorvivex
         End Get

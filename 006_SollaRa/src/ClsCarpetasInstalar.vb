@@ -16,7 +16,7 @@ Public Class ClsCarpetasInstalar
     End Sub
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisNotarnet
         Get
             InisLorvivex = Me._Parent.InisLorvivex
         End Get

@@ -14,7 +14,7 @@ Public Class ClsCarpetasModelos
     End Sub
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisNotarnet
         Get
             InisLorvivex = Me._Parent.InisLorvivex
         End Get
@@ -26,10 +26,10 @@ Public Class ClsCarpetasModelos
     ''' </summary>
     Public Property Raiz() As String Implements ISollaRa.ClsCarpetasModelos.Raiz
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaModelos", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "RutaModelos", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaModelos", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "RutaModelos", Value)
         End Set
     End Property
 
@@ -39,10 +39,10 @@ Public Class ClsCarpetasModelos
     ''' </summary>
     Public Property Polizas() As String Implements ISollaRa.ClsCarpetasModelos.Polizas
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaPolizasModelos", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "RutaPolizasModelos", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaPolizasModelos", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "RutaPolizasModelos", Value)
         End Set
     End Property
 End Class

@@ -13,7 +13,7 @@ Public Class ClsConstantesCampos
     End Sub
 
 #Region "Miembros"
-    Public Function VerificarConstanteTipo(ByVal strNombretipo As String, ByRef strMensajeError As String) As Boolean
+    Public Function VerificarConstanteTipo(ByVal strNombretipo As String, ByRef strMensajeError As String) As Boolean Implements ISollaRa.Textos.ClsConstantesCampos.VerificarConstanteTipo
         Return False
     End Function
 #End Region

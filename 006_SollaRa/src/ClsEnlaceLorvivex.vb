@@ -17,7 +17,7 @@ Public Class ClsEnlaceLorvivex
     Implements ISollaRa.ClsEnlaceLorvivex
 
     Private _DirectorioRaizConf As String = Nothing
-    Private _Inis As ClsInisLorvivex = Nothing
+    Private _Inis As ClsInisNotarnet = Nothing
     Private _Carpetas As ClsCarpetas = Nothing
     Private _Archivos As ClsArchivos = Nothing
     Private _Otros As ClsOtros = Nothing
@@ -121,7 +121,7 @@ Public Class ClsEnlaceLorvivex
                 ' Sections get Me as parent and read the INIs through it.
                 _Carpetas = New ClsCarpetas(Me)
                 _Archivos = New ClsArchivos(Me)
-                _Inis = New ClsInisLorvivex(Me, value)
+                _Inis = New ClsInisNotarnet(Me, value)
                 _Otros = New ClsOtros(Me)
                 _Notarios = New ClsNotarios(Me)
                 _Notaria = New ClsNotaria(Me)
@@ -144,12 +144,12 @@ Public Class ClsEnlaceLorvivex
     End Property
 
     <ComVisible(False)>
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             ' Normally already built by the DirectorioRaizConf setter. This covers access
             ' before a root has been assigned.
             If _Inis Is Nothing Then
-                _Inis = New ClsInisLorvivex(Me, DirectorioRaizConf)
+                _Inis = New ClsInisNotarnet(Me, DirectorioRaizConf)
             End If
             Return _Inis
         End Get
@@ -159,10 +159,10 @@ Public Class ClsEnlaceLorvivex
         Get
             ' Returns an empty string when the section or key is missing. The section and key
             ' names must match the INI text exactly, accents included.
-            Return InisLorvivex.Lorvivex.ReadEntry("Título Ventana", "Título", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Título Ventana", "Título", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Título Ventana", "Título", value)
+            InisLorvivex.Notarnet.WriteEntry("Título Ventana", "Título", value)
         End Set
     End Property
 

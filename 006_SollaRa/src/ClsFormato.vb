@@ -4,12 +4,12 @@
 <System.Runtime.InteropServices.ComVisible(False)> _
 Public Class ClsFormato
 
-  Private _parent As ClsEnlaceNotarnet = Nothing
+  Private _parent As ClsEnlaceLorvivex = Nothing
 
   Protected _Seccion As String = ""
 
 
-  Friend Sub New(ByVal parent As ClsEnlaceNotarnet, ByVal strNombreSeccion As String)
+  Friend Sub New(ByVal parent As ClsEnlaceLorvivex, ByVal strNombreSeccion As String)
     _parent = parent
     _Seccion = strNombreSeccion
   End Sub
@@ -20,7 +20,7 @@ Public Class ClsFormato
     Get
       ' Looked up through the parent on every access, so the parent's InisNotarnet must be set
       ' before any property is read or written.
-      Return _parent.InisNotarnet
+      Return _parent.InisLorvivex
     End Get
 
   End Property

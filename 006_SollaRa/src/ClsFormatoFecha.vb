@@ -4,7 +4,7 @@ Imports ISollaRa
 Partial Public Class ClsFormatoFecha
     Inherits ClsFormato
     Implements ISollaRa.ClsFormatoFecha
-    Public Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Public Sub New(ByVal parent As ClsEnlaceLorvivex)
         MyBase.New(parent, "FormatoFecha")
     End Sub
     Public Overrides Property Configurado As String

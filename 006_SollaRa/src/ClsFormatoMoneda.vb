@@ -3,7 +3,7 @@ Imports ISollaRa
 Partial Public Class ClsFormatoMoneda
     Inherits ClsFormato
     Implements ISollaRa.ClsFormatoMoneda
-    Public Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Public Sub New(ByVal parent As ClsEnlaceLorvivex)
         MyBase.New(parent, "Formato")
     End Sub
     Public Overrides Property Configurado As String

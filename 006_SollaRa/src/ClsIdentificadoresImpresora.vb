@@ -15,7 +15,7 @@ Public Class ClsIdentificadoresImpresora
     Private _parent As ClsEnlaceLorvivex = Nothing
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As SollaRa.ClsInisNotarnet
         Get
             InisLorvivex = Me._parent.InisLorvivex
         End Get

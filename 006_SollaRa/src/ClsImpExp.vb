@@ -10,7 +10,7 @@ Public Class ClsImpExp
         _parent = parent
     End Sub
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get
@@ -28,11 +28,11 @@ Public Class ClsImpExp
             ' This mapping is repeated in the setter and the two must stay in step. Any other
             ' document type throws instead of reading an unrelated key.
             Select Case tipodoc
-                Case ISollaRa.TipoDocImpExp.tdEScrituras
+                Case ISollaRa.TipoDocImpExp.Escritura
                     svalor = "Escrituras"
-                Case ISollaRa.TipoDocImpExp.tdEMsys
+                Case ISollaRa.TipoDocImpExp.Expediente
                     svalor = "MSysEscrituras"
-                Case ISollaRa.TipoDocImpExp.tdEPolizas
+                Case ISollaRa.TipoDocImpExp.Poliza
                     svalor = "Polizas"
                 Case Else
                     Throw New Exception("Tipo de documento no válido: " + tipodoc.ToString)
@@ -55,11 +55,11 @@ Public Class ClsImpExp
         Set(ByVal value As String)
             Dim strValor As String = ""
             Select Case tipodoc
-                Case ISollaRa.TipoDocImpExp.tdEScrituras
+                Case ISollaRa.TipoDocImpExp.Escritura
                     strValor = "Escrituras"
-                Case ISollaRa.TipoDocImpExp.tdEMsys
+                Case ISollaRa.TipoDocImpExp.Expediente
                     strValor = "MSysEscrituras"
-                Case ISollaRa.TipoDocImpExp.tdEPolizas
+                Case ISollaRa.TipoDocImpExp.Poliza
                     strValor = "Polizas"
                 Case Else
                     Throw New Exception("Tipo de documento no válido: " + tipodoc.ToString)

@@ -4,15 +4,15 @@ Imports ISollaRa
 Public Class ClsIndiceUnico
     Implements ISollaRa.ClsIndiceUnico
 
-    Private _parent As ClsEnlaceNotarnet = Nothing
-    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Private _parent As ClsEnlaceLorvivex = Nothing
+    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
         _parent = parent
         _CarpetasIndiceUnico = New ClsCarpetasIndiceUnico(parent)
     End Sub
     <System.Runtime.InteropServices.ComVisible(False)> _
     Friend ReadOnly Property InisNotarnet As ClsInisNotarnet
         Get
-            Return _parent.InisNotarnet
+            Return _parent.InisLorvivex
         End Get
     End Property
     <System.Runtime.InteropServices.ComVisible(False)> _

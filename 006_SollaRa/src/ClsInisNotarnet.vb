@@ -10,7 +10,7 @@ Imports IBelneTro
 Friend Class ClsInisNotarnet
 
 
-  Private _en As ClsEnlaceNotarnet = Nothing
+  Private _en As ClsEnlaceLorvivex = Nothing
   Friend OPER As ClsIni = Nothing
   Friend Otorgant As ClsIni = Nothing
   Friend Prestamo As ClsIni = Nothing
@@ -41,7 +41,7 @@ Friend Class ClsInisNotarnet
   ''' <summary>
   ''' strDirectorioLocal must exist; otherwise an exception is thrown before any file is set up.
   ''' </summary>
-  Public Sub New(ByVal en As ClsEnlaceNotarnet, ByVal strDirectorioLocal As String)
+  Public Sub New(ByVal en As ClsEnlaceLorvivex, ByVal strDirectorioLocal As String)
 
     _en = en
 

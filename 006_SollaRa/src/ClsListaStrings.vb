@@ -15,7 +15,7 @@ Public Class ClsListaStrings
         _Seccion = strNombreSeccion
     End Sub
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get

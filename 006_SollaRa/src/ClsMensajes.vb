@@ -10,7 +10,7 @@ Public Class ClsMensajes
         _parent = parent
     End Sub
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get

@@ -4,14 +4,14 @@ Imports ISollaRa
 Public Class ClsNotaria
     Implements ISollaRa.ClsNotaria
 
-    Private _parent As ClsEnlaceNotarnet = Nothing
-    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Private _parent As ClsEnlaceLorvivex = Nothing
+    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
         _parent = parent
     End Sub
     <System.Runtime.InteropServices.ComVisible(False)> _
     Friend ReadOnly Property InisNotarnet As ClsInisNotarnet
         Get
-            Return _parent.InisNotarnet
+            Return _parent.InisLorvivex
         End Get
     End Property
     Public Property Nombre As String Implements ISollaRa.ClsNotaria.Nombre

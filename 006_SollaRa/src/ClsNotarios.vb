@@ -4,14 +4,14 @@ Imports ISollaRa
 Public Class ClsNotarios
     Implements ISollaRa.ClsNotarios
 
-    Private _parent As ClsEnlaceNotarnet = Nothing
-    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Private _parent As ClsEnlaceLorvivex = Nothing
+    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
         _parent = parent
     End Sub
     <System.Runtime.InteropServices.ComVisible(False)> _
     Friend ReadOnly Property InisNotarnet As ClsInisNotarnet
         Get
-            Return _parent.InisNotarnet
+            Return _parent.InisLorvivex
         End Get
     End Property
     <System.Runtime.InteropServices.ComVisible(False)> _
@@ -31,50 +31,50 @@ Public Class ClsNotarios
     End Property
     Public Property Nombre(intNumNotario As Integer) As String Implements ISollaRa.ClsNotarios.Nombre
         Get
-            Return _parent.InisNotarnet.Notarnet.ReadEntry("Notarios", "Notario " & intNumNotario, "")
+            Return _parent.InisLorvivex.Notarnet.ReadEntry("Notarios", "Notario " & intNumNotario, "")
         End Get
         Set(ByVal value As String)
-            _parent.InisNotarnet.Notarnet.WriteEntry("Notarios", "Notario " & intNumNotario, value)
+            _parent.InisLorvivex.Notarnet.WriteEntry("Notarios", "Notario " & intNumNotario, value)
         End Set
     End Property
     Public Property NombreCorto(intNumNotario As Integer) As String Implements ISollaRa.ClsNotarios.NombreCorto
         Get
-            Return _parent.InisNotarnet.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "corto", "")
+            Return _parent.InisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "corto", "")
         End Get
         Set(ByVal value As String)
-            _parent.InisNotarnet.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "corto", value)
+            _parent.InisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "corto", value)
         End Set
     End Property
     Public Property Direccion(intNumNotario As Integer) As String Implements ISollaRa.ClsNotarios.Direccion
         Get
-            Return _parent.InisNotarnet.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "direccion", "")
+            Return _parent.InisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "direccion", "")
         End Get
         Set(ByVal value As String)
-            _parent.InisNotarnet.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "direccion", value)
+            _parent.InisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "direccion", value)
         End Set
     End Property
     Public Property Telefono(intNumNotario As Integer) As String Implements ISollaRa.ClsNotarios.Telefono
         Get
-            Return _parent.InisNotarnet.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "telefono", "")
+            Return _parent.InisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "telefono", "")
         End Get
         Set(ByVal value As String)
-            _parent.InisNotarnet.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "telefono", value)
+            _parent.InisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "telefono", value)
         End Set
     End Property
     Public Property Fax(intNumNotario As Integer) As String Implements ISollaRa.ClsNotarios.Fax
         Get
-            Return _parent.InisNotarnet.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "fax", "")
+            Return _parent.InisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "fax", "")
         End Get
         Set(ByVal value As String)
-            _parent.InisNotarnet.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "fax", value)
+            _parent.InisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "fax", value)
         End Set
     End Property
     Public Property Sexo(intNumNotario As Integer) As String Implements ISollaRa.ClsNotarios.Sexo
         Get
-            Return _parent.InisNotarnet.Notarnet.ReadEntry("Notarios", "sex" & intNumNotario, "")
+            Return _parent.InisLorvivex.Notarnet.ReadEntry("Notarios", "sex" & intNumNotario, "")
         End Get
         Set(ByVal value As String)
-            _parent.InisNotarnet.Notarnet.WriteEntry("Notarios", "sex" & intNumNotario, value)
+            _parent.InisLorvivex.Notarnet.WriteEntry("Notarios", "sex" & intNumNotario, value)
         End Set
     End Property
     Public ReadOnly Property RutaSello(intNumNotario As Integer) As String Implements ISollaRa.ClsNotarios.RutaSello

@@ -9,14 +9,14 @@ Imports System.IO
 Public Class ClsOVC
     Implements ISollaRa.ClsOVC
 
-    Private _parent As ClsEnlaceNotarnet = Nothing
-    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Private _parent As ClsEnlaceLorvivex = Nothing
+    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
         _parent = parent
     End Sub
     <System.Runtime.InteropServices.ComVisible(False)> _
     Friend ReadOnly Property InisNotarnet As ClsInisNotarnet
         Get
-            Return _parent.InisNotarnet
+            Return _parent.InisLorvivex
         End Get
     End Property
     <System.Runtime.InteropServices.ComVisible(False)> _

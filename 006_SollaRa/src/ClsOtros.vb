@@ -23,7 +23,7 @@ Imports System.Environment
     ''' Not cached. Each access asks the parent, so a replaced ini set is seen at once.
     ''' </summary>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get
@@ -53,7 +53,7 @@ Imports System.Environment
         _ListaCausasComunicacion = New ClsListaStrings(parent, parent.InisLorvivex.ListaCausasComunicacion, "lista")
         _ListaMarcadores = New ClsListaStrings(parent, parent.InisLorvivex.Listamar, "listademarcadores")
         ' The registry list reads from the main Lorvivex file, not from a list file of its own.
-        _ListaRegistros = New ClsListaStrings(parent, parent.InisLorvivex.Lorvivex, "Registros")
+        _ListaRegistros = New ClsListaStrings(parent, parent.InisLorvivex.Notarnet, "Registros")
     End Sub
 
     ''' <summary>
@@ -62,91 +62,91 @@ Imports System.Environment
     ''' </summary>
     Public Property Botonesgrandes() As String Implements ISollaRa.ClsOtros.Botonesgrandes
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "Botonesgrandes", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "Botonesgrandes", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "Botonesgrandes", value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "Botonesgrandes", value)
         End Set
     End Property
 
     Public Property Notarios() As String Implements ISollaRa.ClsOtros.Notarios
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "NOTARIOS", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "NOTARIOS", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "NOTARIOS", value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "NOTARIOS", value)
         End Set
     End Property
 
     Public Property Etiquetas() As String Implements ISollaRa.ClsOtros.Etiquetas
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "ETIQUETAS", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "ETIQUETAS", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "ETIQUETAS", value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "ETIQUETAS", value)
         End Set
     End Property
 
     Public Property TipoLetra() As String Implements ISollaRa.ClsOtros.TipoLetra
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "TipoLetra", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "TipoLetra", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "TipoLetra", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "TipoLetra", Value)
         End Set
     End Property
 
     Public Property TamañoLetra() As String Implements ISollaRa.ClsOtros.TamañoLetra
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "TamañoLetra", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "TamañoLetra", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "TamañoLetra", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "TamañoLetra", Value)
         End Set
     End Property
 
     Public Property Interlineado() As String Implements ISollaRa.ClsOtros.Interlineado
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "Interlineado", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "Interlineado", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "Interlineado", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "Interlineado", Value)
         End Set
     End Property
 
     Public Property EnPuntos() As String Implements ISollaRa.ClsOtros.EnPuntos
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "EnPuntos", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "EnPuntos", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "EnPuntos", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "EnPuntos", Value)
         End Set
     End Property
 
     Public Property SelloEncabezado() As String Implements ISollaRa.ClsOtros.SelloEncabezado
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "SelloEncabezado", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "SelloEncabezado", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "SelloEncabezado", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "SelloEncabezado", Value)
         End Set
     End Property
 
     Public Property SelloEnFirma() As String Implements ISollaRa.ClsOtros.SelloEnFirma
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "SelloEnFirma", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "SelloEnFirma", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "SelloEnFirma", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "SelloEnFirma", Value)
         End Set
     End Property
 
     Public Property Tabulaciones() As String Implements ISollaRa.ClsOtros.Tabulaciones
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "Tabulaciones", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "Tabulaciones", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "Tabulaciones", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "Tabulaciones", Value)
         End Set
     End Property
 
@@ -339,10 +339,10 @@ Imports System.Environment
     ''' </summary>
     Public Property OficialPorDefecto() As String Implements ISollaRa.ClsOtros.OficialPorDefecto
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("DefectoGestion", "IdOficial", "")
+            Return InisLorvivex.Notarnet.ReadEntry("DefectoGestion", "IdOficial", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("DefectoGestion", "IdOficial", value)
+            InisLorvivex.Notarnet.WriteEntry("DefectoGestion", "IdOficial", value)
         End Set
     End Property
 
@@ -418,10 +418,10 @@ Imports System.Environment
 
     Public Property PrimeraLinea() As String Implements ISollaRa.ClsOtros.PrimeraLinea
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "PrimeraLinea", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Otros", "PrimeraLinea", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "PrimeraLinea", Value)
+            InisLorvivex.Notarnet.WriteEntry("Otros", "PrimeraLinea", Value)
         End Set
     End Property
 
@@ -431,10 +431,10 @@ Imports System.Environment
     ''' </summary>
     Public Property BorrarDocPrepProtocolizar() As String Implements ISollaRa.ClsOtros.BorrarDocPrepProtocolizar
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("PorDefecto", "BorrarDocPrepProtocolizar", "")
+            Return InisLorvivex.Notarnet.ReadEntry("PorDefecto", "BorrarDocPrepProtocolizar", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", "BorrarDocPrepProtocolizar", Value)
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", "BorrarDocPrepProtocolizar", Value)
         End Set
     End Property
 
@@ -449,28 +449,28 @@ Imports System.Environment
 
     Public Property LimpiarParrafosYEspaciosAutomatico() As String Implements ISollaRa.ClsOtros.LimpiarParrafosYEspaciosAutomatico
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("PorDefecto", "LimpiarParrafosYEspaciosAutomatico", "")
+            Return InisLorvivex.Notarnet.ReadEntry("PorDefecto", "LimpiarParrafosYEspaciosAutomatico", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", "LimpiarParrafosYEspaciosAutomatico", Value)
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", "LimpiarParrafosYEspaciosAutomatico", Value)
         End Set
     End Property
 
     Public Property GuardarAutoPoder() As String Implements ISollaRa.ClsOtros.GuardarAutoPoder
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("PorDefecto", "GuardarAutoPoder", "")
+            Return InisLorvivex.Notarnet.ReadEntry("PorDefecto", "GuardarAutoPoder", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", "GuardarAutoPoder", Value)
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", "GuardarAutoPoder", Value)
         End Set
     End Property
 
     Public Property SelloGrande() As String Implements ISollaRa.ClsOtros.SelloGrande
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("PorDefecto", "SelloGrande", "")
+            Return InisLorvivex.Notarnet.ReadEntry("PorDefecto", "SelloGrande", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", "SelloGrande", Value)
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", "SelloGrande", Value)
         End Set
     End Property
 
@@ -491,10 +491,10 @@ Imports System.Environment
     ''' </summary>
     Public Property TipoEuro() As String Implements ISollaRa.ClsOtros.TipoEuro
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("TipoEuro", "TipoEuro", "")
+            Return InisLorvivex.Notarnet.ReadEntry("TipoEuro", "TipoEuro", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("TipoEuro", "TipoEuro", Value)
+            InisLorvivex.Notarnet.WriteEntry("TipoEuro", "TipoEuro", Value)
         End Set
     End Property
 
@@ -525,7 +525,7 @@ Imports System.Environment
     ''' read.
     ''' </summary>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Public Property NumeroPeticionFax() As String
+    Public Property NumeroPeticionFax() As String Implements ISollaRa.ClsOtros.NumeroPeticionFax
         Get
             With NtnLibFactory.NewClsPath.Combinar2(_parent.Carpetas.Fax, "Fax.ini")
                 ' A missing file reads as "", the same as a missing key.
@@ -588,30 +588,30 @@ Imports System.Environment
     ''' </summary>
     Public Property Tabulaciones_Formato As String Implements ISollaRa.ClsOtros.Tabulaciones_Formato
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Tabulaciones", "Formato", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Tabulaciones", "Formato", "")
         End Get
         Set(value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Tabulaciones", "Formato", value)
+            InisLorvivex.Notarnet.WriteEntry("Tabulaciones", "Formato", value)
         End Set
     End Property
 
     ''' <summary>
     ''' Reading this has a side effect. An empty or missing entry is written back as
-    ''' Requisitos_Recibidos, so the first read stores that value in the file. Any stored text that
-    ''' matches neither Ninguna nor Requisitos_Recibidos, including a number outside the enum, is
-    ''' read as Escritura_Recibida.
+    ''' Si, so the first read stores that value in the file. Any stored text that
+    ''' matches neither No nor Si, including a number outside the enum, is
+    ''' read as Personalizado.
     ''' </summary>
     Public Property ActLey10_2010 As EnumActLey10_2010 Implements ISollaRa.ClsOtros.ActLey10_2010
         Get
             Dim lcRetVal As String = InisLorvivex.ConfGeneral.ReadEntry("Sociedades", "ActLey10_2010", "")
             If lcRetVal = "" Then
-                InisLorvivex.ConfGeneral.WriteEntry("Sociedades", "ActLey10_2010", CStr(EnumActLey10_2010.Requisitos_Recibidos))
-                Return EnumActLey10_2010.Requisitos_Recibidos
+                InisLorvivex.ConfGeneral.WriteEntry("Sociedades", "ActLey10_2010", CStr(EnumActLey10_2010.Si))
+                Return EnumActLey10_2010.Si
             Else
                 Select Case lcRetVal
-                    Case Is = CStr(EnumActLey10_2010.Ninguna) : Return EnumActLey10_2010.Ninguna
-                    Case Is = CStr(EnumActLey10_2010.Requisitos_Recibidos) : Return EnumActLey10_2010.Requisitos_Recibidos
-                    Case Else : Return EnumActLey10_2010.Escritura_Recibida
+                    Case Is = CStr(EnumActLey10_2010.No) : Return EnumActLey10_2010.No
+                    Case Is = CStr(EnumActLey10_2010.Si) : Return EnumActLey10_2010.Si
+                    Case Else : Return EnumActLey10_2010.Personalizado
                 End Select
             End If
         End Get

@@ -20,7 +20,7 @@ Public Class ClsUltimoValorUsado
     End Sub
 
     <ComVisible(False)>
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             ' Goes through the parent on every access, so a new root folder takes effect here
             ' too.

@@ -17,7 +17,7 @@ Public Class ClsVerificaciones
     End Sub
 
     <ComVisible(False)>
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get
@@ -49,7 +49,7 @@ Public Class ClsVerificaciones
     End Property
 
     Public Property FechaOvcLorvivex As String _
-        Implements ISollaRa.ClsVerificaciones.FechaOvcLorvivex
+        Implements ISollaRa.ClsVerificaciones.FechaOvcNotarnet
         Get
             Return InisLorvivex.ConfGeneral.ReadEntry("OVC-Lorvivex", "Fecha", "")
         End Get

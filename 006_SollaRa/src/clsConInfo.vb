@@ -18,7 +18,7 @@ Public Class ClsConInfo
     End Sub
 
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get
@@ -83,7 +83,7 @@ Public Class ClsConInfo
                 'Sustituido 'Versiones_Historial' por 'NIU_ActosJuridicos'
                 '19/07/2013 Sustituido 'ExecuteNonQuery' por 'ExecuteReader()'
                 strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
-                                "Data Source=" & _parent.Archivos.LorvivexConfigMdb & ";" & _
+                                "Data Source=" & _parent.Archivos.NotarnetConfigMdb & ";" & _
                                 "Jet OLEDB:System Database=" & _parent.Archivos.Mdw & ";" & _
                                 "User ID=" & strUsuario & ";" & _
                                 "Password=" & strPassword & ";"

@@ -12,7 +12,7 @@ Public Class ClsCV
     End Sub
 
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get
@@ -35,7 +35,7 @@ Public Class ClsCV
     Public ReadOnly Property BasesDatosLorvivexMdb() As String _
            Implements ISollaRa.ClsCV.BasesDatosLorvivexMdb
         Get
-            Return _parent.Archivos.BasesDatosLorvivexMdb
+            Return _parent.Archivos.BasesDatosNotarnetMdb
         End Get
     End Property
 

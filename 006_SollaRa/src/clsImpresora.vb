@@ -27,7 +27,7 @@ Public Class ClsImpresora
     End Sub
 
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _parent.InisLorvivex
         End Get
@@ -52,10 +52,10 @@ Public Class ClsImpresora
     Public Property Contador() As String _
            Implements ISollaRa.ClsImpresora.Contador
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "CONTADOR", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "CONTADOR", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "CONTADOR", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "CONTADOR", value)
         End Set
     End Property
     ''' <summary>
@@ -64,19 +64,19 @@ Public Class ClsImpresora
     Public Property Nombre() As String _
            Implements ISollaRa.ClsImpresora.Nombre
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "Impresora", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "Impresora", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "Impresora", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "Impresora", value)
         End Set
     End Property
     Public Property Bandeja() As String _
            Implements ISollaRa.ClsImpresora.Bandeja
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "Bandeja", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "Bandeja", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "Bandeja", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "Bandeja", value)
         End Set
     End Property
     ''' <summary>
@@ -86,163 +86,163 @@ Public Class ClsImpresora
     Public Property Ascendente() As String _
            Implements ISollaRa.ClsImpresora.Ascendente
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "Ascendente", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "Ascendente", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "Ascendente", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "Ascendente", value)
         End Set
     End Property
     Public Property Orden() As String _
            Implements ISollaRa.ClsImpresora.Orden
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "Orden", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "Orden", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "Orden", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "Orden", value)
         End Set
     End Property
     Public Property Sello() As String _
            Implements ISollaRa.ClsImpresora.Sello
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "Sello", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "Sello", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "Sello", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "Sello", value)
         End Set
     End Property
     Public Property Duplex() As String _
            Implements ISollaRa.ClsImpresora.Duplex
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "Duplex", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "Duplex", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "Duplex", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "Duplex", value)
         End Set
     End Property
     Public Property Guionar() As String _
            Implements ISollaRa.ClsImpresora.Guionar
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "Guionar", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "Guionar", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "Guionar", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "Guionar", value)
         End Set
     End Property
     Public Property NombreDoc() As String _
            Implements ISollaRa.ClsImpresora.NombreDoc
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "NombreDoc", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "NombreDoc", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "NombreDoc", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "NombreDoc", value)
         End Set
     End Property
     Public Property NombreOficial() As String _
            Implements ISollaRa.ClsImpresora.NombreOficial
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "NombreOficial", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "NombreOficial", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "NombreOficial", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "NombreOficial", value)
         End Set
     End Property
     Public Property SelloCopiaSimple() As String _
            Implements ISollaRa.ClsImpresora.SelloCopiaSimple
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "SelloCopiaSimple", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "SelloCopiaSimple", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "SelloCopiaSimple", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "SelloCopiaSimple", value)
         End Set
     End Property
     Public Property SelloDocumento() As String _
            Implements ISollaRa.ClsImpresora.SelloDocumento
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "SelloDocumento", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "SelloDocumento", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "SelloDocumento", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "SelloDocumento", value)
         End Set
     End Property
     Public Property FolioRegistro() As String _
            Implements ISollaRa.ClsImpresora.FolioRegistro
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "FolioRegistro", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "FolioRegistro", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "FolioRegistro", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "FolioRegistro", value)
         End Set
     End Property
     Public Property SelloNotaria() As String _
            Implements ISollaRa.ClsImpresora.SelloNotaria
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "SelloNotaria", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "SelloNotaria", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "SelloNotaria", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "SelloNotaria", value)
         End Set
     End Property
     Public Property SimpleComprimido() As String _
            Implements ISollaRa.ClsImpresora.SimpleComprimido
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "SimpleComprimido", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "SimpleComprimido", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "SimpleComprimido", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "SimpleComprimido", value)
         End Set
     End Property
     Public Property SaltoPaginasImpares() As String _
            Implements ISollaRa.ClsImpresora.SaltoPaginasImpares
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "SaltoPaginasImpares", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "SaltoPaginasImpares", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "SaltoPaginasImpares", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "SaltoPaginasImpares", value)
         End Set
     End Property
     Public Property MantenerArancel() As String _
            Implements ISollaRa.ClsImpresora.MantenerArancel
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "MantenerArancel", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "MantenerArancel", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "MantenerArancel", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "MantenerArancel", value)
         End Set
     End Property
     Public Property FirmaDebajoSello() As String _
            Implements ISollaRa.ClsImpresora.FirmaDebajoSello
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "FirmaDebajoSello", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "FirmaDebajoSello", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "FirmaDebajoSello", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "FirmaDebajoSello", value)
         End Set
     End Property
     Public Property VerNormalFinCopia() As String _
            Implements ISollaRa.ClsImpresora.VerNormalFinCopia
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "VerNormalFinCopia", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "VerNormalFinCopia", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "VerNormalFinCopia", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "VerNormalFinCopia", value)
         End Set
     End Property
     Public Property PreguntarFolioRegistro() As String _
            Implements ISollaRa.ClsImpresora.PreguntarFolioRegistro
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "PreguntarFolioRegistro", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "PreguntarFolioRegistro", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "PreguntarFolioRegistro", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "PreguntarFolioRegistro", value)
         End Set
     End Property
     Public Property ImprimirIndubitada() As String _
            Implements ISollaRa.ClsImpresora.ImprimirIndubitada
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Identificacion, "ImprimirIndubitada", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Identificacion, "ImprimirIndubitada", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Identificacion, "ImprimirIndubitada", value)
+            InisLorvivex.Notarnet.WriteEntry(_Identificacion, "ImprimirIndubitada", value)
         End Set
     End Property
 

@@ -44,7 +44,7 @@ Public Class ClsImpresoras
     End Sub
 
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
             Return _Parent.InisLorvivex
         End Get
@@ -175,10 +175,10 @@ Public Class ClsImpresoras
     Public Property SolucionarPredeterminada() As String _
            Implements ISollaRa.ClsImpresoras.SolucionarPredeterminada
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("ImpresionLorvivex", "SolucionarPredeterminada", "")
+            Return InisLorvivex.Notarnet.ReadEntry("ImpresionLorvivex", "SolucionarPredeterminada", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("ImpresionLorvivex", "SolucionarPredeterminada", value)
+            InisLorvivex.Notarnet.WriteEntry("ImpresionLorvivex", "SolucionarPredeterminada", value)
         End Set
     End Property
 End Class

@@ -100,7 +100,7 @@ Namespace Textos
     ''' Passed to every field set. Its InisNotarnet entries supply both the file to parse and the
     ''' path to rewrite.
     ''' </summary>
-    Dim _Parent As ClsEnlaceNotarnet = Nothing
+    Dim _Parent As ClsEnlaceLorvivex = Nothing
     Dim _Constantes As ClsConstantesCampos = Nothing
 
     Dim _Compraventas As ClsCamposCompVent = Nothing
@@ -121,7 +121,7 @@ Namespace Textos
     ''' Friend, so instances are only created inside this assembly. Each field set is loaded in its
     ''' own Try, so an ordinary failure in one does not stop the others.
     ''' </summary>
-    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
+    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
         _Parent = parent
 
         Try
@@ -129,167 +129,167 @@ Namespace Textos
             ' take them. The retry inside a Catch is not covered by its sibling catches. A second
             ' failure, or a failure to write the file, therefore leaves New with an exception, and
             ' the remaining sets are never loaded.
-            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
+            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
         Catch excam As CamposException
             ' A missing file, or one the parser rejects with CamposException, is rebuilt from the
             ' embedded default text. It is then parsed once more through the same INI object.
-            ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, compvent)
-            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
+            ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, compvent)
+            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, compvent)
-            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
+            ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, compvent)
+            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
         Catch ex As Exception
             ' Any other error only shows a modal message box. _Compraventas stays Nothing and
             ' loading goes on with the next set.
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.CompVent.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.CompVent.Path & ": " & ex.Message)
         End Try
 
         ' Every block below repeats this pattern with its own INI entry and default resource. When
         ' adding a set, keep the path, the resource and the constructor argument pointing at the
         ' same file.
         Try
-            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
+            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, InisCamposResource.decher)
-            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
+            ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, InisCamposResource.decher)
+            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, InisCamposResource.decher)
-            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
+            ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, InisCamposResource.decher)
+            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.DecHer.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.DecHer.Path & ": " & ex.Message)
         End Try
 
         Try
-            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
+            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, escrit)
-            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, escrit)
+            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, escrit)
-            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, escrit)
+            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Escrit.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Escrit.Path & ": " & ex.Message)
         End Try
 
         Try
-            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
+            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, InisCamposResource.legitimaciones)
-            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, InisCamposResource.legitimaciones)
+            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, InisCamposResource.legitimaciones)
-            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, InisCamposResource.legitimaciones)
+            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Legitimaciones.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Legitimaciones.Path & ": " & ex.Message)
         End Try
 
         Try
-            _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
+            _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, InisCamposResource.m198)
-            _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
+            ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, InisCamposResource.m198)
+            _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, InisCamposResource.m198)
-            _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
+            ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, InisCamposResource.m198)
+            _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.M198.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.M198.Path & ": " & ex.Message)
         End Try
 
 
         Try
-            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
+            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, InisCamposResource.notaria)
-            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, InisCamposResource.notaria)
+            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, InisCamposResource.notaria)
-            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, InisCamposResource.notaria)
+            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Notaria.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Notaria.Path & ": " & ex.Message)
         End Try
 
         Try
-            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
+            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, InisCamposResource.objetos)
-            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, InisCamposResource.objetos)
+            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, InisCamposResource.objetos)
-            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, InisCamposResource.objetos)
+            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Objetos.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Objetos.Path & ": " & ex.Message)
         End Try
 
         Try
-            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
+            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, oper)
-            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
+            ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, oper)
+            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, oper)
-            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
+            ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, oper)
+            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.OPER.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.OPER.Path & ": " & ex.Message)
         End Try
         
         Try
-            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
+            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, otorgant)
-            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, otorgant)
+            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, otorgant)
-            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, otorgant)
+            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Otorgant.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Otorgant.Path & ": " & ex.Message)
         End Try
 
         Try
-            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
+            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, InisCamposResource.prestamo)
-            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, InisCamposResource.prestamo)
+            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, InisCamposResource.prestamo)
-            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, InisCamposResource.prestamo)
+            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Prestamo.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Prestamo.Path & ": " & ex.Message)
         End Try
         
         Try
-            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
+            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, represen)
-            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, represen)
+            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, represen)
-            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, represen)
+            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Represen.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Represen.Path & ": " & ex.Message)
         End Try
 
         Try
-            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
+            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, sociedad)
-            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, sociedad)
+            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, sociedad)
-            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, sociedad)
+            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Sociedad.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Sociedad.Path & ": " & ex.Message)
         End Try
 
         Try
-            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
         Catch excam As CamposException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, testam)
-            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, testam)
+            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
         Catch exStrReader As System.IO.FileNotFoundException
-            ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, testam)
-            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+            ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, testam)
+            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
         Catch ex As Exception
-            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Testam.Path & ": " & ex.Message)
+            MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Testam.Path & ": " & ex.Message)
         End Try
 
 

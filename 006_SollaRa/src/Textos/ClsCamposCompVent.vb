@@ -16,7 +16,7 @@ Public Class ClsCamposCompVent
     ''' Hands the link and the ini straight to the base, which loads and holds the fields. This
     ''' class adds no state of its own.
     ''' </summary>
-    Sub New(en As ClsEnlaceNotarnet, iniCompVent As ClsIni)
+    Sub New(en As ClsEnlaceLorvivex, iniCompVent As ClsIni)
         MyBase.New(en, iniCompVent)
     End Sub
 

@@ -17,7 +17,7 @@ Public Class ClsCamposDecHer
     ''' </summary>
     ''' <param name="en">clase de enlace de notarnet del cual cuelga el enlace de Bases de Notarnet</param>
     ''' <param name="iniDecHer">ClsIni usado internamente pa leer</param>
-    Sub New(en As ClsEnlaceNotarnet, iniDecHer As ClsIni)
+    Sub New(en As ClsEnlaceLorvivex, iniDecHer As ClsIni)
         ' The ini is passed on unchanged. Every field this class exposes comes from what the base
         ' loads through it.
         MyBase.New(en, iniDecHer)

@@ -16,7 +16,7 @@ Public Class ClsCamposEscrituras
     ''' </summary>
     ''' <param name="en">Enlace de notarnet</param>
     ''' <param name="ini">Ini usado internamente</param>
-    Sub New(en As ClsEnlaceNotarnet, ini As ClsIni)
+    Sub New(en As ClsEnlaceLorvivex, ini As ClsIni)
         ' Everything is delegated to the base, which reads the fields through the ini. This class
         ' keeps no state of its own.
         MyBase.New(en, ini)

@@ -15,7 +15,7 @@ Public Class ClsCamposLegitimaciones
     ''' <summary>
     ''' Passes the link and ini to the base, which loads the fields. No state is kept here.
     ''' </summary>
-    Sub New(en As ClsEnlaceNotarnet, ini As ClsIni)
+    Sub New(en As ClsEnlaceLorvivex, ini As ClsIni)
         MyBase.New(en, ini)
     End Sub
 

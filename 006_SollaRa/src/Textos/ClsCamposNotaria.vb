@@ -20,7 +20,7 @@ Public Class ClsCamposNotaria
     ''' </summary>
     ''' <param name="en">Enlace con la Base de Datos</param>
     ''' <param name="ini">Fichero IniIE_2_0 que contiene la información de los campos</param>
-    Public Sub New(ByVal en As ClsEnlaceNotarnet, ByVal ini As IBelneTro.ClsIni)
+    Public Sub New(ByVal en As ClsEnlaceLorvivex, ByVal ini As IBelneTro.ClsIni)
 
         ' Ejecuta la base
         MyBase.New(en, ini)

@@ -26,7 +26,7 @@ Public Class ClsCamposOperaciones
     ''' Both arguments go straight to the base class. This class declares no fields of its own, so
     ''' every field lookup depends on what the base builds from en and ini.
     ''' </summary>
-    Sub New(en As ClsEnlaceNotarnet, ini As ClsIni)
+    Sub New(en As ClsEnlaceLorvivex, ini As ClsIni)
         MyBase.New(en, ini)
     End Sub
     ''' <summary>

@@ -21,7 +21,7 @@ Public Class ClsCamposOtorgantes
     ''' The constructor passes its arguments through without storing anything. All state lives in
     ''' the base class.
     ''' </summary>
-    Sub New(en As ClsEnlaceNotarnet, ini As ClsIni)
+    Sub New(en As ClsEnlaceLorvivex, ini As ClsIni)
         MyBase.New(en, ini)
     End Sub
     ''' <summary>

@@ -17,7 +17,7 @@ Public Class ClsCamposRepresentantes
     ''' Both arguments go to the base class unchanged, and it holds the field data; nothing is
     ''' checked here.
     ''' </summary>
-    Public Sub New(ByVal en As ClsEnlaceNotarnet, ByVal ini As ClsIni)
+    Public Sub New(ByVal en As ClsEnlaceLorvivex, ByVal ini As ClsIni)
         MyBase.New(en, ini)
     End Sub
     ''' <summary>

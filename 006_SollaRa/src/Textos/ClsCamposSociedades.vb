@@ -15,7 +15,7 @@ Public Class ClsCamposSociedades
     ''' <summary>
     ''' Arguments are forwarded to the base class untouched.
     ''' </summary>
-    Public Sub New(ByVal en As ClsEnlaceNotarnet, ByVal ini As ClsIni)
+    Public Sub New(ByVal en As ClsEnlaceLorvivex, ByVal ini As ClsIni)
         MyBase.New(en, ini)
     End Sub
     ''' <summary>

@@ -15,7 +15,7 @@ Public Class ClsCamposTestamentos
     ''' <summary>
     ''' Both arguments pass straight to the base class.
     ''' </summary>
-    Public Sub New(ByVal en As ClsEnlaceNotarnet, ByVal ini As ClsIni)
+    Public Sub New(ByVal en As ClsEnlaceLorvivex, ByVal ini As ClsIni)
         MyBase.New(en, ini)
     End Sub
     ''' <summary>
