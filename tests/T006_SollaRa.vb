@@ -119,6 +119,9 @@ Public Class T006_SollaRa
         enlace.Otros.FormatoFecha.QuitarAño = "1"
         Assert.Equal("1", Ini(Path.Combine(_conf, "Notarnet.ini"), "FormatoFecha", "QuitarAño"))
 
+        enlace.Otros.Mensajes.AlProtocolo = "Revise el protocolo"
+        Assert.Equal("Revise el protocolo", Ini(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Notarnet", "NotarnetConfig", "ConfiguracionLocal.ini"), "Mensajes", "AlProtocolo"))
+
         enlace.Notaria.Nombre = "Notaría Mayor"
         Assert.Equal("Notaría Mayor", New ClsEnlaceLorvivex(_conf).Notaria.Nombre)
         enlace.Notarios.Nombre(1) = "Ana Pérez"
@@ -185,7 +188,7 @@ Public Class T006_SollaRa
     End Sub
 
     <Fact>
-    Public Sub OVC_RevisionDelDiaYDescargaQueSeDetieneSinElControlDeVersiones()
+    Public Sub OVC_RevisionDelDiaDescargaQueSeDetieneSinElControlDeVersionesEInstalacion()
         Dim enlace As New ClsEnlaceLorvivex(_conf)
         ' The date is kept as dd/MM/yyyy and read in the office's culture.
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
@@ -204,5 +207,12 @@ Public Class T006_SollaRa
         Dim mensaje As String = ""
         Assert.False(enlace.OVC.DescargarActualizacion(mensaje))
         Assert.Contains(enlace.Archivos.CvMdb, mensaje)
+
+        ' Installing runs the package in the OVC folder silently (here a script standing for it).
+        Dim marca = Path.Combine(_raiz, "instalado.txt")
+        File.WriteAllText(enlace.OVC.PathInstalador, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & marca & "'" & vbLf)
+        Process.Start("chmod", "+x '" & enlace.OVC.PathInstalador & "'").WaitForExit()
+        Assert.True(enlace.OVC.InstalarActualizar(mensaje), mensaje)
+        Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
     End Sub
 End Class
