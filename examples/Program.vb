@@ -17,6 +17,9 @@ Module Program
             Case "twain" : TwainExample.Run(carpeta)
             Case Else
                 Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|twain")
+            Case "sollara" : SollaRaExample.Run(carpeta)
+            Case Else
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|sollara")
                 Return 1
         End Select
         Return 0
