@@ -4,8 +4,6 @@ Imports IPrileMex
 ''' One folder entry. Its id is appended to the key names in AdministradorDirectorios, so id 3 uses
 ''' DirName3, DirPath3 and DirExt3. Missing keys read as empty strings.
 ''' </summary>
-<Runtime.InteropServices.Guid("3854A175-ADF1-4A10-B369-F2E5064C1EBE")> _
-<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass("3854A175-ADF1-4A10-B369-F2E5064C1EBE", "B32D0C2F-8F38-4573-8BEF-8871B669F931", "E4810927-FF30-4FA8-89B4-66AC47D4ACEF")> _
 Public Class ClsAdministradorDirectorios_Entrada
     Implements IAdministradorDirectorios_Entrada

@@ -9,7 +9,7 @@ Imports System.IO
 <ComClass("D58C4496-57FB-47FC-9791-273C20D9A095", "E0DC09A4-6273-4498-9F9A-6A94BF4E686B", "D2E67FB6-1582-41BC-8FA7-1B1B29805DC0")> _
 Public Class ClsCarpetasENotarnet
     Inherits ClsCarpetas
-    Implements IPrileMex.ICarpetasENotarnet
+    Implements IPrileMex.ICarpetasELorvivex
 
 #Region " Creador "
     ''' <summary>
@@ -49,7 +49,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Rutas de documentos unidos
     ''' </summary>
-    Public ReadOnly Property DocUni() As IPrileMex.ICarpetasDocUni Implements IPrileMex.ICarpetasENotarnet.DocUni
+    Public ReadOnly Property DocUni() As IPrileMex.ICarpetasDocUni Implements IPrileMex.ICarpetasELorvivex.DocUni
         Get
             Return _CarpetasDocUni
         End Get
@@ -61,7 +61,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Rutas de parrafos
     ''' </summary>
-    Public ReadOnly Property Parrafos() As IPrileMex.ICarpetasENotarnet.ICarpetasParrafos Implements IPrileMex.ICarpetasENotarnet.Parrafos
+    Public ReadOnly Property Parrafos() As IPrileMex.ICarpetasELorvivex.ICarpetasParrafos Implements IPrileMex.ICarpetasELorvivex.Parrafos
         Get
             Return _CarpetasParrafos
         End Get
@@ -73,7 +73,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Rutas de modelos
     ''' </summary>
-    Public ReadOnly Property Modelos() As IPrileMex.ICarpetasENotarnet.ICarpetasModelos Implements IPrileMex.ICarpetasENotarnet.Modelos
+    Public ReadOnly Property Modelos() As IPrileMex.ICarpetasELorvivex.ICarpetasModelos Implements IPrileMex.ICarpetasELorvivex.Modelos
         Get
             Return _CarpetasModelos
         End Get
@@ -85,7 +85,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Gestión de directorios
     ''' </summary>
-    Public ReadOnly Property AdministradorDirectorios() As IPrileMex.IAdministradorDirectorios Implements IPrileMex.ICarpetasENotarnet.AdministradorDirectorios
+    Public ReadOnly Property AdministradorDirectorios() As IPrileMex.IAdministradorDirectorios Implements IPrileMex.ICarpetasELorvivex.AdministradorDirectorios
         Get
             Return _AdmDir
         End Get
@@ -97,7 +97,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Rutas específicas de instalaciones
     ''' </summary>
-    Public ReadOnly Property Instalar() As IPrileMex.ICarpetasENotarnet.ICarpetasInstalar Implements IPrileMex.ICarpetasENotarnet.Instalar
+    Public ReadOnly Property Instalar() As IPrileMex.ICarpetasELorvivex.ICarpetasInstalar Implements IPrileMex.ICarpetasELorvivex.Instalar
         Get
             Return _CarpetasInstalar
         End Get
@@ -109,7 +109,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta raiz del servidor
     ''' </summary>
-    Public ReadOnly Property RaizServidor() As String Implements IPrileMex.ICarpetasENotarnet.RaizServidor
+    Public ReadOnly Property RaizServidor() As String Implements IPrileMex.ICarpetasELorvivex.RaizServidor
         Get
             ' An empty or Nothing Datos yields "" rather than a path. The properties that combine
             ' onto this root then produce relative names such as "Log".
@@ -128,7 +128,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Datos"
     ''' </summary>
-    Public Property Datos() As String Implements IPrileMex.ICarpetasENotarnet.Datos
+    Public Property Datos() As String Implements IPrileMex.ICarpetasELorvivex.Datos
         Get
             ' No copy is kept in this class: reads and writes go straight to the ini object, so
             ' RaizServidor and every path derived from Datos reflect a change immediately.
@@ -144,7 +144,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Fax"
     ''' </summary>
-    Public Property Fax() As String Implements IPrileMex.ICarpetasENotarnet.Fax
+    Public Property Fax() As String Implements IPrileMex.ICarpetasELorvivex.Fax
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaFax
         End Get
@@ -158,7 +158,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Peticiones"
     ''' </summary>
-    Public ReadOnly Property Peticiones() As String Implements IPrileMex.ICarpetasENotarnet.Peticiones
+    Public ReadOnly Property Peticiones() As String Implements IPrileMex.ICarpetasELorvivex.Peticiones
         Get
             ' This returns "" rather than a missing path, so callers must check for empty.
             ' Existence is tested on every read, so the result can change between calls.
@@ -175,7 +175,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Remisiones"
     ''' </summary>
-    Public ReadOnly Property Remisiones() As String Implements IPrileMex.ICarpetasENotarnet.Remisiones
+    Public ReadOnly Property Remisiones() As String Implements IPrileMex.ICarpetasELorvivex.Remisiones
         Get
             ' This returns "" when the Remision folder does not exist under the current Fax path,
             ' and the result is evaluated on each read.
@@ -192,7 +192,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Protocolos"
     ''' </summary>
-    Public Property Protocolos() As String Implements IPrileMex.ICarpetasENotarnet.Protocolos
+    Public Property Protocolos() As String Implements IPrileMex.ICarpetasELorvivex.Protocolos
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaProtocolos
         End Get
@@ -203,7 +203,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " Windows "
-    Public Overrides ReadOnly Property Windows() As String
+    Public Overrides ReadOnly Property Windows() As String Implements IPrileMex.ICarpetasELorvivex.Windows
         Get
             ' This returns Nothing when the windir environment variable is not defined.
             Return System.Environment.GetEnvironmentVariable("windir")
@@ -215,7 +215,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Gestión"
     ''' </summary>
-    Public Property Gestion() As String Implements IPrileMex.ICarpetasENotarnet.Gestion
+    Public Property Gestion() As String Implements IPrileMex.ICarpetasELorvivex.Gestion
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaGestion
         End Get
@@ -229,7 +229,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "DocumentosPreparacion"
     ''' </summary>
-    Public Property DocumentosPreparacion() As String Implements IPrileMex.ICarpetasENotarnet.DocumentosPreparacion
+    Public Property DocumentosPreparacion() As String Implements IPrileMex.ICarpetasELorvivex.DocumentosPreparacion
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaDocumentosPreparacion
         End Get
@@ -243,7 +243,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Procuradores"
     ''' </summary>
-    Public Property Procuradores() As String Implements IPrileMex.ICarpetasENotarnet.Procuradores
+    Public Property Procuradores() As String Implements IPrileMex.ICarpetasELorvivex.Procuradores
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaProcuradores
         End Get
@@ -257,7 +257,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Bancos"
     ''' </summary>
-    Public Property Bancos() As String Implements IPrileMex.ICarpetasENotarnet.Bancos
+    Public Property Bancos() As String Implements IPrileMex.ICarpetasELorvivex.Bancos
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaBancos
         End Get
@@ -271,7 +271,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Sociedades"
     ''' </summary>
-    Public Property Sociedades() As String Implements IPrileMex.ICarpetasENotarnet.Sociedades
+    Public Property Sociedades() As String Implements IPrileMex.ICarpetasELorvivex.Sociedades
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaSociedades
         End Get
@@ -285,7 +285,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Apoderados"
     ''' </summary>
-    Public Property Apoderados() As String Implements IPrileMex.ICarpetasENotarnet.Apoderados
+    Public Property Apoderados() As String Implements IPrileMex.ICarpetasELorvivex.Apoderados
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaApoderados
         End Get
@@ -299,7 +299,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "DocumentosComun"
     ''' </summary>
-    Public Property DocumentosComun() As String Implements IPrileMex.ICarpetasENotarnet.DocumentosComun
+    Public Property DocumentosComun() As String Implements IPrileMex.ICarpetasELorvivex.DocumentosComun
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaDocumentosComun
         End Get
@@ -313,7 +313,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Trabajo"
     ''' </summary>
-    Public Property Trabajo() As String Implements IPrileMex.ICarpetasENotarnet.Trabajo
+    Public Property Trabajo() As String Implements IPrileMex.ICarpetasELorvivex.Trabajo
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaTrabajo
         End Get
@@ -327,7 +327,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "InisWeb"
     ''' </summary>
-    Public Property InisWeb() As String Implements IPrileMex.ICarpetasENotarnet.InisWeb
+    Public Property InisWeb() As String Implements IPrileMex.ICarpetasELorvivex.InisWeb
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaInisWeb
         End Get
@@ -341,7 +341,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Estatutos"
     ''' </summary>
-    Public Property Estatutos() As String Implements IPrileMex.ICarpetasENotarnet.Estatutos
+    Public Property Estatutos() As String Implements IPrileMex.ICarpetasELorvivex.Estatutos
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaEstatutos
         End Get
@@ -355,7 +355,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "CopiasAutorizadas"
     ''' </summary>
-    Public Property CopiasAutorizadas() As String Implements IPrileMex.ICarpetasENotarnet.CopiasAutorizadas
+    Public Property CopiasAutorizadas() As String Implements IPrileMex.ICarpetasELorvivex.CopiasAutorizadas
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaCopiasAutorizadas
         End Get
@@ -369,7 +369,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Ayuda"
     ''' </summary>
-    Public Property Ayuda() As String Implements IPrileMex.ICarpetasENotarnet.Ayuda
+    Public Property Ayuda() As String Implements IPrileMex.ICarpetasELorvivex.Ayuda
         Get
             Return Me.InisNotarnet.Notarnet.Otros.RutaAyuda
         End Get
@@ -383,7 +383,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "M600"
     ''' </summary>
-    Public ReadOnly Property M600() As String Implements IPrileMex.ICarpetasENotarnet.M600
+    Public ReadOnly Property M600() As String Implements IPrileMex.ICarpetasELorvivex.M600
         Get
             ' M600 hangs from Datos, not from the server root. If Datos is empty, Path.Combine
             ' returns just "M600".
@@ -396,7 +396,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "Comunicaciones Blanqueo"
     ''' </summary>
-    Public ReadOnly Property ComunicacionesBlanqueo() As String Implements IPrileMex.ICarpetasENotarnet.ComunicacionesBlanqueo
+    Public ReadOnly Property ComunicacionesBlanqueo() As String Implements IPrileMex.ICarpetasELorvivex.ComunicacionesBlanqueo
         Get
             ' This follows Protocolos, so it moves whenever Protocolos is reassigned.
             Return Path.Combine(Me.Protocolos, "ComunicacionesPosteriorProtocolo")
@@ -408,7 +408,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta Copia de Seguridad
     ''' </summary>
-    Public ReadOnly Property RaizCopiaSeguridad() As String Implements IPrileMex.ICarpetasENotarnet.RaizCopiaSeguridad
+    Public ReadOnly Property RaizCopiaSeguridad() As String Implements IPrileMex.ICarpetasELorvivex.RaizCopiaSeguridad
         Get
             ' When RaizServidor is "", this yields the relative name "CopiaSeguridad".
             Return Path.Combine(Me.RaizServidor, "CopiaSeguridad")
@@ -420,7 +420,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta "ArchivosAdicionales"
     ''' </summary>
-    Public ReadOnly Property ArchivosAdicionales() As String Implements IPrileMex.ICarpetasENotarnet.ArchivosAdicionales
+    Public ReadOnly Property ArchivosAdicionales() As String Implements IPrileMex.ICarpetasELorvivex.ArchivosAdicionales
         Get
             ' This depends on Instalar.Raiz, so OVC below moves whenever the installation root
             ' changes.
@@ -433,7 +433,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta log de utilidades Notarnet
     ''' </summary>
-    Public ReadOnly Property Log() As String Implements IPrileMex.ICarpetasENotarnet.Log
+    Public ReadOnly Property Log() As String Implements IPrileMex.ICarpetasELorvivex.Log
         Get
             Return Path.Combine(Me.RaizServidor, "Log")
         End Get
@@ -441,7 +441,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " Textos "
-    Public Overrides Property Textos() As String
+    Public Overrides Property Textos() As String Implements IPrileMex.ICarpetasELorvivex.Textos
         Get
             Return MyBase.Textos
         End Get
@@ -456,7 +456,7 @@ Public Class ClsCarpetasENotarnet
     ''' Ruta de la carpeta con los ficheros proporcionados por el Colegio
     ''' de Notarios
     ''' </summary>
-    Public ReadOnly Property OVC() As String Implements IPrileMex.ICarpetasENotarnet.OVC
+    Public ReadOnly Property OVC() As String Implements IPrileMex.ICarpetasELorvivex.OVC
         Get
             ' For example, with Instalar.Raiz "C:\Inst", this gives
             ' "C:\Inst\Archivos_Adicionales\OVC".
@@ -469,7 +469,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Carpeta de copias de seguridad Notarnet
     ''' </summary>
-    Public ReadOnly Property CopiaSeguridad() As String Implements IPrileMex.ICarpetasENotarnet.CopiaSeguridad
+    Public ReadOnly Property CopiaSeguridad() As String Implements IPrileMex.ICarpetasELorvivex.CopiaSeguridad
         Get
             ' This builds the same path as RaizCopiaSeguridad.
             Return Path.Combine(Me.RaizServidor, "CopiaSeguridad")
@@ -481,7 +481,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Carpeta de seguridad Notarnet
     ''' </summary>
-    Public ReadOnly Property Seguridad() As String Implements IPrileMex.ICarpetasENotarnet.Seguridad
+    Public ReadOnly Property Seguridad() As String Implements IPrileMex.ICarpetasELorvivex.Seguridad
         Get
             Return Path.Combine(Me.RaizServidor, "Seguridad")
         End Get
@@ -489,7 +489,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " TextosInicioWord "
-    Public Overrides Property TextosInicioWord() As String
+    Public Overrides Property TextosInicioWord() As String Implements IPrileMex.ICarpetasELorvivex.TextosInicioWord
         Get
             Return MyBase.TextosInicioWord
         End Get
@@ -500,7 +500,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " Carpeta(String) "
-    Public Overrides Property Carpeta(ByVal strNombre As String) As String
+    Public Overrides Property Carpeta(ByVal strNombre As String) As String Implements IPrileMex.ICarpetasELorvivex.Carpeta
         Get
             Return MyBase.Carpeta(strNombre)
         End Get
@@ -511,7 +511,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " Carpetas_ComoArray "
-    Public Overrides ReadOnly Property Carpetas_ComoArray() As String()
+    Public Overrides ReadOnly Property Carpetas_ComoArray() As String() Implements IPrileMex.ICarpetasELorvivex.Carpetas_ComoArray
         Get
             Return MyBase.Carpetas_ComoArray
         End Get
@@ -519,7 +519,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " Carpetas_ComoLista "
-    Public Overrides ReadOnly Property Carpetas_ComoLista(Optional ByVal strSeparador As String = ";") As String
+    Public Overrides ReadOnly Property Carpetas_ComoLista(Optional ByVal strSeparador As String = ";") As String Implements IPrileMex.ICarpetasELorvivex.Carpetas_ComoLista
         Get
             Return MyBase.Carpetas_ComoLista(strSeparador)
         End Get
@@ -527,7 +527,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " VerificarCarpetasNoIU "
-    Public Overrides Function VerificarCarpetasNoIU(ByRef resultError() As String, ByRef resultAviso() As String, ByRef resultIgnorar() As String) As Boolean
+    Public Overrides Function VerificarCarpetasNoIU(ByRef resultError() As String, ByRef resultAviso() As String, ByRef resultIgnorar() As String) As Boolean Implements IPrileMex.ICarpetasELorvivex.VerificarCarpetasNoIU
         Dim booReturn As Boolean = False
         Dim strList_Error As New Generic.List(Of String)
         Dim strList_Aviso As New Generic.List(Of String)
@@ -579,7 +579,7 @@ Public Class ClsCarpetasENotarnet
 #End Region
 
 #Region " VerificarCarpetas "
-    Public Overrides Function VerificarCarpetas() As Boolean
+    Public Overrides Function VerificarCarpetas() As Boolean Implements IPrileMex.ICarpetasELorvivex.VerificarCarpetas
         Return MyBase.VerificarCarpetas()
     End Function
 #End Region
@@ -806,7 +806,7 @@ Public Class ClsCarpetasENotarnet
     ''' The explicit interface member only forwards the call, so COM and interface callers get
     ''' exactly the same behaviour as the public method.
     ''' </summary>
-    Private Function IPrileMex_ICarpetasENotarnet_AsignarRutaRaizServidor(ByVal strPathRaizServidor As String) As Boolean Implements IPrileMex.ICarpetasENotarnet.AsignarRutaRaizServidor
+    Private Function IPrileMex_ICarpetasENotarnet_AsignarRutaRaizServidor(ByVal strPathRaizServidor As String) As Boolean Implements IPrileMex.ICarpetasELorvivex.AsignarRutaRaizServidor
         Return Me.AsignarRutaRaizServidor(strPathRaizServidor)
     End Function
 #End Region
@@ -846,7 +846,7 @@ Public Class ClsCarpetasENotarnet
     ''' This forwards to the public method, so validation and the return value are identical for
     ''' interface callers.
     ''' </summary>
-    Private Function IPrileMex_ICarpetasENotarnet_AsignarRutaRaizPuesto(ByVal strPathRaizPuesto As String) As Boolean Implements IPrileMex.ICarpetasENotarnet.AsignarRutaRaizPuesto
+    Private Function IPrileMex_ICarpetasENotarnet_AsignarRutaRaizPuesto(ByVal strPathRaizPuesto As String) As Boolean Implements IPrileMex.ICarpetasELorvivex.AsignarRutaRaizPuesto
         Return Me.AsignarRutaRaizPuesto(strPathRaizPuesto)
     End Function
 #End Region
@@ -855,7 +855,7 @@ Public Class ClsCarpetasENotarnet
     ''' <summary>
     ''' Ruta raiz del puesto
     ''' </summary>
-    Public ReadOnly Property RaizPuesto() As String Implements IPrileMex.ICarpetasENotarnet.RaizPuesto
+    Public ReadOnly Property RaizPuesto() As String Implements IPrileMex.ICarpetasELorvivex.RaizPuesto
         Get
             If String.IsNullOrEmpty(Gestion) Then
                 Return String.Empty

@@ -5,7 +5,7 @@
 <ComClass("2bc02bfe-38c9-4068-a0dd-9211a22b186b", "41a457d1-c7ce-4de7-ae4c-84ec9c744a4b", "c16d1e2e-44b5-4cc6-adc5-17318d43adf2")> _
 Public Class ClsCarpetasIdentidad
     Inherits ClsCarpetas
-    Implements IPrileMex.ICarpetasIdentidad
+    Implements IPrileMex.ICarpetasIdentidad, IPrileMex.ICarpetas
 
 #Region "Declaraciones variables internas"
 
@@ -30,7 +30,7 @@ Public Class ClsCarpetasIdentidad
 
 #Region "Miembros de la interfaz"
 
-    Overrides Property Carpeta(ByVal strNombre As String) As String Implements IPrileMex.ICarpetas.Carpeta
+    Overrides Property Carpeta(ByVal strNombre As String) As String Implements IPrileMex.ICarpetas.Carpeta, IPrileMex.ICarpetasIdentidad.Carpeta
         Get
             Return MyBase.Carpeta(strNombre)
         End Get
@@ -39,13 +39,13 @@ Public Class ClsCarpetasIdentidad
         End Set
     End Property
 
-    Overrides ReadOnly Property Carpetas_ComoArray() As String() Implements IPrileMex.ICarpetas.Carpetas_ComoArray
+    Overrides ReadOnly Property Carpetas_ComoArray() As String() Implements IPrileMex.ICarpetas.Carpetas_ComoArray, IPrileMex.ICarpetasIdentidad.Carpetas_ComoArray
         Get
             Return MyBase.Carpetas_ComoArray
         End Get
     End Property
 
-    Overloads Overrides ReadOnly Property Carpetas_ComoLista(Optional ByVal strSeparador As String = ";") As String Implements IPrileMex.ICarpetas.Carpetas_ComoLista
+    Overloads Overrides ReadOnly Property Carpetas_ComoLista(Optional ByVal strSeparador As String = ";") As String Implements IPrileMex.ICarpetas.Carpetas_ComoLista, IPrileMex.ICarpetasIdentidad.Carpetas_ComoLista
         Get
             Return MyBase.Carpetas_ComoLista(strSeparador)
         End Get
@@ -81,7 +81,7 @@ Public Class ClsCarpetasIdentidad
         End Set
     End Property
 
-    Public Overrides Function VerificarCarpetas() As Boolean
+    Public Overrides Function VerificarCarpetas() As Boolean Implements IPrileMex.ICarpetasIdentidad.VerificarCarpetas
         Return MyBase.VerificarCarpetas()
     End Function
 
@@ -94,7 +94,7 @@ Public Class ClsCarpetasIdentidad
     ''' into shared lists, and copies each list into an array. An empty list comes back as
     ''' Nothing, not a zero-length array, so callers must test for Nothing.
     ''' </summary>
-    Public Overrides Function VerificarCarpetasNoIU(ByRef resultError() As String, ByRef resultAviso() As String, ByRef resultIgnorar() As String) As Boolean
+    Public Overrides Function VerificarCarpetasNoIU(ByRef resultError() As String, ByRef resultAviso() As String, ByRef resultIgnorar() As String) As Boolean Implements IPrileMex.ICarpetasIdentidad.VerificarCarpetasNoIU
         Dim Ok As Boolean = False
 
         Dim ListaError As New List(Of String)
@@ -142,12 +142,12 @@ Public Class ClsCarpetasIdentidad
         Return Ok
     End Function
 
-    Overrides ReadOnly Property Windows() As String
+    Overrides ReadOnly Property Windows() As String Implements IPrileMex.ICarpetasIdentidad.Windows
         Get
             Return MyBase.Windows
         End Get
     End Property
-    Overrides Property Textos() As String
+    Overrides Property Textos() As String Implements IPrileMex.ICarpetasIdentidad.Textos
         Get
             Return MyBase.Textos
         End Get
@@ -156,7 +156,7 @@ Public Class ClsCarpetasIdentidad
         End Set
     End Property
 
-    Overrides Property TextosInicioWord() As String
+    Overrides Property TextosInicioWord() As String Implements IPrileMex.ICarpetasIdentidad.TextosInicioWord
         Get
             Return MyBase.TextosInicioWord
         End Get

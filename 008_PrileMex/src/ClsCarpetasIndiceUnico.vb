@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports PrileMex.ClsEnlaceLorvivex
+Imports PrileMex.ClsEnlaceNotarnet
 Imports IPrileMex
 Imports System
 
@@ -13,18 +13,18 @@ Public Class ClsCarpetasIndiceUnico
   Implements ICarpetasIndiceUnico
 
 
-  Private _Parent As ClsEnlaceLorvivex = Nothing
+  Private _Parent As ClsEnlaceNotarnet = Nothing
   ''' <summary>
   ''' Friend, so COM clients reach this object only through its parent.
   ''' </summary>
-  Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+  Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
     _Parent = parent
   End Sub
 
   <System.Runtime.InteropServices.ComVisible(False)> _
-  Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+  Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
     Get
-      Return _Parent.InisLorvivex
+      Return _Parent.InisNotarnet
     End Get
   End Property
 

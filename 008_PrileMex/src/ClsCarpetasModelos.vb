@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 <ComClass("FAD3E96F-26E2-472C-8E19-0DBCF20458AD", "E433A6D5-E314-4B8E-945D-4F691489A8BD", "85089EB4-BF95-4E2A-ADAF-08E4B0625F5A")> _
 Public Class ClsCarpetasModelos
-    Implements IPrileMex.ICarpetasENotarnet.ICarpetasModelos
+    Implements IPrileMex.ICarpetasELorvivex.ICarpetasModelos
 
 #Region "Declaraciones variables internas"
 
@@ -35,7 +35,7 @@ Public Class ClsCarpetasModelos
 
 #Region "Miembros de la interfaz"
 
-    Property Raiz() As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasModelos.Raiz
+    Property Raiz() As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasModelos.Raiz
         Get
             Return InisNotarnet.Notarnet.Otros.RutaModelos
         End Get
@@ -44,7 +44,7 @@ Public Class ClsCarpetasModelos
         End Set
     End Property
 
-    Property Polizas() As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasModelos.Polizas
+    Property Polizas() As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasModelos.Polizas
         Get
             Return InisNotarnet.Notarnet.Otros.RutaPolizasModelos
         End Get

@@ -5,7 +5,7 @@
 <ComClass("38c9502e-42cc-48e6-82de-eb4b03ba8aaa", "ec67ea61-695a-440a-8421-36e9a5b4732e", "128e4763-917b-470a-9036-29ddfa88111d")> _
 Public Class ClsCarpetasPolizas
     Inherits ClsCarpetas
-    Implements IPrileMex.ICarpetasPolizas
+    Implements IPrileMex.ICarpetasPolizas, IPrileMex.ICarpetas
 
     Private _inisNotarnet As ClsInisNotarnet = Nothing
     Private _CarpetasDocUni As ClsCarpetasDocUni = Nothing
@@ -21,7 +21,7 @@ Public Class ClsCarpetasPolizas
     End Sub
 
 #Region "ClsCarpetas"
-    Public Overrides Property Carpeta(ByVal strNombre As String) As String Implements IPrileMex.ICarpetas.Carpeta
+    Public Overrides Property Carpeta(ByVal strNombre As String) As String Implements IPrileMex.ICarpetas.Carpeta, IPrileMex.ICarpetasPolizas.Carpeta
         Get
             Return MyBase.Carpeta(strNombre)
         End Get
@@ -30,13 +30,13 @@ Public Class ClsCarpetasPolizas
         End Set
     End Property
 
-    Public Overrides ReadOnly Property Carpetas_ComoArray() As String()
+    Public Overrides ReadOnly Property Carpetas_ComoArray() As String() Implements IPrileMex.ICarpetasPolizas.Carpetas_ComoArray
         Get
             Return MyBase.Carpetas_ComoArray
         End Get
     End Property
 
-    Public Overloads Overrides ReadOnly Property Carpetas_ComoLista(Optional ByVal strSeparador As String = ";") As String
+    Public Overloads Overrides ReadOnly Property Carpetas_ComoLista(Optional ByVal strSeparador As String = ";") As String Implements IPrileMex.ICarpetasPolizas.Carpetas_ComoLista
         Get
             Return MyBase.Carpetas_ComoLista(strSeparador)
         End Get
@@ -48,7 +48,7 @@ Public Class ClsCarpetasPolizas
         End Get
     End Property
 
-    Public Overrides Property Textos() As String
+    Public Overrides Property Textos() As String Implements IPrileMex.ICarpetasPolizas.Textos
         Get
             Return MyBase.Textos
         End Get
@@ -57,7 +57,7 @@ Public Class ClsCarpetasPolizas
         End Set
     End Property
 
-    Public Overrides Property TextosInicioWord() As String
+    Public Overrides Property TextosInicioWord() As String Implements IPrileMex.ICarpetasPolizas.TextosInicioWord
         Get
             Return MyBase.TextosInicioWord
         End Get
@@ -76,7 +76,7 @@ Public Class ClsCarpetasPolizas
         End Get
     End Property
 
-    Public Overrides Function VerificarCarpetas() As Boolean
+    Public Overrides Function VerificarCarpetas() As Boolean Implements IPrileMex.ICarpetasPolizas.VerificarCarpetas
         Return MyBase.VerificarCarpetas
     End Function
 
@@ -84,7 +84,7 @@ Public Class ClsCarpetasPolizas
         Return MyBase.VerificarCarpetasNoIU(objCarpetas, resultError, resultAviso, resultIgnorar)
     End Function
 
-    Public Overrides ReadOnly Property Windows() As String
+    Public Overrides ReadOnly Property Windows() As String Implements IPrileMex.ICarpetasPolizas.Windows
         Get
             Return MyBase.Windows
         End Get
@@ -95,7 +95,7 @@ Public Class ClsCarpetasPolizas
     ''' Array form for COM callers. It checks this object and then DocUni, collecting messages from
     ''' both into one set of lists.
     ''' </summary>
-    Public Overrides Function VerificarCarpetasNoIU(ByRef resultError() As String, ByRef resultAviso() As String, ByRef resultIgnorar() As String) As Boolean
+    Public Overrides Function VerificarCarpetasNoIU(ByRef resultError() As String, ByRef resultAviso() As String, ByRef resultIgnorar() As String) As Boolean Implements IPrileMex.ICarpetasPolizas.VerificarCarpetasNoIU
         Dim result As Boolean = False
         Dim resultErrorList As New List(Of String)
         Dim resultAvisoList As New List(Of String)

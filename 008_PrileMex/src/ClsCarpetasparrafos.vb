@@ -5,7 +5,7 @@
 ''' <remarks></remarks>
 <Microsoft.VisualBasic.ComClassAttribute(ClsCarpetasParrafos.ClassId, ClsCarpetasParrafos.InterfaceId, ClsCarpetasParrafos.EventsId)> _
 Public Class ClsCarpetasParrafos
-    Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos
+    Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos
     ''' <summary>
     ''' These identifiers fix the COM class, interface and events of this type. Registered
     ''' clients look the type up by them, so they must not change.
@@ -36,7 +36,7 @@ Public Class ClsCarpetasParrafos
     ''' empty when the key is missing. Setting it rewrites that file and moves every folder
     ''' below.
     ''' </summary>
-    Public Property Raiz() As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Raiz
+    Public Property Raiz() As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Raiz
         Get
             Return Me.InisNotarnet.Notarhis.ReadEntry("ruta", "ruta", "")
         End Get
@@ -51,7 +51,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property AdvertenciasEspeciales As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.AdvertenciasEspeciales
+    ReadOnly Property AdvertenciasEspeciales As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.AdvertenciasEspeciales
         Get
             ' With the root C:\Parrafos this gives C:\Parrafos\AdvEsp. With an empty root,
             ' Path.Combine returns just AdvEsp, which is a path relative to the current
@@ -66,7 +66,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Campos As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Campos
+    ReadOnly Property Campos As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Campos
         Get
             Return IO.Path.Combine(Me.Raiz, "Campos")
         End Get
@@ -78,7 +78,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Compraventas As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Compraventas
+    ReadOnly Property Compraventas As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Compraventas
         Get
             ' The folder names are fixed strings that differ from the property names
             ' (CompraVent, Fiscal, Parte, Titular). They must match the folders on disk, not
@@ -93,7 +93,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property EncabezamientosyCierres As String
+    ReadOnly Property EncabezamientosyCierres As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.EncabezamientosyCierres
         Get
             ' This property has no Implements clause, so it is not part of ICarpetasParrafos
             ' and callers going through that interface do not see it.
@@ -107,7 +107,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Fincas As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Fincas
+    ReadOnly Property Fincas As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Fincas
         Get
             Return IO.Path.Combine(Me.Raiz, "Fincas")
         End Get
@@ -119,7 +119,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Fiscalidad As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Fiscalidad
+    ReadOnly Property Fiscalidad As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Fiscalidad
         Get
             Return IO.Path.Combine(Me.Raiz, "Fiscal")
         End Get
@@ -131,7 +131,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Inmuebles As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Inmuebles
+    ReadOnly Property Inmuebles As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Inmuebles
         Get
             Return IO.Path.Combine(Me.Raiz, "Inmueble")
         End Get
@@ -143,7 +143,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Respuestas As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Respuestas
+    ReadOnly Property Respuestas As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Respuestas
         Get
             Return IO.Path.Combine(Me.Raiz, "Respuestas")
         End Get
@@ -155,7 +155,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Partes As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Partes
+    ReadOnly Property Partes As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Partes
         Get
             Return IO.Path.Combine(Me.Raiz, "Parte")
         End Get
@@ -167,7 +167,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Sociedades As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Sociedades
+    ReadOnly Property Sociedades As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Sociedades
         Get
             Return IO.Path.Combine(Me.Raiz, "Sociedad")
         End Get
@@ -179,7 +179,7 @@ Public Class ClsCarpetasParrafos
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    ReadOnly Property Titularidad As String Implements IPrileMex.ICarpetasENotarnet.ICarpetasParrafos.Titularidad
+    ReadOnly Property Titularidad As String Implements IPrileMex.ICarpetasELorvivex.ICarpetasParrafos.Titularidad
         Get
             Return IO.Path.Combine(Me.Raiz, "Titular")
         End Get

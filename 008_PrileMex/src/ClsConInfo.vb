@@ -95,7 +95,7 @@ Public Class ClsConInfo
         Select Case bd
             Case IConInfo.EnumBaseDatos.Notario
                 conexion = cnNotario
-            Case IConInfo.EnumBaseDatos.NotarnetConfig
+            Case IConInfo.EnumBaseDatos.LorvivexConfig
                 conexion = cnNotarnetConfig
             Case Else
         End Select
@@ -146,7 +146,7 @@ Public Class ClsConInfo
         Select Case bd
             Case IConInfo.EnumBaseDatos.Notario
                 conexion = cnNotario
-            Case IConInfo.EnumBaseDatos.NotarnetConfig
+            Case IConInfo.EnumBaseDatos.LorvivexConfig
                 conexion = cnNotarnetConfig
             Case Else
         End Select
@@ -157,7 +157,7 @@ Public Class ClsConInfo
         conexion = Nothing
     End Sub
 
-    Public ReadOnly Property VersionGestionENotarnet() As String Implements IConInfo.VersionGestionENotarnet
+    Public ReadOnly Property VersionGestionENotarnet() As String Implements IConInfo.VersionGestionELorvivex
         Get
             If Not _bInicializado Then
                 If Not AbrirDatabases() Then

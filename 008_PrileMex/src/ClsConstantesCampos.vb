@@ -5,8 +5,6 @@ Imports IPrileMex.Textos
 ''' so that they appear on IConstantesCampos. The returned text is the value itself, so changing it
 ''' changes what any comparison against it matches.
 ''' </summary>
-<Runtime.InteropServices.Guid("9C48052E-56EE-4F67-A9C9-3C4A1F106146")> _
-<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass("9C48052E-56EE-4F67-A9C9-3C4A1F106146", "70421A40-D9B7-442F-86A7-391D69ED2821", "F29FF4C7-67B3-4880-B1B6-44065512DCA3")> _
 Public Class ClsConstantesCampos
     Implements IConstantesCampos

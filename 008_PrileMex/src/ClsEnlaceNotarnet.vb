@@ -5,13 +5,13 @@ Imports IPrileMex
 ''' Objeto principal de la interfaz de configuración con Notarnet.
 ''' Proporciona punto de entrada para acceder a otras partes de la configuración.
 ''' 
-'''   Dim db as PrileMex.IPrileMex.IEnlaceNotarnet
+'''   Dim db as PrileMex.IPrileMex.IEnlaceLorvivex
 '''   db = CreateObject("NotarnetConfig.ClsEnlaceNotarnet")
 '''   db.DirectorioRaizConf = El_directorio_raiz_de_notarnet
 ''' </summary>
 <ComClass("BF832F52-0502-444B-84E2-4DB6F95D6669", "3ACDD26A-9DDA-436B-BF44-CE901D6880CE", "B6941304-252B-4607-A740-4CD27B7EEEB8")> _
 Public Class ClsEnlaceNotarnet
-    Implements IEnlaceNotarnet
+    Implements IEnlaceLorvivex
 
     ''' <summary>
     ''' These stay Nothing until DirectorioRaizConf is set. Both constructors set it, so every built
@@ -41,13 +41,13 @@ Public Class ClsEnlaceNotarnet
     ''' Full display name: the simple name followed by version, culture and public key token,
     ''' separated by commas.
     ''' </summary>
-    Public ReadOnly Property AssemblyName() As String Implements IEnlaceNotarnet.AssemblyName
+    Public ReadOnly Property AssemblyName() As String Implements IEnlaceLorvivex.AssemblyName
         Get
             Return Reflection.Assembly.GetExecutingAssembly.FullName
         End Get
     End Property
 
-    Public ReadOnly Property Nombre() As String Implements IEnlaceNotarnet.Nombre
+    Public ReadOnly Property Nombre() As String Implements IEnlaceLorvivex.Nombre
         Get
             Dim name As String = Reflection.Assembly.GetExecutingAssembly.FullName
             ' The first comma ends the simple name, so "A, Version=…" gives "A".
@@ -96,7 +96,7 @@ Public Class ClsEnlaceNotarnet
     ''' </summary>
     ''' <value>Versión del componente.</value>
     ''' <returns>Cadena con la versión del componente</returns>
-    Public ReadOnly Property Version() As String Implements IEnlaceNotarnet.Version
+    Public ReadOnly Property Version() As String Implements IEnlaceLorvivex.Version
         Get
             ' Versión del contenedor
             Return FileVersionInfo.GetVersionInfo(Me.Path).ProductVersion.Trim
@@ -108,7 +108,7 @@ Public Class ClsEnlaceNotarnet
     ''' </summary>
     ''' <value>Ruta del componente.</value>
     ''' <returns>Cadena con la ruta del componente</returns>
-    Public ReadOnly Property Path() As String Implements IEnlaceNotarnet.Path
+    Public ReadOnly Property Path() As String Implements IEnlaceLorvivex.Path
         Get
             ' Ruta del contenedor
             Return System.Reflection.Assembly.GetExecutingAssembly.Location
@@ -123,7 +123,7 @@ Public Class ClsEnlaceNotarnet
     ''' <remarks>
     ''' Si se actualiza InisNotarnet hay que hacerlo tambien aqui
     ''' </remarks>
-    Public Property DirectorioRaizConf() As String Implements IEnlaceNotarnet.DirectorioRaizConf
+    Public Property DirectorioRaizConf() As String Implements IEnlaceLorvivex.DirectorioRaizConf
         Get
             Return _DirectorioRaizConf
         End Get
@@ -177,7 +177,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Metodo de acceso a la propiedad
     ''' </summary>
-    Public Property TituloVentana() As String Implements IEnlaceNotarnet.TituloVentana
+    Public Property TituloVentana() As String Implements IEnlaceLorvivex.TituloVentana
         Get
             ' Returns an empty string when the section or key is missing.
             Return InisNotarnet.Notarnet.ReadEntry("Título Ventana", "Título", "")
@@ -190,7 +190,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso a las propiedades relativas al sistema de ficheros
     ''' </summary>
-    Public ReadOnly Property Carpetas() As ICarpetasENotarnet Implements IEnlaceNotarnet.Carpetas
+    Public ReadOnly Property Carpetas() As ICarpetasELorvivex Implements IEnlaceLorvivex.Carpetas
         Get
             ' Each set of DirectorioRaizConf replaces every child object. References taken before
             ' that keep pointing at the previous instances.
@@ -201,7 +201,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso a las propiedades relativas a archivos generales (plantillas de documentos, etc...)
     ''' </summary>
-    Public ReadOnly Property Archivos() As IArchivos Implements IEnlaceNotarnet.Archivos
+    Public ReadOnly Property Archivos() As IArchivos Implements IEnlaceLorvivex.Archivos
         Get
             Return _Archivos
         End Get
@@ -210,7 +210,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso a las propiedades varias ctacorrientes, sesiones, etc...
     ''' </summary>
-    Public ReadOnly Property Otros() As IOtrosENotarnet Implements IEnlaceNotarnet.Otros
+    Public ReadOnly Property Otros() As IOtrosENotarnet Implements IEnlaceLorvivex.Otros
         Get
             Return _Otros
         End Get
@@ -219,7 +219,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso a la lista de nombres de Notarios
     ''' </summary>
-    Public ReadOnly Property Notarios() As INotarios Implements IEnlaceNotarnet.Notarios
+    Public ReadOnly Property Notarios() As INotarios Implements IEnlaceLorvivex.Notarios
         Get
             Return _Notarios
         End Get
@@ -228,7 +228,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso a los datos de la propia notaría
     ''' </summary>
-    Public ReadOnly Property Notaria() As INotaria Implements IEnlaceNotarnet.Notaria
+    Public ReadOnly Property Notaria() As INotaria Implements IEnlaceLorvivex.Notaria
         Get
             Return _Notaria
         End Get
@@ -237,13 +237,13 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso sencillo a las impresoras y su estado
     ''' </summary>
-    Public ReadOnly Property Impresoras() As IImpresoras Implements IEnlaceNotarnet.Impresoras
+    Public ReadOnly Property Impresoras() As IImpresoras Implements IEnlaceLorvivex.Impresoras
         Get
             Return _Impresoras
         End Get
     End Property
 
-    Public ReadOnly Property Campos() As IPrileMex.Textos.ICampos Implements IEnlaceNotarnet.Campos
+    Public ReadOnly Property Campos() As IPrileMex.Textos.ICampos Implements IEnlaceLorvivex.Campos
         Get
             Return _Campos
         End Get
@@ -252,25 +252,25 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso a los datos de importar/exportar
     ''' </summary>
-    Public ReadOnly Property ImpExp() As IImpExp Implements IEnlaceNotarnet.ImpExp
+    Public ReadOnly Property ImpExp() As IImpExp Implements IEnlaceLorvivex.ImpExp
         Get
             Return _ImpExp
         End Get
     End Property
 
-    Public ReadOnly Property Verificaciones() As IVerificaciones Implements IEnlaceNotarnet.Verificaciones
+    Public ReadOnly Property Verificaciones() As IVerificaciones Implements IEnlaceLorvivex.Verificaciones
         Get
             Return _Verificaciones
         End Get
     End Property
 
-    Public ReadOnly Property ActiveX() As IActiveX Implements IEnlaceNotarnet.ActiveX
+    Public ReadOnly Property ActiveX() As IActiveX Implements IEnlaceLorvivex.ActiveX
         Get
             Return _ActiveX
         End Get
     End Property
 
-    Public ReadOnly Property OVC() As IOVC Implements IEnlaceNotarnet.OVC
+    Public ReadOnly Property OVC() As IOVC Implements IEnlaceLorvivex.OVC
         Get
             Return _OVC
         End Get
@@ -279,7 +279,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Método de acceso a CV
     ''' </summary>
-    Public ReadOnly Property CV() As ICV Implements IEnlaceNotarnet.CV
+    Public ReadOnly Property CV() As ICV Implements IEnlaceLorvivex.CV
         Get
             Return _CV
         End Get
@@ -288,7 +288,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Método de acceso a ConInfo
     ''' </summary>
-    Public ReadOnly Property ConInfo() As IConInfo Implements IEnlaceNotarnet.ConInfo
+    Public ReadOnly Property ConInfo() As IConInfo Implements IEnlaceLorvivex.ConInfo
         Get
             Return _ConInfo
         End Get
@@ -297,7 +297,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Método acceso a Indice
     ''' </summary>
-    Public ReadOnly Property IndiceUnico() As IIndiceUnico Implements IEnlaceNotarnet.IndiceUnico
+    Public ReadOnly Property IndiceUnico() As IIndiceUnico Implements IEnlaceLorvivex.IndiceUnico
         Get
             Return _IndiceUnico
         End Get
@@ -306,7 +306,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Direcciones de imágenes
     ''' </summary>
-    Public ReadOnly Property Imagenes() As IImagenes Implements IEnlaceNotarnet.Imagenes
+    Public ReadOnly Property Imagenes() As IImagenes Implements IEnlaceLorvivex.Imagenes
         Get
             Return _Imagenes
         End Get
@@ -315,7 +315,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Acceso a los contadores de impresiones del programa
     ''' </summary>
-    Public ReadOnly Property ContadoresImpresion() As IContadoresImpresion Implements IEnlaceNotarnet.ContadoresImpresion
+    Public ReadOnly Property ContadoresImpresion() As IContadoresImpresion Implements IEnlaceLorvivex.ContadoresImpresion
         Get
             Return _ContadoresImpresion
         End Get
@@ -324,7 +324,7 @@ Public Class ClsEnlaceNotarnet
     ''' <summary>
     ''' Modal: returns only after the dialog is closed. The dialog works on this same instance.
     ''' </summary>
-    Public Sub AbrirConfDirectorios() Implements IEnlaceNotarnet.AbrirConfDirectorios
+    Public Sub AbrirConfDirectorios() Implements IEnlaceLorvivex.AbrirConfDirectorios
         Dim dialogo As New frmConfDirectorios(Me)
         dialogo.ShowDialog()
     End Sub

@@ -2,8 +2,7 @@ Imports IPrileMex
 Imports System.Runtime.InteropServices
 
 
-<Guid("7E346010-854E-4D56-AB74-761BEFC1F309"), ClassInterface(ClassInterfaceType.None), _
-Microsoft.VisualBasic.ComClass(ClsFormatoFecha.ClassId, ClsFormatoFecha.InterfaceId, ClsFormatoFecha.EventsId)> _
+<Microsoft.VisualBasic.ComClass(ClsFormatoFecha.ClassId, ClsFormatoFecha.InterfaceId, ClsFormatoFecha.EventsId)> _
 Public Class ClsFormatoFecha
 	Inherits ClsFormato
 	Implements IPrileMex.IFormatoFecha
@@ -16,7 +15,7 @@ Public Class ClsFormatoFecha
 
 #Region "Contructores"
 
-	Public Sub New(ByVal parent As ClsEnlaceLorvivex)
+	Public Sub New(ByVal parent As ClsEnlaceNotarnet)
 		MyBase.New(parent, "FormatoFecha")
 	End Sub
 
@@ -72,10 +71,10 @@ Public Class ClsFormatoFecha
 #Region "Propiedades de IFormatoFecha"
 	Public Property QuitarAño() As String Implements IFormatoFecha.QuitarAño
 		Get
-			Return InisLorvivex.Lorvivex.ReadEntry(_Seccion, "QuitarAño", "")
+			Return InisNotarnet.Notarnet.ReadEntry(_Seccion, "QuitarAño", "")
 		End Get
 		Set(ByVal Value As String)
-			InisLorvivex.Lorvivex.WriteEntry(_Seccion, "QuitarAño", Value)
+			InisNotarnet.Notarnet.WriteEntry(_Seccion, "QuitarAño", Value)
 		End Set
 	End Property
 

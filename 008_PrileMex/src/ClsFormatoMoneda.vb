@@ -2,8 +2,7 @@ Imports IPrileMex
 Imports System.Runtime.InteropServices
 
 
-<Guid("490C4FAB-ADFD-485E-8BE8-735F9A790EA7"), ClassInterface(ClassInterfaceType.None), _
-Microsoft.VisualBasic.ComClass(ClsFormatoMoneda.ClassId, ClsFormatoMoneda.InterfaceId, ClsFormatoMoneda.EventsId)> _
+<Microsoft.VisualBasic.ComClass(ClsFormatoMoneda.ClassId, ClsFormatoMoneda.InterfaceId, ClsFormatoMoneda.EventsId)> _
 Public Class ClsFormatoMoneda
 	Inherits ClsFormato
 	Implements IPrileMex.IFormatoMoneda
@@ -15,7 +14,7 @@ Public Class ClsFormatoMoneda
 #End Region 'COMClass GUID
 
 #Region "Contructores"
-	Public Sub New(ByVal parent As ClsEnlaceLorvivex)
+	Public Sub New(ByVal parent As ClsEnlaceNotarnet)
 		MyBase.New(parent, "Formato")
 	End Sub
 
@@ -73,10 +72,10 @@ Public Class ClsFormatoMoneda
 #Region "Propiedades de IFormatoMoneda"
 	Public Property NoRepetirEuro() As String Implements IPrileMex.IFormatoMoneda.NoRepetirEuro
 		Get
-			Return InisLorvivex.Lorvivex.ReadEntry("Formato", "NoRepetirEuro", "")
+			Return InisNotarnet.Notarnet.ReadEntry("Formato", "NoRepetirEuro", "")
 		End Get
 		Set(ByVal Value As String)
-			InisLorvivex.Lorvivex.WriteEntry("Formato", "NoRepetirEuro", Value)
+			InisNotarnet.Notarnet.WriteEntry("Formato", "NoRepetirEuro", Value)
 		End Set
 	End Property
 #End Region 'Propiedades de IFormatoMoneda 

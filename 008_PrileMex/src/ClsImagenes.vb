@@ -35,7 +35,7 @@ Public Class ClsImagenes
 
 #Region "Miembros de la interfaz"
 
-    ReadOnly Property notarnet() As String Implements IPrileMex.IImagenes.notarnet
+    ReadOnly Property notarnet() As String Implements IPrileMex.IImagenes.lorvivex
         Get
             ' The file name does not match the property name here. notarnet gives "sicc.bmp",
             ' and Acc2Word below gives "AccAWord.bmp".
@@ -63,7 +63,7 @@ Public Class ClsImagenes
         End Get
     End Property
 
-    ReadOnly Property LogoNotarnet() As String Implements IPrileMex.IImagenes.LogoNotarnet
+    ReadOnly Property LogoNotarnet() As String Implements IPrileMex.IImagenes.LogoLorvivex
         Get
             Return Path.Combine(_parent.Carpetas.Textos, "LogoNotarnet.bmp")
         End Get
@@ -75,7 +75,7 @@ Public Class ClsImagenes
         End Get
     End Property
 
-    ReadOnly Property LogoNotarnetBN() As String Implements IPrileMex.IImagenes.LogoNotarnetBN
+    ReadOnly Property LogoNotarnetBN() As String Implements IPrileMex.IImagenes.LogoLorvivexBN
         Get
             Return Path.Combine(_parent.Carpetas.Fax, "LogoNotarnetBN.bmp")
         End Get

@@ -1,9 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports IPrileMex
 
-<Guid("C08E70A9-A644-43B8-B8A2-FB106322BE1E"), _
-ClassInterface(ClassInterfaceType.None), _
-Microsoft.VisualBasic.ComClass(ClsImpExp.ClassId, ClsImpExp.InterfaceId, ClsImpExp.EventsId)> _
+<Microsoft.VisualBasic.ComClass(ClsImpExp.ClassId, ClsImpExp.InterfaceId, ClsImpExp.EventsId)> _
 Public Class ClsImpExp
     Implements IPrileMex.IImpExp
 
@@ -15,18 +13,18 @@ Public Class ClsImpExp
 
 #Region "Privado"
     <System.Runtime.InteropServices.ComVisible(False)>
-    Friend ReadOnly Property InisLorvivex As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 
 
-    Dim _parent As ClsEnlaceLorvivex = Nothing
+    Dim _parent As ClsEnlaceNotarnet = Nothing
 #End Region 'Declaraciones privadas
 
 #Region "Constructores"
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         MyBase.New()
         _parent = parent
     End Sub
@@ -43,8 +41,8 @@ Public Class ClsImpExp
                 Case TipoDocImpExp.Poliza : strAux = "Polizas"
                 Case Else : Throw New Exception("Tipo de documento no válido: " & tipodoc.ToString)
             End Select
-            If _parent.InisLorvivex.ConfGeneral Is Nothing Then Return ""
-            If Not _parent.InisLorvivex.ConfGeneral.ExisteSeccion(strCUV) Then Return ""
+            If _parent.InisNotarnet.ConfGeneral Is Nothing Then Return ""
+            If Not _parent.InisNotarnet.ConfGeneral.ExisteSeccion(strCUV) Then Return ""
             Return InisLorvivex.ConfGeneral.ReadEntry(strCUV, strAux, "")
         End Get
         Set(ByVal value As String)
@@ -55,7 +53,7 @@ Public Class ClsImpExp
                 Case TipoDocImpExp.Poliza : strAux = "Polizas"
                 Case Else : Throw New Exception("Tipo de documento no válido: " & tipodoc.ToString)
             End Select
-            If _parent.InisLorvivex.ConfGeneral Is Nothing Then _
+            If _parent.InisNotarnet.ConfGeneral Is Nothing Then _
               Throw New Exception("El archivo de configuracion 'ConfiguracionGeneral' no ha sido inicializado")
             InisLorvivex.ConfGeneral.WriteEntry(strCUV, strAux, value)
         End Set

@@ -141,7 +141,7 @@ Public Class ClsImpresoras
     ''' Returns every non-indexed IImpresora property as an array. The order is the one
     ''' reflection reports, which is not guaranteed to follow declaration order.
     ''' </summary>
-    Public ReadOnly Property Impresoras_ComoArray As IPrileMex.IImpresora()
+    Public ReadOnly Property Impresoras_ComoArray As IPrileMex.IImpresora() Implements IPrileMex.IImpresoras.Impresoras_ComoArray
         Get
             ' Starts with an upper bound of -1 (no elements) and grows one slot at a time.
             Dim impresoras(-1) As ClsImpresora

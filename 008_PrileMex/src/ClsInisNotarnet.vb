@@ -8,14 +8,11 @@ Imports IPrileMex
 
 ''' <summary>
 ''' These GUIDs identify the class and its interfaces to registered COM clients, so changing any
-''' of them breaks existing registrations. The Guid attribute repeats the ComClass class ID and
-''' has to stay equal to it.
+''' of them breaks existing registrations.
 ''' </summary>
-<Runtime.InteropServices.ClassInterface(ClassInterfaceType.None)> _
-<System.Runtime.InteropServices.Guid("D506421A-9B42-49B5-8993-02B6B4604D8D")> _
 <ComClass("D506421A-9B42-49B5-8993-02B6B4604D8D", "4C62B55A-F6F2-4FE6-98DC-E20B0419B33A", "4CB6756E-FBA3-4B4C-87BB-8CEB249C43F3")> _
 Public Class ClsInisNotarnet
-    Implements IInisNotarnet
+    Implements IInisLorvivex
 
     ''' <summary>
     ''' There is one instance per application domain, shared by every caller of NewInisNotarnet.
@@ -73,7 +70,7 @@ Public Class ClsInisNotarnet
     ''' Setting this reopens every file. Both constructors set it, so every file field is
     ''' assigned once an instance exists.
     ''' </summary>
-    Public Property DirectorioRaizConf() As String Implements IInisNotarnet.DirectorioRaizConf
+    Public Property DirectorioRaizConf() As String Implements IInisLorvivex.DirectorioRaizConf
         Get
             Return _DirectorioRaizConf
         End Get
@@ -236,31 +233,31 @@ Public Class ClsInisNotarnet
 
     End Function
 
-    Public ReadOnly Property OPER As ClsIni Implements IInisNotarnet.OPER
+    Public ReadOnly Property OPER As ClsIni Implements IInisLorvivex.OPER
         Get
             Return _OPER
         End Get
     End Property
 
-    Public ReadOnly Property Otorgant As ClsIni Implements IInisNotarnet.Otorgant
+    Public ReadOnly Property Otorgant As ClsIni Implements IInisLorvivex.Otorgant
         Get
             Return _Otorgant
         End Get
     End Property
 
-    Public ReadOnly Property Prestamo As ClsIni Implements IInisNotarnet.Prestamo
+    Public ReadOnly Property Prestamo As ClsIni Implements IInisLorvivex.Prestamo
         Get
             Return _Prestamo
         End Get
     End Property
 
-    Public ReadOnly Property Represen As ClsIni Implements IInisNotarnet.Represen
+    Public ReadOnly Property Represen As ClsIni Implements IInisLorvivex.Represen
         Get
             Return _Represen
         End Get
     End Property
 
-    Public ReadOnly Property Sociedad As ClsIni Implements IInisNotarnet.Sociedad
+    Public ReadOnly Property Sociedad As ClsIni Implements IInisLorvivex.Sociedad
         Get
             Return _Sociedad
         End Get
@@ -270,7 +267,7 @@ Public Class ClsInisNotarnet
     ''' <summary>
     ''' This is exposed through the interface type, so the type test in Lista leaves it out.
     ''' </summary>
-    Public ReadOnly Property Notarnet As INotarnetIni Implements IInisNotarnet.Notarnet
+    Public ReadOnly Property Notarnet As ILorvivexIni Implements IInisLorvivex.Lorvivex
         Get
             Return _Notarnet
         End Get
@@ -279,7 +276,7 @@ Public Class ClsInisNotarnet
 
     Dim _Testam As ClsIni = Nothing
 
-    Public ReadOnly Property Testam As ClsIni Implements IInisNotarnet.Testam
+    Public ReadOnly Property Testam As ClsIni Implements IInisLorvivex.Testam
         Get
             Return _Testam
         End Get
@@ -288,7 +285,7 @@ Public Class ClsInisNotarnet
 
     Dim _CompVent As ClsIni = Nothing
 
-    Public ReadOnly Property CompVent As ClsIni Implements IInisNotarnet.CompVent
+    Public ReadOnly Property CompVent As ClsIni Implements IInisLorvivex.CompVent
         Get
             Return _CompVent
         End Get
@@ -296,7 +293,7 @@ Public Class ClsInisNotarnet
 
     Dim _DecHer As ClsIni = Nothing
 
-    Public ReadOnly Property DecHer As ClsIni Implements IInisNotarnet.DecHer
+    Public ReadOnly Property DecHer As ClsIni Implements IInisLorvivex.DecHer
         Get
             Return _DecHer
         End Get
@@ -305,7 +302,7 @@ Public Class ClsInisNotarnet
 
     Dim _DocUni As ClsIni = Nothing
 
-    Public ReadOnly Property DocUni As ClsIni Implements IInisNotarnet.DocUni
+    Public ReadOnly Property DocUni As ClsIni Implements IInisLorvivex.DocUni
         Get
             Return _DocUni
         End Get
@@ -314,7 +311,7 @@ Public Class ClsInisNotarnet
 
     Dim _Escrit As ClsIni = Nothing
 
-    Public ReadOnly Property Escrit As ClsIni Implements IInisNotarnet.Escrit
+    Public ReadOnly Property Escrit As ClsIni Implements IInisLorvivex.Escrit
         Get
             Return _Escrit
         End Get
@@ -323,7 +320,7 @@ Public Class ClsInisNotarnet
 
     Dim _Legitimaciones As ClsIni = Nothing
 
-    Public ReadOnly Property Legitimaciones As ClsIni Implements IInisNotarnet.Legitimaciones
+    Public ReadOnly Property Legitimaciones As ClsIni Implements IInisLorvivex.Legitimaciones
         Get
             Return _Legitimaciones
         End Get
@@ -332,14 +329,14 @@ Public Class ClsInisNotarnet
 
     Dim _ListaCausasComunicacion As ClsIni = Nothing
 
-    Public ReadOnly Property ListaCausasComunicacion As ClsIni Implements IInisNotarnet.ListaCausasComunicacion
+    Public ReadOnly Property ListaCausasComunicacion As ClsIni Implements IInisLorvivex.ListaCausasComunicacion
         Get
             Return _ListaCausasComunicacion
         End Get
     End Property
     Dim _Listamar As ClsIni = Nothing
 
-    Public ReadOnly Property Listamar As ClsIni Implements IInisNotarnet.Listamar
+    Public ReadOnly Property Listamar As ClsIni Implements IInisLorvivex.Listamar
         Get
             Return _Listamar
         End Get
@@ -348,7 +345,7 @@ Public Class ClsInisNotarnet
 
     Dim _M198 As ClsIni = Nothing
 
-    Public ReadOnly Property M198 As ClsIni Implements IInisNotarnet.M198
+    Public ReadOnly Property M198 As ClsIni Implements IInisLorvivex.M198
         Get
             Return _M198
         End Get
@@ -357,7 +354,7 @@ Public Class ClsInisNotarnet
 
     Dim _Notarhis As ClsIni = Nothing
 
-    Public ReadOnly Property Notarhis As ClsIni Implements IInisNotarnet.Notarhis
+    Public ReadOnly Property Notarhis As ClsIni Implements IInisLorvivex.Notarhis
         Get
             Return _Notarhis
         End Get
@@ -366,7 +363,7 @@ Public Class ClsInisNotarnet
 
     Dim _Notaria As ClsIni = Nothing
 
-    Public ReadOnly Property Notaria As ClsIni Implements IInisNotarnet.Notaria
+    Public ReadOnly Property Notaria As ClsIni Implements IInisLorvivex.Notaria
         Get
             Return _Notaria
         End Get
@@ -376,7 +373,7 @@ Public Class ClsInisNotarnet
     Dim _Notarnet As ClsNotarnetIni = Nothing
     Dim _Notaruta As ClsIni = Nothing
 
-    Public ReadOnly Property Notaruta As ClsIni Implements IInisNotarnet.Notaruta
+    Public ReadOnly Property Notaruta As ClsIni Implements IInisLorvivex.Notaruta
         Get
             Return _Notaruta
         End Get
@@ -385,7 +382,7 @@ Public Class ClsInisNotarnet
 
     Dim _Objetos As ClsIni = Nothing
 
-    Public ReadOnly Property Objetos As ClsIni Implements IInisNotarnet.Objetos
+    Public ReadOnly Property Objetos As ClsIni Implements IInisLorvivex.Objetos
         Get
             Return _Objetos
         End Get
@@ -394,7 +391,7 @@ Public Class ClsInisNotarnet
 
     Dim _NiuServidor As ClsIni = Nothing
 
-    Public ReadOnly Property NiuServidor As ClsIni Implements IInisNotarnet.NiuServidor
+    Public ReadOnly Property NiuServidor As ClsIni Implements IInisLorvivex.NiuServidor
         Get
             Return _NiuServidor
         End Get
@@ -403,7 +400,7 @@ Public Class ClsInisNotarnet
 
     Dim _ConfGeneral As ClsIni = Nothing
 
-    Public ReadOnly Property ConfGeneral As ClsIni Implements IInisNotarnet.ConfGeneral
+    Public ReadOnly Property ConfGeneral As ClsIni Implements IInisLorvivex.ConfGeneral
         Get
             Return _ConfGeneral
         End Get
@@ -412,7 +409,7 @@ Public Class ClsInisNotarnet
 
     Dim _ConfLocal As ClsIni = Nothing
 
-    Public ReadOnly Property ConfLocal As ClsIni Implements IInisNotarnet.ConfLocal
+    Public ReadOnly Property ConfLocal As ClsIni Implements IInisLorvivex.ConfLocal
         Get
             Return _ConfLocal
         End Get
@@ -421,7 +418,7 @@ Public Class ClsInisNotarnet
 
     Dim _Fax As ClsIni = Nothing
 
-    Public ReadOnly Property Fax As ClsIni Implements IInisNotarnet.Fax
+    Public ReadOnly Property Fax As ClsIni Implements IInisLorvivex.Fax
         Get
             Return _Fax
         End Get
@@ -430,7 +427,7 @@ Public Class ClsInisNotarnet
 
     Dim _Contadores As ClsIni = Nothing
 
-    Public ReadOnly Property Contadores As ClsIni Implements IInisNotarnet.Contadores
+    Public ReadOnly Property Contadores As ClsIni Implements IInisLorvivex.Contadores
         Get
             Return _Contadores
         End Get
@@ -439,7 +436,7 @@ Public Class ClsInisNotarnet
 
     Dim _Serie As ClsIni = Nothing
 
-    Public ReadOnly Property Serie As ClsIni Implements IInisNotarnet.Serie
+    Public ReadOnly Property Serie As ClsIni Implements IInisLorvivex.Serie
         Get
             Return _Serie
         End Get
@@ -448,7 +445,7 @@ Public Class ClsInisNotarnet
 
     Dim _NtnGarmeVia As ClsIni = Nothing
 
-    Public ReadOnly Property NtnGarmeVia As ClsIni Implements IInisNotarnet.NtnGarmeVia
+    Public ReadOnly Property NtnGarmeVia As ClsIni Implements IInisLorvivex.NtnGarmeVia
         Get
             Return _NtnGarmeVia
         End Get
@@ -460,7 +457,7 @@ Public Class ClsInisNotarnet
     ''' of the same file.
     ''' </summary>
     Public Class ClsNotarnetIni
-        Implements INotarnetIni
+        Implements ILorvivexIni
 
         ''' <summary>
         ''' Each wrapper has its own factory, used only in the constructor.
@@ -476,78 +473,78 @@ Public Class ClsInisNotarnet
         End Sub
 
         Public Function AppPath(Optional ByVal backSlash As Boolean = False) As String Implements _
-            IPrileMex.INotarnetIni.AppPath
+            IPrileMex.ILorvivexIni.AppPath, ClsIni.AppPath
             Return _ini.AppPath(backSlash)
         End Function
 
         Public Function BoolFromStr(ByVal strValor As String) As Boolean Implements _
-            IPrileMex.INotarnetIni.BoolFromStr
+            IPrileMex.ILorvivexIni.BoolFromStr, ClsIni.BoolFromStr
             Return _ini.BoolFromStr(strValor)
         End Function
 
         Public Sub DeleteKey(ByVal sSection As String, Optional ByVal sKey As String = "") Implements _
-            IPrileMex.INotarnetIni.DeleteKey
+            IPrileMex.ILorvivexIni.DeleteKey, ClsIni.DeleteKey
             _ini.DeleteKey(sSection, sKey)
         End Sub
 
         Public Sub DeleteSection(ByVal sSection As String) Implements _
-                    IPrileMex.INotarnetIni.DeleteSection
+                    IPrileMex.ILorvivexIni.DeleteSection, ClsIni.DeleteSection
             ' This is the same as calling DeleteKey with only the section, since its default
             ' key is also "".
             _ini.DeleteKey(sSection, "")
         End Sub
 
         Public Function ExisteEntrada(ByVal sSection As String, ByVal sEntry As String) As Boolean Implements _
-                    IPrileMex.INotarnetIni.ExisteEntrada
+                    IPrileMex.ILorvivexIni.ExisteEntrada, ClsIni.ExisteEntrada
 
             Return _ini.ExisteEntrada(sSection, sEntry)
 
         End Function
 
         Public Function ExisteSeccion(ByVal sSection As String) As Boolean Implements _
-                            IPrileMex.INotarnetIni.ExisteSeccion
+                            IPrileMex.ILorvivexIni.ExisteSeccion, ClsIni.ExisteSeccion
 
             Return _ini.ExisteSeccion(sSection)
 
         End Function
 
-        Public ReadOnly Property Exists As Boolean Implements IPrileMex.INotarnetIni.Exists
+        Public ReadOnly Property Exists As Boolean Implements IPrileMex.ILorvivexIni.Exists, ClsIni.Exists
             Get
                 Return _ini.Exists
             End Get
         End Property
 
-        Public ReadOnly Property Path As String Implements IPrileMex.INotarnetIni.Path
+        Public ReadOnly Property Path As String Implements IPrileMex.ILorvivexIni.Path, ClsIni.Path
             Get
                 Return _ini.Path
             End Get
         End Property
 
         Public Function ReadEntry(ByVal sSection As String, ByVal sKeyName As String, Optional ByVal sDefault As String = "") As String Implements _
-                    IPrileMex.INotarnetIni.ReadEntry
+                    IPrileMex.ILorvivexIni.ReadEntry, ClsIni.ReadEntry
 
             Return _ini.ReadEntry(sSection, sKeyName, sDefault)
 
         End Function
 
         Public Function ReadSection(ByVal sSection As String) As String() Implements _
-                    IPrileMex.INotarnetIni.ReadSection
+                    IPrileMex.ILorvivexIni.ReadSection, ClsIni.ReadSection
 
             Return _ini.ReadSection(sSection)
 
         End Function
 
-        Public Function ReadSections() As String() Implements IPrileMex.INotarnetIni.ReadSections
+        Public Function ReadSections() As String() Implements IPrileMex.ILorvivexIni.ReadSections, ClsIni.ReadSections
 
             Return _ini.ReadSections()
 
         End Function
 
-        Public Function StrFromBool(ByVal bValor As Boolean) As String Implements IPrileMex.INotarnetIni.StrFromBool
+        Public Function StrFromBool(ByVal bValor As Boolean) As String Implements IPrileMex.ILorvivexIni.StrFromBool, ClsIni.StrFromBool
             Return _ini.StrFromBool(bValor)
         End Function
 
-        Public Sub WriteEntry(ByVal sSection As String, ByVal sKeyName As String, ByVal sValue As String) Implements IPrileMex.INotarnetIni.WriteEntry
+        Public Sub WriteEntry(ByVal sSection As String, ByVal sKeyName As String, ByVal sValue As String) Implements IPrileMex.ILorvivexIni.WriteEntry, ClsIni.WriteEntry
             _ini.WriteEntry(sSection, sKeyName, sValue)
         End Sub
 
@@ -556,12 +553,12 @@ Public Class ClsInisNotarnet
         ''' <summary>
         ''' Built once in the constructor and never replaced.
         ''' </summary>
-        Private _seccionOtros As INotarnetIniSeccionOtros
+        Private _seccionOtros As ILorvivexIniSeccionOtros
 
         ''' <summary>
         ''' Accede a la información relativa a las rutas de trabajo disponibles
         ''' </summary>
-        Public ReadOnly Property Otros As INotarnetIniSeccionOtros Implements INotarnetIni.Otros
+        Public ReadOnly Property Otros As ILorvivexIniSeccionOtros Implements ILorvivexIni.Otros
             Get
                 Return _seccionOtros
             End Get
@@ -574,14 +571,15 @@ Public Class ClsInisNotarnet
         ''' flags are kept as strings.
         ''' </summary>
         Public Class ClsSeccionOtros
-            Implements INotarnetIniSeccionOtros
+            Implements ILorvivexIniSeccionOtros
 
+            Const cteNombreSeccion As String = "Otros"
             Dim _ini As ClsIni
             Public Sub New(ByVal Ini As ClsIni)
                 _ini = Ini
             End Sub
 
-            Public Property RutaModelos As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaModelos
+            Public Property RutaModelos As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaModelos
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaModelos", "")
                 End Get
@@ -590,7 +588,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaWord As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaWord
+            Public Property RutaWord As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaWord
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaWord", "")
                 End Get
@@ -604,7 +602,7 @@ Public Class ClsInisNotarnet
             ''' under the parent of RutaDatos. As with RutaDatos, a change takes effect at the
             ''' next set of DirectorioRaizConf.
             ''' </summary>
-            Public Property RutaFax As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaFax
+            Public Property RutaFax As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaFax
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaFax", "")
                 End Get
@@ -613,7 +611,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaProtocolos As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaProtocolos
+            Public Property RutaProtocolos As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaProtocolos
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaProtocolos", "")
                 End Get
@@ -627,7 +625,7 @@ Public Class ClsInisNotarnet
             ''' found, but only when DirectorioRaizConf is next set. Writing it here does not
             ''' reopen those files.
             ''' </summary>
-            Public Property RutaDatos As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaDatos
+            Public Property RutaDatos As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaDatos
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaDatos", "")
                 End Get
@@ -636,7 +634,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaConsejo As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaConsejo
+            Public Property RutaConsejo As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaConsejo
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaConsejo", "")
                 End Get
@@ -645,7 +643,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaWindows As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaWindows
+            Public Property RutaWindows As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaWindows
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaWindows", "")
                 End Get
@@ -654,7 +652,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaGestion As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaGestion
+            Public Property RutaGestion As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaGestion
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaGestion", "")
                 End Get
@@ -664,7 +662,7 @@ Public Class ClsInisNotarnet
             End Property
 
 
-            Public Property RutaDocumentosPreparacion As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaDocumentosPreparacion
+            Public Property RutaDocumentosPreparacion As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaDocumentosPreparacion
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaDocumentosPreparacion", "")
                 End Get
@@ -673,7 +671,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaProcuradores As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaProcuradores
+            Public Property RutaProcuradores As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaProcuradores
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaProcuradores", "")
                 End Get
@@ -682,7 +680,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaBancos As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaBancos
+            Public Property RutaBancos As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaBancos
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaBancos", "")
                 End Get
@@ -691,7 +689,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaSociedades As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaSociedades
+            Public Property RutaSociedades As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaSociedades
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaSociedades", "")
                 End Get
@@ -700,7 +698,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaApoderados As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaApoderados
+            Public Property RutaApoderados As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaApoderados
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaApoderados", "")
                 End Get
@@ -709,7 +707,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaDocumentosComun As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaDocumentosComun
+            Public Property RutaDocumentosComun As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaDocumentosComun
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaDocumentosComun", "")
                 End Get
@@ -718,7 +716,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaTrabajo As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaTrabajo
+            Public Property RutaTrabajo As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaTrabajo
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaTrabajo", "")
                 End Get
@@ -727,7 +725,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaInisWeb As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaInisWeb
+            Public Property RutaInisWeb As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaInisWeb
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaInisWeb", "")
                 End Get
@@ -736,7 +734,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaEstatutos As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaEstatutos
+            Public Property RutaEstatutos As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaEstatutos
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaEstatutos", "")
                 End Get
@@ -745,7 +743,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property Botonesgrandes As String Implements IPrileMex.INotarnetIniSeccionOtros.Botonesgrandes
+            Public Property Botonesgrandes As String Implements IPrileMex.ILorvivexIniSeccionOtros.Botonesgrandes
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "Botonesgrandes", "")
                 End Get
@@ -754,7 +752,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property NOTARIOS As String Implements IPrileMex.INotarnetIniSeccionOtros.NOTARIOS
+            Public Property NOTARIOS As String Implements IPrileMex.ILorvivexIniSeccionOtros.NOTARIOS
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "NOTARIOS", "")
                 End Get
@@ -763,7 +761,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property ETIQUETAS As String Implements IPrileMex.INotarnetIniSeccionOtros.ETIQUETAS
+            Public Property ETIQUETAS As String Implements IPrileMex.ILorvivexIniSeccionOtros.ETIQUETAS
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "ETIQUETAS", "")
                 End Get
@@ -772,7 +770,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property TipoLetra As String Implements IPrileMex.INotarnetIniSeccionOtros.TipoLetra
+            Public Property TipoLetra As String Implements IPrileMex.ILorvivexIniSeccionOtros.TipoLetra
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "TipoLetra", "")
                 End Get
@@ -781,7 +779,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property TamañoLetra As String Implements IPrileMex.INotarnetIniSeccionOtros.TamañoLetra
+            Public Property TamañoLetra As String Implements IPrileMex.ILorvivexIniSeccionOtros.TamañoLetra
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "TamañoLetra", "")
                 End Get
@@ -790,7 +788,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property Interlineado As String Implements IPrileMex.INotarnetIniSeccionOtros.Interlineado
+            Public Property Interlineado As String Implements IPrileMex.ILorvivexIniSeccionOtros.Interlineado
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "Interlineado", "")
                 End Get
@@ -799,7 +797,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property EnPuntos As String Implements IPrileMex.INotarnetIniSeccionOtros.EnPuntos
+            Public Property EnPuntos As String Implements IPrileMex.ILorvivexIniSeccionOtros.EnPuntos
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "EnPuntos", "")
                 End Get
@@ -808,7 +806,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property SelloEncabezado As String Implements IPrileMex.INotarnetIniSeccionOtros.SelloEncabezado
+            Public Property SelloEncabezado As String Implements IPrileMex.ILorvivexIniSeccionOtros.SelloEncabezado
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "SelloEncabezado", "")
                 End Get
@@ -817,7 +815,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property SelloEnFirma As String Implements IPrileMex.INotarnetIniSeccionOtros.SelloEnFirma
+            Public Property SelloEnFirma As String Implements IPrileMex.ILorvivexIniSeccionOtros.SelloEnFirma
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "SelloEnFirma", "")
                 End Get
@@ -826,7 +824,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaCopiasAutorizadas As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaCopiasAutorizadas
+            Public Property RutaCopiasAutorizadas As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaCopiasAutorizadas
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaCopiasAutorizadas", "")
                 End Get
@@ -835,7 +833,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaAyuda As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaAyuda
+            Public Property RutaAyuda As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaAyuda
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaAyuda", "")
                 End Get
@@ -844,7 +842,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaPolizasModelos As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaPolizasModelos
+            Public Property RutaPolizasModelos As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaPolizasModelos
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaPolizasModelos", "")
                 End Get
@@ -856,7 +854,7 @@ Public Class ClsInisNotarnet
             ''' <summary>
             ''' Si viene informado este campo sustituye al .Ini
             ''' </summary>
-            Public Property RutaConfiguradorEscan As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaConfiguradorEscan
+            Public Property RutaConfiguradorEscan As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaConfiguradorEscan
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaConfiguradorEscan", "")
                 End Get
@@ -868,7 +866,7 @@ Public Class ClsInisNotarnet
             ''' <summary>
             ''' Si viene informado este campo sustituye al .Ini
             ''' </summary>
-            Public Property RutaAyudaEscan As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaAyudaEscan
+            Public Property RutaAyudaEscan As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaAyudaEscan
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaAyudaEscan", "")
                 End Get
@@ -877,7 +875,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property Tabulaciones As String Implements IPrileMex.INotarnetIniSeccionOtros.Tabulaciones
+            Public Property Tabulaciones As String Implements IPrileMex.ILorvivexIniSeccionOtros.Tabulaciones
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "Tabulaciones", "")
                 End Get
@@ -886,7 +884,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property PrimeraLinea As String Implements IPrileMex.INotarnetIniSeccionOtros.PrimeraLinea
+            Public Property PrimeraLinea As String Implements IPrileMex.ILorvivexIniSeccionOtros.PrimeraLinea
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "PrimeraLinea", "")
                 End Get
@@ -895,7 +893,7 @@ Public Class ClsInisNotarnet
                 End Set
             End Property
 
-            Public Property RutaFinal As String Implements IPrileMex.INotarnetIniSeccionOtros.RutaFinal
+            Public Property RutaFinal As String Implements IPrileMex.ILorvivexIniSeccionOtros.RutaFinal
                 Get
                     Return _ini.ReadEntry(cteNombreSeccion, "RutaFinal", "")
                 End Get
@@ -916,7 +914,7 @@ Public Class ClsInisNotarnet
     ''' </summary>
     <ComVisible(False)> _
     Public ReadOnly Property Lista() As System.Collections.Generic.List(Of IBelneTro.ClsIni) Implements _
-        IPrileMex.IInisNotarnet.Lista
+        IPrileMex.IInisLorvivex.Lista
         Get
             ' A new list is built on every read, so adding to or removing from it does not
             ' change this object.
@@ -931,7 +929,7 @@ Public Class ClsInisNotarnet
             Dim p As System.Reflection.PropertyInfo
 
             ' Only properties declared exactly as ClsIni are collected, so Notarnet, typed as
-            ' INotarnetIni, is never in the list. A new ClsIni property is picked up without
+            ' ILorvivexIni, is never in the list. A new ClsIni property is picked up without
             ' changing this code. GetProperties does not guarantee any order, so callers must
             ' not rely on positions in the list.
             For Each p In Me.GetType.GetProperties(flags)

@@ -51,7 +51,7 @@ Public Class ClsListaStrings
         End Set
     End Property
 
-    ReadOnly Property Array() As String()
+    ReadOnly Property Array() As String() Implements IPrileMex.IListaStrings.Array
         Get
             Dim strHasta As New StringBuilder("")
             Dim flgLeer As Boolean = False
@@ -97,7 +97,7 @@ Public Class ClsListaStrings
         End Get
     End Property
 
-    ReadOnly Property Lista(Optional ByVal strSeparador As String = ";") As String
+    ReadOnly Property Lista(Optional ByVal strSeparador As String = ";") As String Implements IPrileMex.IListaStrings.Lista
         Get
             Dim strarrLista() As String = Array
             If strarrLista Is Nothing Then

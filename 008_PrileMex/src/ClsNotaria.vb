@@ -2,9 +2,7 @@ Imports System.Runtime.InteropServices
 Imports IPrileMex
 
 
-<Guid("844A7575-B2D1-45A1-A427-F66B9EBB99F4"), _
-ClassInterface(ClassInterfaceType.None), _
-Microsoft.VisualBasic.ComClass(ClsNotaria.ClassId, ClsNotaria.InterfaceId, ClsNotaria.EventsId)> _
+<Microsoft.VisualBasic.ComClass(ClsNotaria.ClassId, ClsNotaria.InterfaceId, ClsNotaria.EventsId)> _
 Public Class ClsNotaria
     Implements IPrileMex.INotaria
 
@@ -16,18 +14,18 @@ Public Class ClsNotaria
 
 #Region "Privado"
     <System.Runtime.InteropServices.ComVisible(False)>
-    Friend ReadOnly Property InisLorvivex As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex As ClsInisNotarnet
         Get
             Return _inisLorvivex
         End Get
     End Property
 
-    Private _inisLorvivex As ClsInisLorvivex = Nothing
+    Private _inisLorvivex As ClsInisNotarnet = Nothing
 
 #End Region 'Declaraciones privadas
 
 #Region "Constructores"
-    Friend Sub New(ByVal inisLorvivex As ClsInisLorvivex)
+    Friend Sub New(ByVal inisLorvivex As ClsInisNotarnet)
         MyBase.New()
         _inisLorvivex = inisLorvivex
     End Sub
@@ -37,113 +35,113 @@ Public Class ClsNotaria
 
     Public Property Nombre As String Implements INotaria.Nombre
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Notaria", "Nombre", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Notaria", "Nombre", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Notaria", "Nombre", value)
+            InisLorvivex.Notarnet.WriteEntry("Notaria", "Nombre", value)
         End Set
     End Property
 
     Public Property Direccion As String Implements INotaria.Direccion
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Notaria", "Direccion", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Notaria", "Direccion", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Notaria", "Direccion", value)
+            InisLorvivex.Notarnet.WriteEntry("Notaria", "Direccion", value)
         End Set
     End Property
 
     Public Property Telefono As String Implements INotaria.Telefono
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Notaria", "Telefono", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Notaria", "Telefono", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Notaria", "Telefono", value)
+            InisLorvivex.Notarnet.WriteEntry("Notaria", "Telefono", value)
         End Set
     End Property
 
     Public Property Fax As String Implements INotaria.Fax
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Notaria", "Fax", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Notaria", "Fax", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Notaria", "Fax", value)
+            InisLorvivex.Notarnet.WriteEntry("Notaria", "Fax", value)
         End Set
     End Property
 
 
     Public Property Localidad_Nombre As String Implements INotaria.Localidad_Nombre
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Localidad", "Localidad", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Localidad", "Localidad", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Localidad", "Localidad", value)
+            InisLorvivex.Notarnet.WriteEntry("Localidad", "Localidad", value)
         End Set
     End Property
 
 
     Public Property Localidad_CodigoINE As String Implements INotaria.Localidad_CodigoINE
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Localidad", "codmunicipio", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Localidad", "codmunicipio", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Localidad", "codmunicipio", value)
+            InisLorvivex.Notarnet.WriteEntry("Localidad", "codmunicipio", value)
         End Set
     End Property
 
 
     Public Property Localidad_CodigoPostal As String Implements INotaria.Localidad_CodigoPostal
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Localidad", "POSTAL", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Localidad", "POSTAL", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Localidad", "POSTAL", value)
+            InisLorvivex.Notarnet.WriteEntry("Localidad", "POSTAL", value)
         End Set
     End Property
 
     Public Property Provincia_Nombre As String Implements INotaria.Provincia_Nombre
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Provincia", "Provincia", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Provincia", "Provincia", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Provincia", "Provincia", value)
+            InisLorvivex.Notarnet.WriteEntry("Provincia", "Provincia", value)
         End Set
     End Property
 
 
     Public Property Provincia_CodigoINE As String Implements INotaria.Provincia_CodigoINE
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Provincia", "CODProvincia", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Provincia", "CODProvincia", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Provincia", "CODProvincia", value)
+            InisLorvivex.Notarnet.WriteEntry("Provincia", "CODProvincia", value)
         End Set
     End Property
 
     Public Property Barrio_Nombre As String Implements INotaria.Barrio_Nombre
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("barrio", "barrio", "")
+            Return InisLorvivex.Notarnet.ReadEntry("barrio", "barrio", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("barrio", "barrio", value)
+            InisLorvivex.Notarnet.WriteEntry("barrio", "barrio", value)
         End Set
     End Property
 
     Public Property Barrio_Codigo As String Implements INotaria.Barrio_Codigo
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("barrio", "codbarrio", "")
+            Return InisLorvivex.Notarnet.ReadEntry("barrio", "codbarrio", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("barrio", "codbarrio", value)
+            InisLorvivex.Notarnet.WriteEntry("barrio", "codbarrio", value)
         End Set
     End Property
 
     Public Property Colegio As String Implements INotaria.Colegio
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Colegio", "Colegio", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Colegio", "Colegio", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Colegio", "Colegio", value)
+            InisLorvivex.Notarnet.WriteEntry("Colegio", "Colegio", value)
         End Set
     End Property
 

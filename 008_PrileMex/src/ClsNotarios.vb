@@ -2,9 +2,7 @@ Imports System.Runtime.InteropServices
 Imports IPrileMex
 Imports IBelneTro
 
-<Guid("8243BE44-2471-47EB-81A0-213BCE629451"), _
-ClassInterface(ClassInterfaceType.None), _
-Microsoft.VisualBasic.ComClass(ClsNotarios.ClassId, ClsNotarios.InterfaceId, ClsNotarios.EventsId)> _
+<Microsoft.VisualBasic.ComClass(ClsNotarios.ClassId, ClsNotarios.InterfaceId, ClsNotarios.EventsId)> _
 Public Class ClsNotarios
     Implements IPrileMex.INotarios
 
@@ -16,13 +14,13 @@ Public Class ClsNotarios
 
 #Region "Privado"
     <System.Runtime.InteropServices.ComVisible(False)>
-    Friend ReadOnly Property InisLorvivex As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex As ClsInisNotarnet
         Get
             Return _inisLorvivex
         End Get
     End Property
 
-    Private _inisLorvivex As ClsInisLorvivex = Nothing
+    Private _inisLorvivex As ClsInisNotarnet = Nothing
 
     <System.Runtime.InteropServices.ComVisible(False)>
     Public ReadOnly Property NtnLibFactory() As ClsVelraNoFactory
@@ -37,7 +35,7 @@ Public Class ClsNotarios
 #End Region 'Declaraciones privadas
 
 #Region "Constructores"
-    Friend Sub New(ByVal inisLorvivex As ClsInisLorvivex)
+    Friend Sub New(ByVal inisLorvivex As ClsInisNotarnet)
         MyBase.New()
         _inisLorvivex = inisLorvivex
     End Sub
@@ -52,7 +50,7 @@ Public Class ClsNotarios
 
             Do
                 numerr = nerror + 1
-                If Not InisLorvivex.Lorvivex.ExisteEntrada("Notarios", "Notario " & numerr) Then Exit Do
+                If Not InisLorvivex.Notarnet.ExisteEntrada("Notarios", "Notario " & numerr) Then Exit Do
                 nerror = numerr
                 numerr += 1
             Loop
@@ -62,55 +60,55 @@ Public Class ClsNotarios
 
     Public Property Nombre(ByVal intNumNotario As Integer) As String Implements INotarios.Nombre
         Get
-            Return _inisLorvivex.Lorvivex.ReadEntry("Notarios", "Notario " & intNumNotario, "")
+            Return _inisLorvivex.Notarnet.ReadEntry("Notarios", "Notario " & intNumNotario, "")
         End Get
         Set(value As String)
-            _inisLorvivex.Lorvivex.WriteEntry("Notarios", "Notario " & intNumNotario, value)
+            _inisLorvivex.Notarnet.WriteEntry("Notarios", "Notario " & intNumNotario, value)
         End Set
     End Property
 
     Public Property NombreCorto(ByVal intNumNotario As Integer) As String Implements INotarios.NombreCorto
         Get
-            Return _inisLorvivex.Lorvivex.ReadEntry("Notarios", "Notario" & intNumNotario & "corto", "")
+            Return _inisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "corto", "")
         End Get
         Set(value As String)
-            _inisLorvivex.Lorvivex.WriteEntry("Notarios", "Notario" & intNumNotario & "corto", value)
+            _inisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "corto", value)
         End Set
     End Property
 
     Public Property Direccion(ByVal intNumNotario As Integer) As String Implements INotarios.Direccion
         Get
-            Return _inisLorvivex.Lorvivex.ReadEntry("Notarios", "Notario" & intNumNotario & "direccion", "")
+            Return _inisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "direccion", "")
         End Get
         Set(ByVal value As String)
-            _inisLorvivex.Lorvivex.WriteEntry("Notarios", "Notario" & intNumNotario & "direccion", value)
+            _inisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "direccion", value)
         End Set
     End Property
 
     Public Property Telefono(ByVal intNumNotario As Integer) As String Implements INotarios.Telefono
         Get
-            Return _inisLorvivex.Lorvivex.ReadEntry("Notarios", "Notario" & intNumNotario & "telefono", "")
+            Return _inisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "telefono", "")
         End Get
         Set(ByVal value As String)
-            _inisLorvivex.Lorvivex.WriteEntry("Notarios", "Notario" & intNumNotario & "telefono", value)
+            _inisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "telefono", value)
         End Set
     End Property
 
     Public Property Fax(ByVal intNumNotario As Integer) As String Implements INotarios.Fax
         Get
-            Return _inisLorvivex.Lorvivex.ReadEntry("Notarios", "Notario" & intNumNotario & "fax", "")
+            Return _inisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "fax", "")
         End Get
         Set(ByVal value As String)
-            _inisLorvivex.Lorvivex.WriteEntry("Notarios", "Notario" & intNumNotario & "fax", value)
+            _inisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "fax", value)
         End Set
     End Property
 
     Public Property Sexo(ByVal intNumNotario As Integer) As String Implements INotarios.Sexo
         Get
-            Return _inisLorvivex.Lorvivex.ReadEntry("Notarios", "sex" & intNumNotario, "")
+            Return _inisLorvivex.Notarnet.ReadEntry("Notarios", "sex" & intNumNotario, "")
         End Get
         Set(ByVal value As String)
-            _inisLorvivex.Lorvivex.WriteEntry("Notarios", "sex" & intNumNotario, value)
+            _inisLorvivex.Notarnet.WriteEntry("Notarios", "sex" & intNumNotario, value)
         End Set
     End Property
 
@@ -120,13 +118,13 @@ Public Class ClsNotarios
             Dim Ruta As ClsPath
 
             Ruta = NtnLibFactory.NewClsPath
-            strAux = Ruta.Combinar2(InisLorvivex.Lorvivex.Otros.RutaConsejo, "sello" & intNumNotario & ".bmp")
+            strAux = Ruta.Combinar2(InisLorvivex.Notarnet.Otros.RutaConsejo, "sello" & intNumNotario & ".bmp")
             If IO.File.Exists(strAux) Then
                 Return strAux
             End If
 
 
-            strAux = Ruta.Combinar2(InisLorvivex.Lorvivex.Otros.RutaFax, "sello" & intNumNotario & ".bmp")
+            strAux = Ruta.Combinar2(InisLorvivex.Notarnet.Otros.RutaFax, "sello" & intNumNotario & ".bmp")
             If IO.File.Exists(strAux) Then
                 Return strAux
             End If
@@ -137,10 +135,10 @@ Public Class ClsNotarios
 
     Public Property Residencia(ByVal intNumNotario As Integer) As String Implements INotarios.Residencia
         Get
-            Return _inisLorvivex.Lorvivex.ReadEntry("Notarios", "Notario" & intNumNotario & "Residencia", "")
+            Return _inisLorvivex.Notarnet.ReadEntry("Notarios", "Notario" & intNumNotario & "Residencia", "")
         End Get
         Set(ByVal value As String)
-            _inisLorvivex.Lorvivex.WriteEntry("Notarios", "Notario" & intNumNotario & "Residencia", value)
+            _inisLorvivex.Notarnet.WriteEntry("Notarios", "Notario" & intNumNotario & "Residencia", value)
         End Set
     End Property
 #End Region 'Interface pública

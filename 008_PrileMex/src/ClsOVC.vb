@@ -4,9 +4,7 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.VisualBasic.FileIO
 Imports IPrileMex
 
-<Guid("821B5E84-A51D-49E3-AA5B-F41FE28C81E0"), _
-ClassInterface(ClassInterfaceType.None), _
-Microsoft.VisualBasic.ComClass(ClsOVC.ClassId, ClsOVC.InterfaceId, ClsOVC.EventsId)> _
+<Microsoft.VisualBasic.ComClass(ClsOVC.ClassId, ClsOVC.InterfaceId, ClsOVC.EventsId)> _
 Public Class ClsOVC
     Implements IPrileMex.IOVC
 
@@ -18,9 +16,9 @@ Public Class ClsOVC
 
 #Region "Privado"
     <System.Runtime.InteropServices.ComVisible(False)>
-    Friend ReadOnly Property InisLorvivex As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
     <System.Runtime.InteropServices.ComVisible(False)>
@@ -29,11 +27,11 @@ Public Class ClsOVC
             Return _parent.NtnLibFactory
         End Get
     End Property
-    Dim _parent As ClsEnlaceLorvivex = Nothing
+    Dim _parent As ClsEnlaceNotarnet = Nothing
 #End Region 'Declaraciones privadas
 
 #Region "Constructores"
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         MyBase.New()
         _parent = parent
     End Sub
@@ -41,12 +39,12 @@ Public Class ClsOVC
 
 #Region "Interface pública"
 
-    Public Property FechaOvcLorvivex As String Implements IOVC.FechaOvcLorvivex
+    Public Property FechaOvcLorvivex As String Implements IOVC.FechaOvcNotarnet
         Get
-            Return _parent.Verificaciones.FechaOvcLorvivex
+            Return _parent.Verificaciones.FechaOvcNotarnet
         End Get
         Set(value As String)
-            _parent.Verificaciones.FechaOvcLorvivex = value
+            _parent.Verificaciones.FechaOvcNotarnet = value
         End Set
     End Property
 

@@ -3,7 +3,7 @@ Option Strict On
 
 
 Imports System
-Imports PrileMex.ClsInisLorvivex
+Imports PrileMex.ClsInisNotarnet
 Imports IPrileMex
 
 ''' <summary>
@@ -20,11 +20,11 @@ Public Class ClsOtrosPolizas
   ''' own. Every getter reads the INI and every setter writes it at once, so instances over the same
   ''' files see each other's changes.
   ''' </summary>
-  Friend Sub New(ByVal inisLorvivex As ClsInisLorvivex)
+  Friend Sub New(ByVal inisLorvivex As ClsInisNotarnet)
     _inis = inisLorvivex
   End Sub
 
-  Private _inis As ClsInisLorvivex
+  Private _inis As ClsInisNotarnet
 
   ''' <summary>
   ''' Every plain property below maps to a key of the same name in section "Poliza" of the Lorvivex
@@ -34,11 +34,11 @@ Public Class ClsOtrosPolizas
   Property DescontarUnFolio() As String _
      Implements IPrileMex.IOtrosPolizas.DescontarUnFolio
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "DescontarUnFolio", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "DescontarUnFolio", Value)
     End Set
   End Property
@@ -46,11 +46,11 @@ Public Class ClsOtrosPolizas
   Property LimpiarCaras() As String _
      Implements IPrileMex.IOtrosPolizas.LimpiarCaras
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "LimpiarCaras", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "LimpiarCaras", Value)
     End Set
   End Property
@@ -62,21 +62,21 @@ Public Class ClsOtrosPolizas
   Property Notarios() As String _
    Implements IPrileMex.IOtrosPolizas.Notarios
     Get
-      Return _inis.Lorvivex.Otros.NOTARIOS
+      Return _inis.Notarnet.Otros.NOTARIOS
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.Otros.NOTARIOS = Value
+      _inis.Notarnet.Otros.NOTARIOS = Value
     End Set
   End Property
 
   Property SelloCopiaSimple() As String _
       Implements IPrileMex.IOtrosPolizas.SelloCopiaSimple
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloCopiaSimple", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloCopiaSimple", Value)
     End Set
   End Property
@@ -84,11 +84,11 @@ Public Class ClsOtrosPolizas
   Property SelloDocumento() As String _
       Implements IPrileMex.IOtrosPolizas.SelloDocumento
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloDocumento", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloDocumento", Value)
     End Set
   End Property
@@ -96,55 +96,55 @@ Public Class ClsOtrosPolizas
   Property SelloTrasladoSimplePos() As String _
      Implements IOtrosPolizas.SelloTrasladoSimplePos
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloTrasladoSimplePos", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloTrasladoSimplePos", Value)
     End Set
   End Property
   Property OrdenFoliosPolizas() As String _
    Implements IOtrosPolizas.OrdenFoliosPolizas
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "OrdenFoliosPolizas", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "OrdenFoliosPolizas", Value)
     End Set
   End Property
   Property RecortarMargenes() As String _
     Implements IOtrosPolizas.RecortarMargenes
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "RecortarMargenes", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "RecortarMargenes", Value)
     End Set
   End Property
   Property SelloGrande() As String _
      Implements IOtrosPolizas.SelloGrande
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloGrande", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloGrande", Value)
     End Set
   End Property
   Property SelloNotarioPie() As String _
       Implements IOtrosPolizas.SelloNotarioPie
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloNotarioPie", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloNotarioPie", Value)
     End Set
   End Property
@@ -152,11 +152,11 @@ Public Class ClsOtrosPolizas
   Property BorrarNota() As String _
       Implements IOtrosPolizas.BorrarNota
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "BorrarNota", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "BorrarNota", Value)
     End Set
   End Property
@@ -164,11 +164,11 @@ Public Class ClsOtrosPolizas
   Property HojaNota() As String _
       Implements IOtrosPolizas.HojaNota
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "HojaNota", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "HojaNota", Value)
     End Set
   End Property
@@ -176,11 +176,11 @@ Public Class ClsOtrosPolizas
   Property Bandeja() As String _
      Implements IOtrosPolizas.Bandeja
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "Bandeja", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Bandeja", Value)
     End Set
   End Property
@@ -192,11 +192,11 @@ Public Class ClsOtrosPolizas
   Property BandejaTest() As String _
       Implements IOtrosPolizas.BandejaTest
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "BandejaTest", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "BandejaTest", Value)
     End Set
   End Property
@@ -204,11 +204,11 @@ Public Class ClsOtrosPolizas
   Property BandejaTestSimple() As String _
       Implements IOtrosPolizas.BandejaTestSimple
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "BandejaTestSimple", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "BandejaTestSimple", Value)
     End Set
   End Property
@@ -216,11 +216,11 @@ Public Class ClsOtrosPolizas
   Property DesglosarA3() As String _
       Implements IOtrosPolizas.DesglosarA3
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "DesglosarA3", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "DesglosarA3", Value)
     End Set
   End Property
@@ -228,11 +228,11 @@ Public Class ClsOtrosPolizas
   Property HuecoAsiento() As String _
      Implements IOtrosPolizas.HuecoAsiento
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "HuecoAsiento", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "HuecoAsiento", Value)
     End Set
   End Property
@@ -240,11 +240,11 @@ Public Class ClsOtrosPolizas
   Property HuecoFecha() As String _
       Implements IOtrosPolizas.HuecoFecha
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "HuecoFecha", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "HuecoFecha", Value)
     End Set
   End Property
@@ -252,11 +252,11 @@ Public Class ClsOtrosPolizas
   Property ImagingPro() As String _
      Implements IOtrosPolizas.ImagingPro
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "ImagingPro", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "ImagingPro", Value)
     End Set
   End Property
@@ -267,11 +267,11 @@ Public Class ClsOtrosPolizas
   Property Impresora() As String _
       Implements IOtrosPolizas.Impresora
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "Impresora", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Impresora", Value)
     End Set
   End Property
@@ -279,11 +279,11 @@ Public Class ClsOtrosPolizas
   Property ImpresoraTest() As String _
      Implements IOtrosPolizas.ImpresoraTest
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "ImpresoraTest", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "ImpresoraTest", Value)
     End Set
   End Property
@@ -291,11 +291,11 @@ Public Class ClsOtrosPolizas
   Property ImpresoraTestSimple() As String _
      Implements IOtrosPolizas.ImpresoraTestSimple
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "ImpresoraTestSimple", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "ImpresoraTestSimple", Value)
     End Set
   End Property
@@ -303,11 +303,11 @@ Public Class ClsOtrosPolizas
   Property ImprimirTestimonios() As String _
       Implements IOtrosPolizas.ImprimirTestimonios
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "ImprimirTestimonios", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "ImprimirTestimonios", Value)
     End Set
   End Property
@@ -315,11 +315,11 @@ Public Class ClsOtrosPolizas
   Property ImprimirIndubitada() As String _
      Implements IOtrosPolizas.ImprimirIndubitada
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "ImprimirIndubitada", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "ImprimirIndubitada", Value)
     End Set
   End Property
@@ -330,11 +330,11 @@ Public Class ClsOtrosPolizas
   Property SaltoPaginasImpares() As String _
       Implements IOtrosPolizas.SaltoPaginasImpares
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SaltoPaginasImpares", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SaltoPaginasImpares", Value)
     End Set
   End Property
@@ -342,11 +342,11 @@ Public Class ClsOtrosPolizas
   Property SaltoPaginasImparesTest() As String _
       Implements IOtrosPolizas.SaltoPaginasImparesTest
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SaltoPaginasImparesTest", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SaltoPaginasImparesTest", Value)
     End Set
   End Property
@@ -354,11 +354,11 @@ Public Class ClsOtrosPolizas
   Property SaltoPaginasImparesSimple() As String _
      Implements IOtrosPolizas.SaltoPaginasImparesSimple
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SaltoPaginasImparesSimple", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SaltoPaginasImparesSimple", Value)
     End Set
   End Property
@@ -366,11 +366,11 @@ Public Class ClsOtrosPolizas
   Property SelloNotaria() As String _
      Implements IOtrosPolizas.SelloNotaria
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloNotaria", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloNotaria", Value)
     End Set
   End Property
@@ -378,11 +378,11 @@ Public Class ClsOtrosPolizas
   Property SelloNotariaSimple() As String _
      Implements IOtrosPolizas.SelloNotariaSimple
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloNotariaSimple", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloNotariaSimple", Value)
     End Set
   End Property
@@ -390,11 +390,11 @@ Public Class ClsOtrosPolizas
   Property SelloNotario() As String _
       Implements IOtrosPolizas.SelloNotario
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloNotario", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloNotario", Value)
     End Set
   End Property
@@ -402,11 +402,11 @@ Public Class ClsOtrosPolizas
   Property SelloNotarioSimple() As String _
       Implements IOtrosPolizas.SelloNotarioSimple
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SelloNotarioSimple", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SelloNotarioSimple", Value)
     End Set
   End Property
@@ -414,11 +414,11 @@ Public Class ClsOtrosPolizas
   Property SolucionarPredeterminada() As String _
       Implements IOtrosPolizas.SolucionarPredeterminada
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "SolucionarPredeterminada", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "SolucionarPredeterminada", Value)
     End Set
   End Property
@@ -426,11 +426,11 @@ Public Class ClsOtrosPolizas
   Property Syncro() As String _
       Implements IOtrosPolizas.Syncro
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "Syncro", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Syncro", Value)
     End Set
   End Property
@@ -438,11 +438,11 @@ Public Class ClsOtrosPolizas
   Property TipoIndubitacionLote() As String _
      Implements IOtrosPolizas.TipoIndubitacionLote
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "TipoIndubitacionLote", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "TipoIndubitacionLote", Value)
     End Set
   End Property
@@ -450,11 +450,11 @@ Public Class ClsOtrosPolizas
   Property TipoIndubitacionRicoh() As String _
       Implements IOtrosPolizas.TipoIndubitacionRicoh
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "TipoIndubitacionRicoh", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "TipoIndubitacionRicoh", Value)
     End Set
   End Property
@@ -466,11 +466,11 @@ Public Class ClsOtrosPolizas
   Property UltimaPestaña() As String _
      Implements IOtrosPolizas.UltimaPestaña
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "UltimaPestaña", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "UltimaPestaña", Value)
     End Set
   End Property
@@ -478,11 +478,11 @@ Public Class ClsOtrosPolizas
   Property VersionWord() As String _
       Implements IOtrosPolizas.VersionWord
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "VersionWord", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "VersionWord", Value)
     End Set
   End Property
@@ -490,11 +490,11 @@ Public Class ClsOtrosPolizas
   Property VerNormalFinCopia() As String _
      Implements IOtrosPolizas.VerNormalFinCopia
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "VerNormalFinCopia", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "VerNormalFinCopia", Value)
     End Set
   End Property
@@ -502,22 +502,22 @@ Public Class ClsOtrosPolizas
 
   Property Foliar() As String Implements IOtrosPolizas.Foliar
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "Foliar", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Foliar", Value)
     End Set
   End Property
 
   Property NoAumentarExpediente() As String Implements IOtrosPolizas.NoAumentarExpediente
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "NoAumentarExpediente", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "NoAumentarExpediente", Value)
     End Set
   End Property
@@ -528,22 +528,22 @@ Public Class ClsOtrosPolizas
   ''' </summary>
   Property DriverTest() As String Implements IOtrosPolizas.DriverTest
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "DriverTest", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "DriverTest", Value)
     End Set
   End Property
 
   Property PortTest() As String Implements IOtrosPolizas.PortTest
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
          "PortTest", "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "PortTest", Value)
     End Set
   End Property
@@ -556,11 +556,11 @@ Public Class ClsOtrosPolizas
   Property BandejaPorNombre(ByVal strNombre As String) As String Implements _
                               IOtrosPolizas.BandejaPorNombre
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
         "Bandeja" & strNombre, "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Bandeja" & strNombre, Value)
     End Set
   End Property
@@ -571,11 +571,11 @@ Public Class ClsOtrosPolizas
   Property DriverPorNombre(ByVal strNombre As String) As String Implements _
                             IOtrosPolizas.DriverPorNombre
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
        "Driver" & strNombre, "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Driver" & strNombre, Value)
     End Set
   End Property
@@ -587,11 +587,11 @@ Public Class ClsOtrosPolizas
   Property ImpresoraPorNombre(ByVal strNombre As String) As String Implements _
                              IOtrosPolizas.ImpresoraPorNombre
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
        "Impresora" & strNombre, "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Impresora" & strNombre, Value)
     End Set
   End Property
@@ -602,11 +602,11 @@ Public Class ClsOtrosPolizas
   Property PortPorNombre(ByVal strNombre As String) As String Implements _
                                  IOtrosPolizas.PortPorNombre
     Get
-      Return _inis.Lorvivex.ReadEntry("Poliza", _
+      Return _inis.Notarnet.ReadEntry("Poliza", _
        "Port" & strNombre, "")
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.WriteEntry("Poliza", _
+      _inis.Notarnet.WriteEntry("Poliza", _
        "Port" & strNombre, Value)
     End Set
   End Property
@@ -643,18 +643,18 @@ Public Class ClsOtrosPolizas
 
   Property SelloEncabezado() As String Implements IOtrosPolizas.SelloEncabezado
     Get
-      Return _inis.Lorvivex.Otros.SelloEncabezado
+      Return _inis.Notarnet.Otros.SelloEncabezado
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.Otros.SelloEncabezado = Value
+      _inis.Notarnet.Otros.SelloEncabezado = Value
     End Set
   End Property
   Property SelloEnFirma() As String Implements IOtrosPolizas.SelloEnFirma
     Get
-      Return _inis.Lorvivex.Otros.SelloEnFirma
+      Return _inis.Notarnet.Otros.SelloEnFirma
     End Get
     Set(ByVal Value As String)
-      _inis.Lorvivex.Otros.SelloEnFirma = Value
+      _inis.Notarnet.Otros.SelloEnFirma = Value
     End Set
   End Property
 

@@ -1,6 +1,6 @@
 Option Strict On
 
-Imports PrileMex.ClsInisLorvivex
+Imports PrileMex.ClsInisNotarnet
 Imports IPrileMex
 
 ''' <summary>
@@ -34,7 +34,7 @@ Public Class ClsPolizas
   End Sub
 
   Private _DirectorioRaizConf As String = Nothing
-  Private _Inis As ClsInisLorvivex = Nothing
+  Private _Inis As ClsInisNotarnet = Nothing
   Private _archivos As ClsArchivosPolizas
   Private _carpetas As ClsCarpetasPolizas
   Private _otros As ClsOtrosPolizas
@@ -52,7 +52,7 @@ Public Class ClsPolizas
       _DirectorioRaizConf = Value
 
       ' _Inis must be created first because the children below are built from it.
-      _Inis = ClsInisLorvivex.NewInisLorvivex(_DirectorioRaizConf)
+      _Inis = ClsInisNotarnet.NewInisNotarnet(_DirectorioRaizConf)
 
       ' Archivos gets Me instead of _Inis, so it reaches the settings through this object.
       _archivos = New ClsArchivosPolizas(Me)

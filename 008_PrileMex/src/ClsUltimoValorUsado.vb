@@ -4,7 +4,7 @@ Imports IPrileMex
 ''' La configuración del "ultimo valor usado al pedir algo"
 ''' </summary>
 ''' <remarks>
-'''   Dim db as PrileMex.IPrileMex.IEnlaceNotarnet
+'''   Dim db as PrileMex.IPrileMex.IEnlaceLorvivex
 '''   db = CreateObject("NotarnetConfig.ClsEnlaceNotarnet")
 '''   db.DirectorioRaizConf = El_directorio_raiz_de_notarnet
 ''' Obtener el último valor usado:

@@ -1,7 +1,7 @@
 Imports IPrileMex
 
 ''' <summary>
-'''  Dim db as PrileMex.IPrileMex.IEnlaceNotarnet
+'''  Dim db as PrileMex.IPrileMex.IEnlaceLorvivex
 '''  db = CreateObject("NotarnetConfig.ClsEnlaceNotarnet")
 '''  db.DirectorioRaizConf = El_directorio_raiz_de_notarnet
 ''' -- Fecha ultima revision del autonumerico

@@ -21,7 +21,7 @@ Public Interface IEnlaceLorvivex
     ReadOnly Property Carpetas() As ICarpetasELorvivex
 
     ReadOnly Property Archivos() As IArchivos
-    ReadOnly Property Otros() As IOtrosELorvivex
+    ReadOnly Property Otros() As IOtrosENotarnet
     ReadOnly Property Notarios() As INotarios
     ReadOnly Property Notaria() As INotaria
     ReadOnly Property Impresoras() As IImpresoras

@@ -7,6 +7,8 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 <Guid("CCD0E20E-7D7E-4d0d-9403-C2F1E8A0E20D")> _
 Public Interface IInisLorvivex
+    Property DirectorioRaizConf() As String
+    <ComVisible(False)> ReadOnly Property Lista() As System.Collections.Generic.List(Of ClsIni)
     ReadOnly Property OPER() As ClsIni
     ReadOnly Property Otorgant() As ClsIni
     ReadOnly Property Prestamo() As ClsIni

@@ -8,4 +8,5 @@ Imports System.Runtime.InteropServices
        Escritura = 1
        Expediente = 2
        Poliza = 3
+       Contrato = 4
    End Enum

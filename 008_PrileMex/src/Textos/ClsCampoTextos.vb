@@ -5,8 +5,6 @@ Namespace Textos
 ''' One text field. Every setter stores the value and raises the Shared Cambio event, even when the
 ''' value is unchanged. So each assignment can make its collection write the whole field.
 ''' </summary>
-<Runtime.InteropServices.Guid("0751955A-0C89-4351-BB12-8EAA647CF950")> _
-<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass("0751955A-0C89-4351-BB12-8EAA647CF950", "98E523DF-63D7-48D7-BBE1-431FCC747735", "FCEF8FD1-4651-4CDF-A084-3A99C442B4BD")> _
 Public Class ClsCampoTextos
     Implements ICampoTextos

@@ -16,7 +16,7 @@ Public Class ClsCamposM198
     ''' Reads and writes go straight to the base. This override only places the ICamposTextos
     ''' implementation on this class and adds no behavior.
     ''' </summary>
-    Public Overloads Overrides Property GuardarCambiosInmediatamente() As Boolean Implements IPrileMex.Textos.ICamposTextos.GuardarCambiosInmediatamente
+    Public Overloads Overrides Property GuardarCambiosInmediatamente() As Boolean Implements IPrileMex.Textos.ICamposTextos.GuardarCambiosInmediatamente, IPrileMex.Textos.ICamposM198.GuardarCambiosInmediatamente
         Get
             Return MyBase.GuardarCambiosInmediatamente
         End Get
@@ -29,13 +29,13 @@ Public Class ClsCamposM198
     ''' Every named property below calls Me.CampoPorNombre, so it runs through this override. Any
     ''' logic added here changes all of them at once.
     ''' </summary>
-    Public Overloads Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorNombre
+    Public Overloads Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorNombre, IPrileMex.Textos.ICamposM198.CampoPorNombre
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
         End Get
     End Property
 
-    Public Overloads Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorId
+    Public Overloads Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorId, IPrileMex.Textos.ICamposM198.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
@@ -44,7 +44,7 @@ Public Class ClsCamposM198
     ''' <summary>
     ''' The count is whatever the base holds. Nothing is added or filtered here.
     ''' </summary>
-    Public Overloads Overrides ReadOnly Property NumeroCampos() As Integer Implements IPrileMex.Textos.ICamposTextos.NumeroCampos
+    Public Overloads Overrides ReadOnly Property NumeroCampos() As Integer Implements IPrileMex.Textos.ICamposTextos.NumeroCampos, IPrileMex.Textos.ICamposM198.NumeroCampos
         Get
             Return MyBase.NumeroCampos()
         End Get
@@ -54,7 +54,7 @@ Public Class ClsCamposM198
     ''' This is the one member whose value differs per set: C_TIPO198 here, C_TIPONOT and C_TIPOOBJ
     ''' in the sibling classes. A new ClsConstantesCampos is built on every read.
     ''' </summary>
-    Public Overloads Overrides ReadOnly Property ConstanteAsociada() As String Implements IPrileMex.Textos.ICamposTextos.ConstanteAsociada
+    Public Overloads Overrides ReadOnly Property ConstanteAsociada() As String Implements IPrileMex.Textos.ICamposTextos.ConstanteAsociada, IPrileMex.Textos.ICamposM198.ConstanteAsociada
         Get
             Return New ClsConstantesCampos().C_TIPO198
         End Get
@@ -315,7 +315,7 @@ Public Class ClsCamposM198
     ''' Both arguments go straight to the base constructor. This class keeps no state of its own, so
     ''' every value returned comes through base members.
     ''' </summary>
-    Public Sub New(ByVal en As PrileMex.ClsEnlaceLorvivex, ByVal ini As IBelneTro.ClsIni)
+    Public Sub New(ByVal en As PrileMex.ClsEnlaceNotarnet, ByVal ini As IBelneTro.ClsIni)
         MyBase.New(en, ini)
     End Sub
 

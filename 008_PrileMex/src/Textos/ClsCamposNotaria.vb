@@ -92,23 +92,23 @@ Public Class ClsCamposNotaria
     ''' <summary>
     ''' Both arguments go straight to the base constructor. This class keeps no state of its own.
     ''' </summary>
-    Public Sub New(ByVal en As PrileMex.ClsEnlaceLorvivex, ByVal ini As IBelneTro.ClsIni)
+    Public Sub New(ByVal en As PrileMex.ClsEnlaceNotarnet, ByVal ini As IBelneTro.ClsIni)
         MyBase.New(en, ini)
     End Sub
 
-    Public Overloads Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorNombre
+    Public Overloads Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorNombre, IPrileMex.Textos.ICamposNotaria.CampoPorNombre
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
         End Get
     End Property
 
-    Public Overloads Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorId
+    Public Overloads Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorId, IPrileMex.Textos.ICamposNotaria.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
     End Property
 
-    Public Overloads Overrides ReadOnly Property NumeroCampos() As Integer Implements IPrileMex.Textos.ICamposTextos.NumeroCampos
+    Public Overloads Overrides ReadOnly Property NumeroCampos() As Integer Implements IPrileMex.Textos.ICamposTextos.NumeroCampos, IPrileMex.Textos.ICamposNotaria.NumeroCampos
         Get
             Return MyBase.NumeroCampos()
         End Get
@@ -118,7 +118,7 @@ Public Class ClsCamposNotaria
     ''' This is the only member whose value differs between the sibling sets: C_TIPONOT here,
     ''' C_TIPO198 and C_TIPOOBJ in the others. A new ClsConstantesCampos is built on every read.
     ''' </summary>
-    Public Overloads Overrides ReadOnly Property ConstanteAsociada() As String Implements IPrileMex.Textos.ICamposTextos.ConstanteAsociada
+    Public Overloads Overrides ReadOnly Property ConstanteAsociada() As String Implements IPrileMex.Textos.ICamposTextos.ConstanteAsociada, IPrileMex.Textos.ICamposNotaria.ConstanteAsociada
         Get
             Return New ClsConstantesCampos().C_TIPONOT
         End Get
@@ -132,7 +132,7 @@ Public Class ClsCamposNotaria
     ''' This delegates unchanged to the base and adds no behavior beyond declaring the ICamposTextos
     ''' implementation on this class.
     ''' </summary>
-    Public Overloads Overrides Property GuardarCambiosInmediatamente() As Boolean Implements IPrileMex.Textos.ICamposTextos.GuardarCambiosInmediatamente
+    Public Overloads Overrides Property GuardarCambiosInmediatamente() As Boolean Implements IPrileMex.Textos.ICamposTextos.GuardarCambiosInmediatamente, IPrileMex.Textos.ICamposNotaria.GuardarCambiosInmediatamente
         Get
             Return MyBase.GuardarCambiosInmediatamente
         End Get

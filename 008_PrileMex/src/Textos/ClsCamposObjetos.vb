@@ -288,7 +288,7 @@ Public Class ClsCamposObjetos
     ''' <summary>
     ''' Both arguments go straight to the base constructor. This class keeps no state of its own.
     ''' </summary>
-    Public Sub New(ByVal en As PrileMex.ClsEnlaceLorvivex, ByVal ini As IBelneTro.ClsIni)
+    Public Sub New(ByVal en As PrileMex.ClsEnlaceNotarnet, ByVal ini As IBelneTro.ClsIni)
         MyBase.New(en, ini)
     End Sub
 
@@ -296,19 +296,19 @@ Public Class ClsCamposObjetos
     ''' Every named property above calls Me.CampoPorNombre, so it runs through this override. Logic
     ''' added here changes all of them at once.
     ''' </summary>
-    Public Overloads Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorNombre
+    Public Overloads Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorNombre, IPrileMex.Textos.ICamposObjetos.CampoPorNombre
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
         End Get
     End Property
 
-    Public Overloads Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorId
+    Public Overloads Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IPrileMex.Textos.ICampoTextos Implements IPrileMex.Textos.ICamposTextos.CampoPorId, IPrileMex.Textos.ICamposObjetos.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
     End Property
 
-    Public Overloads Overrides ReadOnly Property NumeroCampos() As Integer Implements IPrileMex.Textos.ICamposTextos.NumeroCampos
+    Public Overloads Overrides ReadOnly Property NumeroCampos() As Integer Implements IPrileMex.Textos.ICamposTextos.NumeroCampos, IPrileMex.Textos.ICamposObjetos.NumeroCampos
         Get
             Return MyBase.NumeroCampos()
         End Get
@@ -318,7 +318,7 @@ Public Class ClsCamposObjetos
     ''' This is the one member whose value differs per set: C_TIPOOBJ here, C_TIPO198 and C_TIPONOT
     ''' in the sibling classes. A new ClsConstantesCampos is built on every read.
     ''' </summary>
-    Public Overloads Overrides ReadOnly Property ConstanteAsociada() As String Implements IPrileMex.Textos.ICamposTextos.ConstanteAsociada
+    Public Overloads Overrides ReadOnly Property ConstanteAsociada() As String Implements IPrileMex.Textos.ICamposTextos.ConstanteAsociada, IPrileMex.Textos.ICamposObjetos.ConstanteAsociada
         Get
             Return New ClsConstantesCampos().C_TIPOOBJ
         End Get
@@ -336,7 +336,7 @@ Public Class ClsCamposObjetos
     ''' This delegates unchanged to the base and only declares the ICamposTextos implementation on
     ''' this class.
     ''' </summary>
-    Public Overloads Overrides Property GuardarCambiosInmediatamente() As Boolean Implements IPrileMex.Textos.ICamposTextos.GuardarCambiosInmediatamente
+    Public Overloads Overrides Property GuardarCambiosInmediatamente() As Boolean Implements IPrileMex.Textos.ICamposTextos.GuardarCambiosInmediatamente, IPrileMex.Textos.ICamposObjetos.GuardarCambiosInmediatamente
         Get
             Return MyBase.GuardarCambiosInmediatamente
         End Get

@@ -8,8 +8,6 @@ Namespace Textos
 ''' compacts the file first. After that it writes each field back to the file whenever one of its
 ''' properties changes.
 ''' </summary>
-<Runtime.InteropServices.Guid("9735BAFC-A9E5-4B52-B6C4-B32D25BEF643")> _
-<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass("9735BAFC-A9E5-4B52-B6C4-B32D25BEF643", "3D52726E-8F9D-4DE5-A517-3CC1B8F5AC1C", "AA9C6FE0-04BD-48E9-B75D-07940B7D16E8")> _
 Public Class ClsCamposTextos
     Implements ICamposTextos
@@ -181,7 +179,7 @@ Public Class ClsCamposTextos
 
 
     ' Referencia al enlace lorvivex que nos ha generado
-    Private _en As ClsEnlaceLorvivex = Nothing
+    Private _en As ClsEnlaceNotarnet = Nothing
     <System.Runtime.InteropServices.ComVisible(False)> _
     Public ReadOnly Property NtnLibFactory() As ClsVelraNoFactory
         Get
@@ -192,7 +190,7 @@ Public Class ClsCamposTextos
     ''' Reads the fields from ini. Rewriting the file renumbers the ids, so the file is read again
     ''' until a pass finds no gaps.
     ''' </summary>
-    Public Sub New(ByVal en As ClsEnlaceLorvivex, _
+    Public Sub New(ByVal en As ClsEnlaceNotarnet, _
                    ByVal ini As IBelneTro.ClsIni)
         ' This must be set before the loop, because the rewrite creates the new file through
         ' NtnLibFactory, which reads _en.
@@ -375,7 +373,7 @@ Public Class ClsCamposTextos
         End Get
     End Property
 
-    Public Function GetEnumerator() As System.Collections.IEnumerator
+    Public Function GetEnumerator() As System.Collections.IEnumerator Implements ICamposTextos.GetEnumerator, System.Collections.IEnumerable.GetEnumerator
         Return _Campos.GetEnumerator
     End Function
 
