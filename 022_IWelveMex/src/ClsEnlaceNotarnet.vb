@@ -39,25 +39,61 @@ Public Interface ClsCarpetas
     Property Gestion() As String
     Property Fax() As String
     Property Textos() As String
+    Property DocumentosPreparacion() As String
+    ReadOnly Property Peticiones() As String
+    ReadOnly Property Remisiones() As String
+    ReadOnly Property ArchivosAdicionales() As String
+    ReadOnly Property OVC() As String
 End Interface
 
-''' <summary>Nothing in 027 reads a member of these sections: they are handed out as they are.</summary>
 Public Interface ClsArchivos
+    ReadOnly Property Estacion() As String
+    ReadOnly Property NotarioMdb() As String
+    ReadOnly Property ContabilidadMdb() As String
+    ReadOnly Property NotarnetConfigMdb() As String
+    ReadOnly Property BuzonMdb() As String
+    ReadOnly Property ExpedientesMdb() As String
+    ReadOnly Property CvMdb() As String
+    ReadOnly Property BasesDatosNotarnetMdb() As String
+    Property RutaWinWordIni() As String
+    Property BdControlIntervenciones() As String
+    ReadOnly Property Mdw() As String
+    Property NiuXmlOutPut() As String
+    Property NiuXsd() As String
+    Function ConstruirNombrePeticion(ByVal strNombreArchivo As String) As String
+    Function ConstruirNombreRemision(ByVal strNombreArchivo As String) As String
+    Function ConstruirNombreDocPrep(ByVal strNombreArchivo As String) As String
 End Interface
 
 Public Interface ClsImpExp
+    Property CorrespondenciaIdNotario(ByVal strCUV As String, ByVal tipodoc As TipoDocImpExp) As String
 End Interface
 
 Public Interface ClsCV
+    ReadOnly Property DirectorioCv() As String
+    ReadOnly Property PathCvMdb() As String
+    ReadOnly Property BasesDatosLorvivexMdb() As String
+    Function ObtenerUrlActualizaciones(ByRef strUrl As String, ByRef strMensajeError As String) As Boolean
 End Interface
 
 Public Interface ClsConInfo
+    Function GetData(ByVal bd As EnumBaseDatos, ByVal strSQL As String) As Data.DataTable
+    Function FillFromSQL(ByVal dataTable As Data.DataTable, ByVal bd As EnumBaseDatos, ByVal strSQL As String) As Integer
+    Sub Execute(ByVal bd As EnumBaseDatos, ByVal strSQL As String)
+    ReadOnly Property VersionGestionELorvivex() As String
+
+    Enum EnumBaseDatos
+        Notario = 0
+        LorvivexConfig = 1
+    End Enum
 End Interface
 
 Public Interface ClsFormatoFecha
+    Property QuitarAño As String
 End Interface
 
 Public Interface ClsFormatoMoneda
+    Property NoRepetirEuro As String
 End Interface
 
 Public Interface ClsActiveX

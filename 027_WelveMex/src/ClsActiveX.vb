@@ -6,12 +6,10 @@ Imports System.Diagnostics
 Imports System.Globalization
 
 ''' <summary>
-''' The Guid attribute repeats ClassId. COM clients find this class through ClassId, InterfaceId and
+''' COM clients find this class through ClassId, InterfaceId and
 ''' EventsId, so all three must stay unchanged and must agree with each other.
 ''' </summary>
-<System.Runtime.InteropServices.Guid("EF307C72-754F-4533-B691-ACE1438A7508"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsActiveX.ClassId, ClsActiveX.InterfaceId, ClsActiveX.EventsId)> _
+<ComClass(ClsActiveX.ClassId, ClsActiveX.InterfaceId, ClsActiveX.EventsId)> _
 Public Class ClsActiveX
     Implements IWelveMex.ClsActiveX
 
@@ -25,7 +23,7 @@ Public Class ClsActiveX
     '
     ' Publicador del que heredamos
     ' (No puede ser pizá un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _parent As ClsEnlaceLorvivex
+    Private _parent As ClsEnlaceNotarnet
 
 #End Region
 
@@ -34,7 +32,7 @@ Public Class ClsActiveX
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _parent = parent
     End Sub
@@ -42,11 +40,11 @@ Public Class ClsActiveX
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
             ' This is resolved through the parent on every access, so the class keeps no INI state
             ' of its own.
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 #End Region
@@ -58,7 +56,7 @@ Public Class ClsActiveX
         ''' <returns>Cadena vacía si nunca se ha realizado el registro</returns>
         ''' <remarks>Se guarda en LORVIVEX.INI</remarks>
         Get
-            Return InisLorvivex.ConfLocal.ReadEntry("Registrar-ActiveX", "Fecha", "")
+            Return InisNotarnet.ConfLocal.ReadEntry("Registrar-ActiveX", "Fecha", "")
         End Get
         ''' <summary>
         ''' Guarda la fecha del ultimo registro
@@ -66,7 +64,7 @@ Public Class ClsActiveX
         ''' <param name="value">La fecha de último registro, pasar un string vacio si se quiere forzar una nueva comprobación</param>
         ''' <remarks>Se guarda en LORVIVEX.INI</remarks>
         Set(ByVal value As String)
-            InisLorvivex.ConfLocal.WriteEntry("Registrar-ActiveX", "Fecha", value)
+            InisNotarnet.ConfLocal.WriteEntry("Registrar-ActiveX", "Fecha", value)
         End Set
     End Property
     ''' <summary>

@@ -7,9 +7,7 @@ Imports System.IO
 ''' Option Compare Text makes the string = and &lt;&gt; tests in this file case-insensitive. Option
 ''' Strict is off, which lets the late-bound GetCarpetaImagenesNtn call compile.
 ''' </summary>
-<System.Runtime.InteropServices.Guid("F20B8613-F6F2-4EAF-AF88-9ACD8B5FDB00"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsCarpetasDocUni.ClassId, ClsCarpetasDocUni.InterfaceId, ClsCarpetasDocUni.EventsId)> _
+<ComClass(ClsCarpetasDocUni.ClassId, ClsCarpetasDocUni.InterfaceId, ClsCarpetasDocUni.EventsId)> _
 Public Class ClsCarpetasDocUni
     Implements IWelveMex.ClsCarpetasDocUni
 
@@ -23,7 +21,7 @@ Public Class ClsCarpetasDocUni
     '
     ' Publicador del que heredamos
     '
-    Private _Parent As ClsEnlaceLorvivex
+    Private _Parent As ClsEnlaceNotarnet
 
 #End Region
 
@@ -32,7 +30,7 @@ Public Class ClsCarpetasDocUni
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _Parent = parent
     End Sub
@@ -40,9 +38,9 @@ Public Class ClsCarpetasDocUni
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _Parent.InisLorvivex
+            Return _Parent.InisNotarnet
         End Get
     End Property
 #End Region
@@ -59,10 +57,10 @@ Public Class ClsCarpetasDocUni
         '   - Toma la ruta "RutaRaizDocUnidos" de la sección "Raiz"
         '
         Get
-            Return InisLorvivex.DocUni.ReadEntry("Raiz", "RutaRaizDocUnidos", "")
+            Return InisNotarnet.DocUni.ReadEntry("Raiz", "RutaRaizDocUnidos", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.DocUni.WriteEntry("Raiz", "RutaRaizDocUnidos", value)
+            InisNotarnet.DocUni.WriteEntry("Raiz", "RutaRaizDocUnidos", value)
         End Set
     End Property
 
@@ -78,10 +76,10 @@ Public Class ClsCarpetasDocUni
         '   - Lorvivex\Inis\DocUni.inf
         '
         Get
-            Return InisLorvivex.DocUni.ReadEntry("Otros", "RutaDocUnidos", "")
+            Return InisNotarnet.DocUni.ReadEntry("Otros", "RutaDocUnidos", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.DocUni.WriteEntry("Otros", "RutaDocUnidos", value)
+            InisNotarnet.DocUni.WriteEntry("Otros", "RutaDocUnidos", value)
         End Set
     End Property
 
@@ -91,10 +89,10 @@ Public Class ClsCarpetasDocUni
         '   - Lorvivex\Inis\DocUni.inf
         '
         Get
-            Return InisLorvivex.DocUni.ReadEntry("Otros", "RutaTestimonios", "")
+            Return InisNotarnet.DocUni.ReadEntry("Otros", "RutaTestimonios", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.DocUni.WriteEntry("Otros", "RutaTestimonios", value)
+            InisNotarnet.DocUni.WriteEntry("Otros", "RutaTestimonios", value)
         End Set
     End Property
 
@@ -104,10 +102,10 @@ Public Class ClsCarpetasDocUni
         '   - Lorvivex\Inis\DocUni.inf
         '
         Get
-            Return InisLorvivex.DocUni.ReadEntry("Otros", "RutaPolizas", "")
+            Return InisNotarnet.DocUni.ReadEntry("Otros", "RutaPolizas", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.DocUni.WriteEntry("Otros", "RutaPolizas", value)
+            InisNotarnet.DocUni.WriteEntry("Otros", "RutaPolizas", value)
         End Set
     End Property
 
@@ -117,19 +115,19 @@ Public Class ClsCarpetasDocUni
         '   - Lorvivex\Inis\DocUni.inf
         '
         Get
-            Return InisLorvivex.DocUni.ReadEntry("Otros", "RutaProtocolos", "")
+            Return InisNotarnet.DocUni.ReadEntry("Otros", "RutaProtocolos", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.DocUni.WriteEntry("Otros", "RutaProtocolos", value)
+            InisNotarnet.DocUni.WriteEntry("Otros", "RutaProtocolos", value)
         End Set
     End Property
 
     Public Property ProtocolosDesde() As String Implements IWelveMex.ClsCarpetasDocUni.ProtocolosDesde
         Get
-            Return InisLorvivex.DocUni.ReadEntry("Otros", "RutaProtocolosDesdeCD", "")
+            Return InisNotarnet.DocUni.ReadEntry("Otros", "RutaProtocolosDesdeCD", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.DocUni.WriteEntry("Otros", "RutaProtocolosDesdeCD", value)
+            InisNotarnet.DocUni.WriteEntry("Otros", "RutaProtocolosDesdeCD", value)
         End Set
     End Property
 
@@ -137,10 +135,10 @@ Public Class ClsCarpetasDocUni
         Get
             ' The section here is "Documentosadjuntos", not "Otros" like the neighbouring
             ' properties.
-            Return InisLorvivex.DocUni.ReadEntry("Documentosadjuntos", "RutaDocAdjuntos", "")
+            Return InisNotarnet.DocUni.ReadEntry("Documentosadjuntos", "RutaDocAdjuntos", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.DocUni.WriteEntry("Documentosadjuntos", "RutaDocAdjuntos", value)
+            InisNotarnet.DocUni.WriteEntry("Documentosadjuntos", "RutaDocAdjuntos", value)
         End Set
     End Property
 
@@ -174,7 +172,7 @@ Public Class ClsCarpetasDocUni
             End If
 
             ' Leer en DocUni.inf de los Documentos Unidos, la ruta anterior
-            strCarpetaNube = InisLorvivex.DocUni.ReadEntry("Otros", "RutaIdentidad", "")
+            strCarpetaNube = InisNotarnet.DocUni.ReadEntry("Otros", "RutaIdentidad", "")
 
             ' La ruta del módulo identidad tiene prioridad
             If strRutaImport <> "" Then
@@ -182,7 +180,7 @@ Public Class ClsCarpetasDocUni
                 If strRutaImport <> strCarpetaNube Then
                     ' Because comparison is case-insensitive, a path that differs only in letter
                     ' case is not rewritten.
-                    InisLorvivex.DocUni.WriteEntry("Otros", "RutaIdentidad", strRutaImport)
+                    InisNotarnet.DocUni.WriteEntry("Otros", "RutaIdentidad", strRutaImport)
                 End If
 
                 ' Devolver la ruta del modulo identidad
@@ -208,7 +206,7 @@ Public Class ClsCarpetasDocUni
                     ' left untouched and an empty string is returned.
                     If Directory.Exists(strCarpetaNube) Then
                         ' Grabarla en DocUni.inf
-                        InisLorvivex.DocUni.WriteEntry("Otros", "RutaIdentidad", strCarpetaNube)
+                        InisNotarnet.DocUni.WriteEntry("Otros", "RutaIdentidad", strCarpetaNube)
 
                         Return strCarpetaNube
 
@@ -231,7 +229,7 @@ Public Class ClsCarpetasDocUni
 
             End If
 
-            InisLorvivex.DocUni.WriteEntry("Otros", "RutaIdentidad", value)
+            InisNotarnet.DocUni.WriteEntry("Otros", "RutaIdentidad", value)
         End Set
     End Property
 

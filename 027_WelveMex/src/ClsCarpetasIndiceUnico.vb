@@ -7,9 +7,7 @@ Imports System.IO
 ''' Option Strict is off in this file. That is what lets the late-bound Path call on the
 ''' CreateObject result compile.
 ''' </summary>
-<System.Runtime.InteropServices.Guid("8C6B70B8-E485-4401-8AA1-1BE34424C0E2"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsCarpetasIndiceUnico.ClassId, ClsCarpetasIndiceUnico.InterfaceId, ClsCarpetasIndiceUnico.EventsId)> _
+<ComClass(ClsCarpetasIndiceUnico.ClassId, ClsCarpetasIndiceUnico.InterfaceId, ClsCarpetasIndiceUnico.EventsId)> _
 Public Class ClsCarpetasIndiceUnico
     Implements IWelveMex.ClsCarpetasIndiceUnico
 
@@ -23,7 +21,7 @@ Public Class ClsCarpetasIndiceUnico
     '
     ' Publicador del que heredamos
     ' (No puede ser pizá un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _Parent As ClsEnlaceLorvivex
+    Private _Parent As ClsEnlaceNotarnet
 #End Region
 
 #Region "Procedimientos internos"
@@ -31,7 +29,7 @@ Public Class ClsCarpetasIndiceUnico
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _Parent = parent
     End Sub
@@ -39,9 +37,9 @@ Public Class ClsCarpetasIndiceUnico
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _Parent.InisLorvivex
+            Return _Parent.InisNotarnet
         End Get
     End Property
 #End Region
@@ -117,7 +115,7 @@ Public Class ClsCarpetasIndiceUnico
             Dim strCarpet As String = ""
 
             ' Carpeta de puesto
-            strCarpet = InisLorvivex.NiuServidor.ReadEntry("Parametros", "CarpetaPuesto", "")
+            strCarpet = InisNotarnet.NiuServidor.ReadEntry("Parametros", "CarpetaPuesto", "")
 
             ' Si no se encuentra nada en el ini, utilizar la librería
             If strCarpet = "" Then
@@ -142,7 +140,7 @@ Public Class ClsCarpetasIndiceUnico
         Set(ByVal value As String)
             ' Only the INI entry is written. The getter never stores the folders it finds by
             ' fallback, and writing an empty value sends the getter back to its fallbacks.
-            InisLorvivex.NiuServidor.WriteEntry("Parametros", "CarpetaPuesto", value)
+            InisNotarnet.NiuServidor.WriteEntry("Parametros", "CarpetaPuesto", value)
         End Set
     End Property
 

@@ -3,9 +3,7 @@ Option Explicit On
 
 Imports System.IO
 
-<System.Runtime.InteropServices.Guid("39CE102B-FDB6-4B00-9BC1-1F97586D9014"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsCarpetasInstalar.ClassId, ClsCarpetasInstalar.InterfaceId, ClsCarpetasInstalar.EventsId)> _
+<ComClass(ClsCarpetasInstalar.ClassId, ClsCarpetasInstalar.InterfaceId, ClsCarpetasInstalar.EventsId)> _
 Public Class ClsCarpetasInstalar
     Implements IWelveMex.ClsCarpetasInstalar
 
@@ -19,7 +17,7 @@ Public Class ClsCarpetasInstalar
     '
     ' Publicador del que heredamos
     ' (No puede ser pizá un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _Parent As ClsEnlaceLorvivex
+    Private _Parent As ClsEnlaceNotarnet
 #End Region
 
 #Region "Procedimientos internos"
@@ -27,7 +25,7 @@ Public Class ClsCarpetasInstalar
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _Parent = parent
     End Sub
@@ -35,9 +33,9 @@ Public Class ClsCarpetasInstalar
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _Parent.InisLorvivex
+            Return _Parent.InisNotarnet
         End Get
     End Property
 #End Region

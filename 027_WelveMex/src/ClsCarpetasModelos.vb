@@ -3,9 +3,7 @@ Option Explicit On
 
 
 
-<System.Runtime.InteropServices.Guid("E6E5D843-AF22-4C54-9D11-DB14D47E4120"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsCarpetasModelos.ClassId, ClsCarpetasModelos.InterfaceId, ClsCarpetasModelos.EventsId)> _
+<ComClass(ClsCarpetasModelos.ClassId, ClsCarpetasModelos.InterfaceId, ClsCarpetasModelos.EventsId)> _
 Public Class ClsCarpetasModelos
     Implements IWelveMex.ClsCarpetasModelos
 
@@ -19,7 +17,7 @@ Public Class ClsCarpetasModelos
     '
     ' Publicador del que heredamos
     ' (No puede ser pizá un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _Parent As ClsEnlaceLorvivex
+    Private _Parent As ClsEnlaceNotarnet
 #End Region
 
 #Region "Procedimientos internos"
@@ -27,7 +25,7 @@ Public Class ClsCarpetasModelos
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _Parent = parent
     End Sub
@@ -35,9 +33,9 @@ Public Class ClsCarpetasModelos
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _Parent.InisLorvivex
+            Return _Parent.InisNotarnet
         End Get
     End Property
 #End Region
@@ -54,10 +52,10 @@ Public Class ClsCarpetasModelos
         ' del ini de Lorvivex. La GUI se puede utilizar para cambiar esta ruta.
         '
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaModelos", "")
+            Return InisNotarnet.Notarnet.ReadEntry("Otros", "RutaModelos", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaModelos", value)
+            InisNotarnet.Notarnet.WriteEntry("Otros", "RutaModelos", value)
         End Set
     End Property
 
@@ -71,10 +69,10 @@ Public Class ClsCarpetasModelos
         ' de la sección "Otros", para poder establecerla e introducir el cambio en el Servidor
         '
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Otros", "RutaPolizasModelos", "")
+            Return InisNotarnet.Notarnet.ReadEntry("Otros", "RutaPolizasModelos", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Otros", "RutaPolizasModelos", value)
+            InisNotarnet.Notarnet.WriteEntry("Otros", "RutaPolizasModelos", value)
         End Set
     End Property
 #End Region

@@ -3,9 +3,7 @@ Option Explicit On
 
 Imports System.IO
 
-<System.Runtime.InteropServices.Guid("378B4C5E-89B2-45CF-B0DE-D2134C50ED54"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsCarpetasParrafos.ClassId, ClsCarpetasParrafos.InterfaceId, ClsCarpetasParrafos.EventsId)> _
+<ComClass(ClsCarpetasParrafos.ClassId, ClsCarpetasParrafos.InterfaceId, ClsCarpetasParrafos.EventsId)> _
 Public Class ClsCarpetasParrafos
     Implements IWelveMex.ClsCarpetasParrafos
 
@@ -19,7 +17,7 @@ Public Class ClsCarpetasParrafos
     '
     ' Publicador del que heredamos
     ' (No puede ser pizá un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _Parent As ClsEnlaceLorvivex
+    Private _Parent As ClsEnlaceNotarnet
 #End Region
 
 #Region "Procedimientos internos"
@@ -27,7 +25,7 @@ Public Class ClsCarpetasParrafos
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _Parent = parent
     End Sub
@@ -35,9 +33,9 @@ Public Class ClsCarpetasParrafos
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _Parent.InisLorvivex
+            Return _Parent.InisNotarnet
         End Get
     End Property
 #End Region
@@ -49,10 +47,10 @@ Public Class ClsCarpetasParrafos
     ''' </summary>
     Public Property Raiz() As String Implements IWelveMex.ClsCarpetasParrafos.Raiz
         Get
-            Return InisLorvivex.Notarhis.ReadEntry("ruta", "ruta", "")
+            Return InisNotarnet.Notarhis.ReadEntry("ruta", "ruta", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Notarhis.WriteEntry("ruta", "ruta", value)
+            InisNotarnet.Notarhis.WriteEntry("ruta", "ruta", value)
         End Set
     End Property
 

@@ -9,7 +9,7 @@ Imports System.Runtime.InteropServices
 Public Class ClsConstantesCampos
     Implements IWelveMex.Textos.ClsConstantesCampos
 
-    Public Function VerificarConstanteTipo(strNombretipo As String, ByRef strMensajeError As String) As Boolean
+    Public Function VerificarConstanteTipo(strNombretipo As String, ByRef strMensajeError As String) As Boolean Implements IWelveMex.Textos.ClsConstantesCampos.VerificarConstanteTipo
     End Function
 
     ' Constantes Campos Lorvivex

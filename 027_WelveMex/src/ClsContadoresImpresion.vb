@@ -2,9 +2,7 @@ Option Strict On
 Option Explicit On
 
 
-<System.Runtime.InteropServices.Guid("32D2E2A8-09C4-4B90-A033-68E8DE05F8C7"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsContadoresImpresion.ClassId, ClsContadoresImpresion.InterfaceId, ClsContadoresImpresion.EventsId)> _
+<ComClass(ClsContadoresImpresion.ClassId, ClsContadoresImpresion.InterfaceId, ClsContadoresImpresion.EventsId)> _
 Public Class ClsContadoresImpresion
     Implements IWelveMex.ClsContadoresImpresion
 
@@ -18,7 +16,7 @@ Public Class ClsContadoresImpresion
     '
     ' Publicador del que heredamos
     ' (No puede ser pizá un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _Parent As ClsEnlaceLorvivex
+    Private _Parent As ClsEnlaceNotarnet
 #End Region
 
 #Region "Procedimientos internos"
@@ -26,7 +24,7 @@ Public Class ClsContadoresImpresion
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _Parent = parent
     End Sub
@@ -34,9 +32,9 @@ Public Class ClsContadoresImpresion
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _Parent.InisLorvivex
+            Return _Parent.InisNotarnet
         End Get
     End Property
 #End Region
@@ -49,10 +47,10 @@ Public Class ClsContadoresImpresion
     ''' </summary>
     Public Property Serie(ByVal strNombreContador As String) As String Implements IWelveMex.ClsContadoresImpresion.Serie
         Get
-            Return InisLorvivex.Contadores.ReadEntry(strNombreContador, "SERIE", "")
+            Return InisNotarnet.Contadores.ReadEntry(strNombreContador, "SERIE", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Contadores.WriteEntry(strNombreContador, "SERIE", value)
+            InisNotarnet.Contadores.WriteEntry(strNombreContador, "SERIE", value)
         End Set
     End Property
 
@@ -61,10 +59,10 @@ Public Class ClsContadoresImpresion
     ''' </summary>
     Public Property Folio(ByVal strNombreContador As String) As String Implements IWelveMex.ClsContadoresImpresion.Folio
         Get
-            Return InisLorvivex.Contadores.ReadEntry(strNombreContador, "FOLIO", "")
+            Return InisNotarnet.Contadores.ReadEntry(strNombreContador, "FOLIO", "")
         End Get
         Set(ByVal value As String)
-            InisLorvivex.Contadores.WriteEntry(strNombreContador, "FOLIO", value)
+            InisNotarnet.Contadores.WriteEntry(strNombreContador, "FOLIO", value)
         End Set
     End Property
 #End Region

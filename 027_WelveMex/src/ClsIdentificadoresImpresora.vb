@@ -5,9 +5,7 @@ Option Explicit On
 ''' Each property returns fixed text equal to its own name and reads no INI entry, so the values are
 ''' the same on every workstation.
 ''' </summary>
-<System.Runtime.InteropServices.Guid("6F15B779-DC3F-458E-A4B3-9BB990123A1C"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsIdentificadoresImpresora.ClassId, ClsIdentificadoresImpresora.InterfaceId, ClsIdentificadoresImpresora.EventsId)> _
+<ComClass(ClsIdentificadoresImpresora.ClassId, ClsIdentificadoresImpresora.InterfaceId, ClsIdentificadoresImpresora.EventsId)> _
 Public Class ClsIdentificadoresImpresora
     Implements IWelveMex.ClsIdentificadoresImpresora
 
@@ -21,7 +19,7 @@ Public Class ClsIdentificadoresImpresora
     '
     ' Publicador del que heredamos
     ' (No puede ser pizá un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _parent As ClsEnlaceLorvivex
+    Private _parent As ClsEnlaceNotarnet
 #End Region
 
 #Region "Procedimientos internos"
@@ -29,7 +27,7 @@ Public Class ClsIdentificadoresImpresora
     ''' <summary>Inicializador de la clase. Inicializa la referencia al objeto ClsEnlaceLorvivex publicador</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         ' Set the publisher reference
         _parent = parent
 
@@ -38,9 +36,9 @@ Public Class ClsIdentificadoresImpresora
     ''' <summary>Hace que el acceso a la libreria de INIS sea mas corto en el código</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 #End Region

@@ -7,9 +7,7 @@ Imports System.IO
 ''' <summary>
 ''' Each property returns a file path only. Whether the file exists is never checked.
 ''' </summary>
-<System.Runtime.InteropServices.Guid("C0452C6C-DC6D-42FE-B092-4FC4B87CDB86"), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass(ClsImagenes.ClassId, ClsImagenes.InterfaceId, ClsImagenes.EventsId)> _
+<ComClass(ClsImagenes.ClassId, ClsImagenes.InterfaceId, ClsImagenes.EventsId)> _
 Public Class ClsImagenes
     Implements IWelveMex.ClsImagenes
 
@@ -23,23 +21,23 @@ Public Class ClsImagenes
     '
     'Publicador del que herdamos
     '(No puede ser un atributo público que devuelva el objeto publicador, ya que fué publicado como clase Friend)
-    Private _parent As ClsEnlaceLorvivex
+    Private _parent As ClsEnlaceNotarnet
 #End Region
 
 #Region "Procedimientos internos"
     ''' <summary>Inicializador de la clase. Icicializador la referencia del objeto ClsEnlaceLorvivex anterior</summary>
     ''' <param name="parent">Publicador de la clase</param>
     ''' <remarks></remarks>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         _parent = parent
     End Sub
 
     ''' <summary>Hace que el acceso a la libreria de Inis. Sea mas corto en el codigo</summary>
     ''' <remarks></remarks>
     <System.Runtime.InteropServices.ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisNotarnet() As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 #End Region

@@ -345,7 +345,7 @@ Public Class ClsVerificaciones
         End Set
     End Property
 
-    Public Property FechaOvcNotarnet() As String Implements IWelveMex.ClsVerificaciones.FechaOvcNotarnet
+    Public Property FechaOvcNotarnet() As String Implements IWelveMex.ClsVerificaciones.FechaOvcLorvivex
         Get
             Return Me.InisNotarnet.ConfGeneral.ReadEntry("OVC-Notarnet", "Fecha", "")
         End Get

@@ -6,10 +6,10 @@ Public Class ClsAdministradorDirectorios
     Implements IWelveMex.ClsAdministradorDirectorios
 
 #Region "Constructor de la clase"
-    Public Sub New(parent As ClsEnlaceLorvivex)
+    Public Sub New(parent As ClsEnlaceNotarnet)
         _Parent = parent
     End Sub
-    Private _Parent As ClsEnlaceLorvivex
+    Private _Parent As ClsEnlaceNotarnet
     ''' <summary>
     ''' Keyed by the integer value of the AdmDirDirectoriosFijos member.
     ''' </summary>
@@ -28,9 +28,9 @@ Public Class ClsAdministradorDirectorios
 #End Region
 
 #Region "Accesos rápidos a iniCollection referidos al ámbito de la clase"
-    <ComVisible(False)> Friend ReadOnly Property InisLorvivex As ClsInisLorvivex
+    <ComVisible(False)> Friend ReadOnly Property InisNotarnet As ClsInisNotarnet
         Get
-            Return _Parent.InisLorvivex
+            Return _Parent.InisNotarnet
         End Get
     End Property
 #End Region
@@ -39,10 +39,10 @@ Public Class ClsAdministradorDirectorios
     Public Property UsedFlag As String Implements IWelveMex.ClsAdministradorDirectorios.UsedFlag
         Get
             ' Returns "" when the key is absent.
-            Return InisLorvivex.Notaruta.ReadEntry("AdministradorDirectorios", "UsedFlag", "")
+            Return InisNotarnet.Notaruta.ReadEntry("AdministradorDirectorios", "UsedFlag", "")
         End Get
         Set(value As String)
-            InisLorvivex.Notaruta.WriteEntry("AdministradorDirectorios", "UsedFlag", value)
+            InisNotarnet.Notaruta.WriteEntry("AdministradorDirectorios", "UsedFlag", value)
         End Set
     End Property
 
@@ -66,30 +66,30 @@ Public Class ClsAdministradorDirectorios_Entrada
         Get
             ' Keys are the prefix plus the id in section AdministradorDirectorios, so id 3 uses
             ' DirName3, DirPath3 and DirExt3. A missing key reads as "".
-            Return _AdmDir.InisLorvivex.Notaruta.ReadEntry("AdministradorDirectorios", "DirName" & _Id, "")
+            Return _AdmDir.InisNotarnet.Notaruta.ReadEntry("AdministradorDirectorios", "DirName" & _Id, "")
         End Get
         Set(value As String)
-            _AdmDir.InisLorvivex.Notaruta.WriteEntry("AdministradorDirectorios", "DirName" & _Id, value)
+            _AdmDir.InisNotarnet.Notaruta.WriteEntry("AdministradorDirectorios", "DirName" & _Id, value)
         End Set
     End Property
 
     ' Path (ruta) del directorio
     Public Property Path As String Implements IWelveMex.ClsAdministradorDirectorios_Entrada.Path
         Get
-            Return _AdmDir.InisLorvivex.Notaruta.ReadEntry("AdministradorDirectorios", "DirPath" & _Id, "")
+            Return _AdmDir.InisNotarnet.Notaruta.ReadEntry("AdministradorDirectorios", "DirPath" & _Id, "")
         End Get
         Set(value As String)
-            _AdmDir.InisLorvivex.Notaruta.WriteEntry("AdministradorDirectorios", "DirPath" & _Id, value)
+            _AdmDir.InisNotarnet.Notaruta.WriteEntry("AdministradorDirectorios", "DirPath" & _Id, value)
         End Set
     End Property
 
     ' Extensión (mientras no tenga otro uso, opcional, para buscar lista/borrar obsoletos)
     Public Property Extension As String Implements IWelveMex.ClsAdministradorDirectorios_Entrada.Extension
         Get
-            Return _AdmDir.InisLorvivex.Notaruta.ReadEntry("AdministradorDirectorios", "DirExt" & _Id, "")
+            Return _AdmDir.InisNotarnet.Notaruta.ReadEntry("AdministradorDirectorios", "DirExt" & _Id, "")
         End Get
         Set(value As String)
-            _AdmDir.InisLorvivex.Notaruta.WriteEntry("AdministradorDirectorios", "DirExt" & _Id, value)
+            _AdmDir.InisNotarnet.Notaruta.WriteEntry("AdministradorDirectorios", "DirExt" & _Id, value)
         End Set
     End Property
 

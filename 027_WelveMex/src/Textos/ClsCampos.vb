@@ -10,173 +10,173 @@ Namespace Textos
     <ComClass("47B3A0B7-C3BA-434D-ABAE-375264EE343E", "66B72132-F4B2-4919-AADD-079B7857945A", "64E18817-203E-49BD-BD5E-B3A92188488E")> _
     Public Class ClsCampos
         Implements IWelveMex.Textos.ClsCampos
-        Private _Parent As ClsEnlaceLorvivex = Nothing
+        Private _Parent As ClsEnlaceNotarnet = Nothing
         ''' <summary>
         ''' Friend, so only code in this assembly can create the object. Each field set is loaded in
         ''' its own Try, so one bad file does not stop the others from loading.
         ''' </summary>
-        Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+        Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
             _Parent = parent
             Try
                 ' Same pattern for every block below: a CamposException or a missing file writes
                 ' the built-in default and builds once more. Any other error only shows a message,
                 ' and the field stays Nothing, so its property returns Nothing.
-                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
+                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
             Catch ex As CamposException
                 ' The retry on the next line sits inside the Catch with no Try of its own. If the
                 ' rebuilt file still fails, the exception leaves the constructor and no later
                 ' field set is loaded.
-                ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, My.Resources.InisCamposResource.compvent)
-                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
+                ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
+                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, My.Resources.InisCamposResource.compvent)
-                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
+                ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
+                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.CompVent.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.CompVent.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, My.Resources.InisCamposResource.decher)
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+                ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
+                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, My.Resources.InisCamposResource.decher)
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+                ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
+                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.DecHer.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.DecHer.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, My.Resources.InisCamposResource.escrit)
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
+                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, My.Resources.InisCamposResource.escrit)
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
+                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Escrit.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Escrit.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
+                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
+                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Legitimaciones.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Legitimaciones.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
+                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, My.Resources.InisCamposResource.m198)
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
+                ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
+                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, My.Resources.InisCamposResource.m198)
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
+                ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
+                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.M198.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.M198.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, My.Resources.InisCamposResource.notaria)
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
+                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, My.Resources.InisCamposResource.notaria)
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
+                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Notaria.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Notaria.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, My.Resources.InisCamposResource.objetos)
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
+                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, My.Resources.InisCamposResource.objetos)
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
+                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Objetos.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Objetos.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, My.Resources.InisCamposResource.oper)
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+                ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
+                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, My.Resources.InisCamposResource.oper)
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+                ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
+                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.OPER.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.OPER.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
+                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
+                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Otorgant.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Otorgant.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
+                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
+                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Prestamo.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Prestamo.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, My.Resources.InisCamposResource.represen)
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
+                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, My.Resources.InisCamposResource.represen)
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
+                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Represen.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Represen.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
+                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
+                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Sociedad.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Sociedad.Path _
                        & ": " & ex.Message)
             End Try
             Try
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, My.Resources.InisCamposResource.testam)
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
+                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, My.Resources.InisCamposResource.testam)
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
+                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Testam.Path _
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Testam.Path _
                        & ": " & ex.Message)
             End Try
 

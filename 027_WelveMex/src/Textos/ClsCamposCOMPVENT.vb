@@ -6,12 +6,9 @@ Imports IWelveMex
 
 Namespace Textos
 ''' <summary>
-''' COM-visible field set for one document type. With ClassInterfaceType.None, COM clients reach it
-''' only through the implemented ClsCamposCompVent interface, so a member without an Implements
-''' clause is invisible to them. The Guid attribute repeats ClassId, and the two strings must stay
-''' equal.
+''' COM-visible field set for one document type.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None), Guid("9E8A9754-DDA1-4C58-A1D6-F32FF0C9366E"), ComClass(ClsCamposCompVent.ClassId, ClsCamposCompVent.InterfaceId, ClsCamposCompVent.EventsId)> Public Class ClsCamposCompVent
+<ComClass(ClsCamposCompVent.ClassId, ClsCamposCompVent.InterfaceId, ClsCamposCompVent.EventsId)> Public Class ClsCamposCompVent
     Inherits ClsCamposTextos
     Implements IWelveMex.Textos.ClsCamposCompVent
 
@@ -37,10 +34,10 @@ Namespace Textos
 
 
     ''' <summary>
-    ''' Exposed to COM under the interface name GuardarCambiosInmediatamente1. The value is read and
+    ''' Implements the interface's GuardarCambiosInmediatamente. The value is read and
     ''' written through the base property, so this and the base share one setting.
     ''' </summary>
-    Public Shadows Property GuardarCambiosInmediatamente1() As Boolean Implements IWelveMex.Textos.ClsCamposCompVent.GuardarCambiosInmediatamente1
+    Public Shadows Property GuardarCambiosInmediatamente1() As Boolean Implements IWelveMex.Textos.ClsCamposCompVent.GuardarCambiosInmediatamente
         Get
             Return MyBase.GuardarCambiosInmediatamente
         End Get
@@ -52,7 +49,7 @@ Namespace Textos
     ''' Overridden only to pass through to the base lookup. The field properties below call this
     ''' member, so an override in a further subclass changes all of them.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposCompVent.CampoPorNombre
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
         End Get
@@ -60,17 +57,17 @@ Namespace Textos
     ''' <summary>
     ''' The id is a Short, so only ids from -32768 to 32767 can be passed.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposCompVent.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
     End Property
-    Public Overrides ReadOnly Property NumeroCampos() As Integer
+    Public Overrides ReadOnly Property NumeroCampos() As Integer Implements IWelveMex.Textos.ClsCamposCompVent.NumeroCampos
         Get
             Return MyBase.NumeroCampos
         End Get
     End Property
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposCompVent.ConstanteAsociada
         Get
             ' A new ClsConstantesCampos is built on every read. This class reports C_TIPOCOM; each
             ' of the other field sets returns its own constant.

@@ -3,7 +3,7 @@ Imports IBelneTro
 Imports IWelveMex
 
 Namespace Textos
-<ClassInterface(ClassInterfaceType.None), Guid("FE772409-5F0E-445B-A39B-4B853C008739"), ComClass(ClsCamposDecHer.ClassId, ClsCamposDecHer.InterfaceId, ClsCamposDecHer.EventsId)> Public Class ClsCamposDecHer
+<ComClass(ClsCamposDecHer.ClassId, ClsCamposDecHer.InterfaceId, ClsCamposDecHer.EventsId)> Public Class ClsCamposDecHer
     Inherits ClsCamposTextos
     Implements IWelveMex.Textos.ClsCamposDecHer
 
@@ -29,11 +29,11 @@ Namespace Textos
 
 
     ''' <summary>
-    ''' The interface names this member GuardarCambiosInmediatamente1, so COM clients use that name.
+    ''' Implements the interface's GuardarCambiosInmediatamente.
     ''' Reads and writes go straight to the base property, so there is one shared value and no copy
     ''' here.
     ''' </summary>
-    Public Shadows Property GuardarCambiosInmediatamente1() As Boolean Implements IWelveMex.Textos.ClsCamposDecHer.GuardarCambiosInmediatamente1
+    Public Shadows Property GuardarCambiosInmediatamente1() As Boolean Implements IWelveMex.Textos.ClsCamposDecHer.GuardarCambiosInmediatamente
         Get
             Return MyBase.GuardarCambiosInmediatamente
         End Get
@@ -47,7 +47,7 @@ Namespace Textos
     ''' MyBase.CampoPorNombre, they go through this override, and through any override in a
     ''' subclass.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposDecHer.CampoPorNombre
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
         End Get
@@ -55,7 +55,7 @@ Namespace Textos
     ''' <summary>
     ''' Id is limited to the Short range, -32768 to 32767.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposDecHer.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
@@ -64,12 +64,12 @@ Namespace Textos
     ''' The count comes only from the base, so it reflects the fields the base loaded, not the
     ''' number of properties declared in this class.
     ''' </summary>
-    Public Overrides ReadOnly Property NumeroCampos() As Integer
+    Public Overrides ReadOnly Property NumeroCampos() As Integer Implements IWelveMex.Textos.ClsCamposDecHer.NumeroCampos
         Get
             Return MyBase.NumeroCampos
         End Get
     End Property
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposDecHer.ConstanteAsociada
         Get
             ' Each read creates a new ClsConstantesCampos and returns C_TIPOHER, which marks this
             ' field set as distinct from the other three.

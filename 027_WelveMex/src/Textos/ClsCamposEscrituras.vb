@@ -4,11 +4,9 @@ Imports IWelveMex
 
 Namespace Textos
 ''' <summary>
-''' COM-visible field set for one document type. ClassInterfaceType.None means only the
-''' ClsCamposEscrituras interface is exposed, so a new member must also be added there with an
-''' Implements clause to be callable from COM. The Guid attribute must equal ClassId.
+''' COM-visible field set for one document type.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None), Guid("B4D9D81D-4F74-4B0B-837F-1E57CD601751"), ComClass(ClsCamposEscrituras.ClassId, ClsCamposEscrituras.InterfaceId, ClsCamposEscrituras.EventsId)> Public Class ClsCamposEscrituras
+<ComClass(ClsCamposEscrituras.ClassId, ClsCamposEscrituras.InterfaceId, ClsCamposEscrituras.EventsId)> Public Class ClsCamposEscrituras
     Inherits ClsCamposTextos
     Implements IWelveMex.Textos.ClsCamposEscrituras
 
@@ -35,7 +33,7 @@ Namespace Textos
     ''' Pass-through override of the base lookup. The field properties in this class call it through
     ''' virtual dispatch, so an override in a subclass redirects every one of them.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposEscrituras.CampoPorNombre
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
         End Get
@@ -43,7 +41,7 @@ Namespace Textos
     ''' <summary>
     ''' Short parameter: ids outside -32768 to 32767 cannot be passed.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposEscrituras.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
@@ -52,12 +50,12 @@ Namespace Textos
     ''' The count is taken from the base, so it can differ from the number of field properties
     ''' declared below.
     ''' </summary>
-    Public Overrides ReadOnly Property NumeroCampos() As Integer
+    Public Overrides ReadOnly Property NumeroCampos() As Integer Implements IWelveMex.Textos.ClsCamposEscrituras.NumeroCampos
         Get
             Return MyBase.NumeroCampos
         End Get
     End Property
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposEscrituras.ConstanteAsociada
         Get
             ' A fresh ClsConstantesCampos is created on each read. This class returns C_TIPOGES,
             ' and the other three field sets return their own constants.
@@ -69,11 +67,11 @@ Namespace Textos
 #Region "PROPIEDADES CAMPO"
 
     ''' <summary>
-    ''' This is a setting, not a field, although it sits in the field region. COM sees it as
-    ''' GuardarCambiosInmediatamente1, and its value lives in the base property, so setting it here
+    ''' This is a setting, not a field, although it sits in the field region. It implements the
+    ''' interface's GuardarCambiosInmediatamente, and its value lives in the base property, so setting it here
     ''' changes the base value directly.
     ''' </summary>
-    Public Shadows Property GuardarCambiosInmediatamente1() As Boolean Implements IWelveMex.Textos.ClsCamposEscrituras.GuardarCambiosInmediatamente1
+    Public Shadows Property GuardarCambiosInmediatamente1() As Boolean Implements IWelveMex.Textos.ClsCamposEscrituras.GuardarCambiosInmediatamente
         Get
             Return MyBase.GuardarCambiosInmediatamente
         End Get

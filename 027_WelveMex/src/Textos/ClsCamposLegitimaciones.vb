@@ -6,9 +6,9 @@ Namespace Textos
 ''' <summary>
 ''' COM-visible field set. Unlike the other three classes, its general members use Shadows with
 ''' direct Implements clauses instead of Overrides. Through a ClsCamposTextos reference, the base
-''' members run instead of these. The Guid attribute must equal ClassId.
+''' members run instead of these.
 ''' </summary>
-<Guid("2EFAA0D3-541D-48DC-BD29-F5EF1A74CB73"), ClassInterface(ClassInterfaceType.None), ComClass(ClsCamposLegitimaciones.ClassId, ClsCamposLegitimaciones.InterfaceId, ClsCamposLegitimaciones.EventsId)>Public Class ClsCamposLegitimaciones
+<ComClass(ClsCamposLegitimaciones.ClassId, ClsCamposLegitimaciones.InterfaceId, ClsCamposLegitimaciones.EventsId)>Public Class ClsCamposLegitimaciones
     Inherits ClsCamposTextos
     Implements IWelveMex.Textos.ClsCamposLegitimaciones
 

@@ -46,7 +46,7 @@ Public Class ClsCamposM198
     ''' added changes the base's own lookups. The id is a Short, so values above 32767 cannot be
     ''' passed.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposM198.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
@@ -55,7 +55,7 @@ Public Class ClsCamposM198
     ''' <summary>
     ''' The count comes from the base unchanged.
     ''' </summary>
-    Public Overrides ReadOnly Property NumeroCampos() As Integer
+    Public Overrides ReadOnly Property NumeroCampos() As Integer Implements IWelveMex.Textos.ClsCamposM198.NumeroCampos
         Get
             Return MyBase.NumeroCampos
         End Get
@@ -67,7 +67,7 @@ Public Class ClsCamposM198
     ''' and C_TIPOOBJ. A new ClsConstantesCampos is built on every read, including reads inside
     ''' loops.
     ''' </summary>
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposM198.ConstanteAsociada
         Get
             Return (New ClsConstantesCampos).C_TIPO198
 

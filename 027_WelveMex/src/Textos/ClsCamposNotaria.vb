@@ -34,19 +34,19 @@ Public Class ClsCamposNotaria
     ''' This is an override, so base code that calls CampoPorNombre also runs through here.
     ''' CodigoPostal below relies on it returning Nothing for a name that is not found.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposNotaria.CampoPorNombre
 
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
         End Get
     End Property
-    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposNotaria.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
 
     End Property
-    Public Overrides ReadOnly Property NumeroCampos() As Integer
+    Public Overrides ReadOnly Property NumeroCampos() As Integer Implements IWelveMex.Textos.ClsCamposNotaria.NumeroCampos
         Get
             Return MyBase.NumeroCampos
         End Get
@@ -56,7 +56,7 @@ Public Class ClsCamposNotaria
     ''' <summary>
     ''' Marks this collection as the notary record type.
     ''' </summary>
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposNotaria.ConstanteAsociada
         Get
             Return (New ClsConstantesCampos).C_TIPONOT
         End Get

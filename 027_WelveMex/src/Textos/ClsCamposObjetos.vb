@@ -37,7 +37,7 @@ Public Class ClsCamposObjetos
     ''' This is an override, so base code that calls CampoPorNombre also runs through here. Every
     ''' field property in this class depends on it.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposObjetos.CampoPorNombre
 
         Get
             Return MyBase.CampoPorNombre(strnombreCampo)
@@ -47,13 +47,13 @@ Public Class ClsCamposObjetos
     ''' Delegates to the base, and base callers reach this override too. The id is a Short, limited
     ''' to 32767.
     ''' </summary>
-    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos
+    Public Overrides ReadOnly Property CampoPorId(ByVal id As Short) As IWelveMex.Textos.ClsCampoTextos Implements IWelveMex.Textos.ClsCamposObjetos.CampoPorId
         Get
             Return MyBase.CampoPorId(id)
         End Get
 
     End Property
-    Public Overrides ReadOnly Property NumeroCampos() As Integer
+    Public Overrides ReadOnly Property NumeroCampos() As Integer Implements IWelveMex.Textos.ClsCamposObjetos.NumeroCampos
         Get
             Return MyBase.NumeroCampos
         End Get
@@ -64,7 +64,7 @@ Public Class ClsCamposObjetos
     ''' Marks this collection as the property record type. Ciudad, Provincia and CodigoPostal also
     ''' exist on the notary collection but belong to a different object.
     ''' </summary>
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposObjetos.ConstanteAsociada
         Get
             Return (New ClsConstantesCampos).C_TIPOOBJ
         End Get

@@ -4,12 +4,9 @@ Imports System.Runtime.InteropServices
 Namespace Textos
 ''' <summary>
 ''' Field set for powers of attorney. Storage and lookup live in ClsCamposTextos; this class names
-''' the fields and exposes them through its COM interface. The Guid attribute and ClassId hold the
-''' same value and must stay equal, because registered COM clients bind to these GUIDs.
+''' the fields and exposes them through its COM interface.
 ''' </summary>
-<Guid("207B457D-FAB3-4028-A4B7-8D74ED09DD16"), _
-ClassInterface(ClassInterfaceType.None),
-ComClass(ClsCamposRepresentantes.ClassId, ClsCamposRepresentantes.InterfaceId, ClsCamposRepresentantes.EventsId)> _
+<ComClass(ClsCamposRepresentantes.ClassId, ClsCamposRepresentantes.InterfaceId, ClsCamposRepresentantes.EventsId)> _
 Public Class ClsCamposRepresentantes : Inherits ClsCamposTextos
     Implements IWelveMex.Textos.ClsCamposRepresentantes
 
@@ -77,7 +74,7 @@ Public Class ClsCamposRepresentantes : Inherits ClsCamposTextos
     ''' builds a new ClsConstantesCampos. Each sibling set returns its own constant, C_TIPOSOC or
     ''' C_TIPOTES, so this must stay C_TIPOREP.
     ''' </summary>
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposRepresentantes.ConstanteAsociada
         Get
             Return New ClsConstantesCampos().C_TIPOREP
         End Get

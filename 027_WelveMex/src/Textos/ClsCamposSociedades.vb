@@ -3,11 +3,8 @@ Imports System.Runtime.InteropServices
 Namespace Textos
 ''' <summary>
 ''' Field set for company incorporation data. It only names fields and forwards to ClsCamposTextos.
-''' The Guid attribute repeats ClassId, and both must stay unchanged for registered COM clients.
 ''' </summary>
-<Guid("BCC1DC80-393B-4D98-A5AF-58D040800DBB"), _
-ClassInterface(ClassInterfaceType.None),
-ComClass(ClsCamposSociedades.ClassId, ClsCamposSociedades.InterfaceId, ClsCamposSociedades.EventsId)> _
+<ComClass(ClsCamposSociedades.ClassId, ClsCamposSociedades.InterfaceId, ClsCamposSociedades.EventsId)> _
 Public Class ClsCamposSociedades : Inherits ClsCamposTextos
     Implements IWelveMex.Textos.ClsCamposSociedades
 
@@ -71,7 +68,7 @@ Public Class ClsCamposSociedades : Inherits ClsCamposTextos
     ''' Outside the COM interface. A new ClsConstantesCampos is built on each read. C_TIPOSOC must
     ''' differ from the constants returned by the other sets.
     ''' </summary>
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposSociedades.ConstanteAsociada
         Get
             Return New ClsConstantesCampos().C_TIPOSOC
         End Get

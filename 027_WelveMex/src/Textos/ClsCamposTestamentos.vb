@@ -2,12 +2,9 @@ Imports System.Runtime.InteropServices
 
 Namespace Textos
 ''' <summary>
-''' Field set for wills, forwarding everything to ClsCamposTextos. The Guid attribute and ClassId
-''' hold the same value and must stay equal and unchanged for COM clients.
+''' Field set for wills, forwarding everything to ClsCamposTextos.
 ''' </summary>
-<Guid("7AAC4238-2FCA-4F33-AF41-A94511B5454F"), _
-ClassInterface(ClassInterfaceType.None),
-ComClass(ClsCamposTestamentos.ClassId, ClsCamposTestamentos.InterfaceId, ClsCamposTestamentos.EventsId)> _
+<ComClass(ClsCamposTestamentos.ClassId, ClsCamposTestamentos.InterfaceId, ClsCamposTestamentos.EventsId)> _
 Public Class ClsCamposTestamentos : Inherits ClsCamposTextos
     Implements IWelveMex.Textos.ClsCamposTestamentos
 
@@ -69,7 +66,7 @@ Public Class ClsCamposTestamentos : Inherits ClsCamposTextos
     ''' Not on the COM interface. A new ClsConstantesCampos is built per read. C_TIPOTES must stay
     ''' distinct from the other sets' constants.
     ''' </summary>
-    Public Overrides ReadOnly Property ConstanteAsociada() As String
+    Public Overrides ReadOnly Property ConstanteAsociada() As String Implements IWelveMex.Textos.ClsCamposTestamentos.ConstanteAsociada
         Get
             Return New ClsConstantesCampos().C_TIPOTES
         End Get

@@ -144,7 +144,7 @@ Public Class ClsCamposTextos
     End Class
 
 #Region "Constructor y variables de instancia"
-    Private _en As ClsEnlaceLorvivex = Nothing
+    Private _en As ClsEnlaceNotarnet = Nothing
     Private _GuardarCambiosInmediatamente As Boolean = True
     Private _Inicializando As Boolean = True
     <ComVisible(False)> Public ReadOnly Property NtnLibFactory As ClsVelraNoFactory
@@ -152,7 +152,7 @@ Public Class ClsCamposTextos
             Return _en.NtnLibFactory
         End Get
     End Property
-    Public Sub New(en As ClsEnlaceLorvivex, ini As IBelneTro.ClsIni)
+    Public Sub New(en As ClsEnlaceNotarnet, ini As IBelneTro.ClsIni)
         _en = en
         Dim bNumCamposTruncado As Boolean = False
         _Inicializando = True
