@@ -20,6 +20,9 @@ Module Program
             Case "sollara" : SollaRaExample.Run(carpeta)
             Case Else
                 Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|sollara")
+            Case "welvemex" : WelveMexExample.Run(carpeta)
+            Case Else
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|welvemex")
                 Return 1
         End Select
         Return 0
