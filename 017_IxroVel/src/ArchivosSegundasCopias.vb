@@ -5,9 +5,9 @@ Public Class ArchivosSegundasCopias
     Public Const InterfaceId As String = "aba4b2d1-ba4b-4cff-b3ec-4f781c1df722"
     Public Const EventsId As String = "1fe6eeae-db7f-4b9a-8b1e-40c2a072ac24"
 
-    Private _obj As LorvivexConfig.ArchivosSegundasCopias
+    Private _obj As PelleVan.ArchivosSegundasCopias
 
-    Public Sub New(obj As LorvivexConfig.ArchivosSegundasCopias)
+    Public Sub New(obj As PelleVan.ArchivosSegundasCopias)
         _obj = obj
     End Sub
 

@@ -94,7 +94,7 @@ Public Class CampoTextos
     ''' </summary>
     Public ReadOnly Property Parent() As CamposTextos
         Get
-            Return _obj.Parent
+            Return CastCacheHelper.CastCache(_obj.Parent)
         End Get
     End Property
 

@@ -34,19 +34,19 @@ Public Class Campos
 
     Public ReadOnly Property Compraventas() As CamposCompraVentas
         Get
-            Return _obj.Compraventas
+            Return CastCacheHelper.CastCache(_obj.Compraventas)
         End Get
     End Property
 
     Public ReadOnly Property Constantes() As ConstantesCampos
         Get
-            Return _obj.Constantes
+            Return CastCacheHelper.CastCache(_obj.Constantes)
         End Get
     End Property
 
     Public ReadOnly Property Decher() As CamposDecHer
         Get
-            Return _obj.Decher
+            Return CastCacheHelper.CastCache(_obj.Decher)
         End Get
     End Property
 
@@ -55,77 +55,77 @@ Public Class Campos
     ''' returns.
     ''' </summary>
     Public Function DevolverObjetoCampos(ByVal strTipoCampo As String) As CamposTextos
-        Return _obj.DevolverObjetoCampos(strTipoCampo)
+        Return CastCacheHelper.CastCache(_obj.DevolverObjetoCampos(strTipoCampo))
     End Function
 
     Public Function DevolverObjetosCampos() As CamposTextos()
-        Return _obj.DevolverObjetosCampos()
+        Return CastCacheHelper.CastCache(_obj.DevolverObjetosCampos())
     End Function
 
     Public ReadOnly Property Escrituras() As CamposEscrituras
         Get
-            Return _obj.Escrituras
+            Return CastCacheHelper.CastCache(_obj.Escrituras)
         End Get
     End Property
 
     Public ReadOnly Property Legitimaciones() As CamposLegitimaciones
         Get
-            Return _obj.Legitimaciones
+            Return CastCacheHelper.CastCache(_obj.Legitimaciones)
         End Get
     End Property
 
 
     Public ReadOnly Property M198() As CamposM198
         Get
-            Return _obj.M198
+            Return CastCacheHelper.CastCache(_obj.M198)
         End Get
     End Property
 
     Public ReadOnly Property Notaria() As CamposNotaria
         Get
-            Return _obj.Notaria
+            Return CastCacheHelper.CastCache(_obj.Notaria)
         End Get
     End Property
 
     Public ReadOnly Property Objetos() As CamposObjetos
         Get
-            Return _obj.Objetos
+            Return CastCacheHelper.CastCache(_obj.Objetos)
         End Get
     End Property
 
     Public ReadOnly Property Operaciones() As CamposOperaciones
         Get
-            Return _obj.Operaciones
+            Return CastCacheHelper.CastCache(_obj.Operaciones)
         End Get
     End Property
 
     Public ReadOnly Property Otorgantes() As CamposOtorgantes
         Get
-            Return _obj.Otorgantes
+            Return CastCacheHelper.CastCache(_obj.Otorgantes)
         End Get
     End Property
 
     Public ReadOnly Property Prestamo() As CamposPrestamo
         Get
-            Return _obj.Prestamo
+            Return CastCacheHelper.CastCache(_obj.Prestamo)
         End Get
     End Property
 
     Public ReadOnly Property Representantes() As CamposRepresentantes
         Get
-            Return _obj.Representantes
+            Return CastCacheHelper.CastCache(_obj.Representantes)
         End Get
     End Property
 
     Public ReadOnly Property Sociedades() As CamposSociedades
         Get
-            Return _obj.Sociedades
+            Return CastCacheHelper.CastCache(_obj.Sociedades)
         End Get
     End Property
 
     Public ReadOnly Property Testamentos() As CamposTestamentos
         Get
-            Return _obj.Testamentos
+            Return CastCacheHelper.CastCache(_obj.Testamentos)
         End Get
     End Property
 

@@ -20,14 +20,14 @@ Public Class CamposObjetos
     ''' This is the only source of data. No member caches a result in this class, so each read goes
     ''' back to the wrapped object.
     ''' </summary>
-    Private _obj As LorvivexConfig.Textos.ClsCamposObjetos
+    Private _obj As PelleVan.Textos.ClsCamposObjetos
 
 #Region "Constructors"
     ''' <summary>
     ''' The argument is stored without a Nothing check. A missing object shows up as a
     ''' NullReferenceException on the first property read, not here.
     ''' </summary>
-    Public Sub New(ByVal obj As LorvivexConfig.Textos.ClsCamposObjetos)
+    Public Sub New(ByVal obj As PelleVan.Textos.ClsCamposObjetos)
         _obj = obj
     End Sub
 #End Region

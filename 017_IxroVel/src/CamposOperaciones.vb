@@ -19,14 +19,14 @@ Public Class CamposOperaciones
     ''' Every member forwards to this object, so it holds all the state, including the
     ''' save-immediately flag. The wrapper keeps no copy of its own.
     ''' </summary>
-    Private _obj As LorvivexConfig.Textos.ClsCamposOperaciones
+    Private _obj As PelleVan.Textos.ClsCamposOperaciones
 
 #Region "Constructors"
     ''' <summary>
     ''' The argument is not checked. Passing Nothing is accepted here and only fails, with a
     ''' NullReferenceException, on the first member access.
     ''' </summary>
-    Public Sub New(ByVal obj As LorvivexConfig.Textos.ClsCamposOperaciones)
+    Public Sub New(ByVal obj As PelleVan.Textos.ClsCamposOperaciones)
         _obj = obj
     End Sub
 #End Region

@@ -21,14 +21,14 @@ Public Class CamposPrestamo
     ''' Every member delegates to this object. The wrapper holds no field values or settings of its
     ''' own, so two wrappers over the same instance always show the same data.
     ''' </summary>
-    Private _obj As LorvivexConfig.Textos.ClsCamposPrestamo
+    Private _obj As PelleVan.Textos.ClsCamposPrestamo
 
     ''' <summary>
     ''' The only constructor takes an argument, so COM clients cannot create this class themselves;
     ''' they receive instances built by .NET code. The argument is not checked. Passing Nothing is
     ''' accepted here, and every later member access then throws NullReferenceException.
     ''' </summary>
-    Public Sub New(ByVal obj As LorvivexConfig.Textos.ClsCamposPrestamo)
+    Public Sub New(ByVal obj As PelleVan.Textos.ClsCamposPrestamo)
         _obj = obj
     End Sub
 
@@ -301,7 +301,7 @@ Public Class CamposPrestamo
     ''' CampoPorNombre instead.
     ''' </summary>
     Public Function GetEnumerator() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator
-        Return CType(_obj, LorvivexConfig.Textos.ClsCamposTextos).GetEnumerator
+        Return CType(_obj, PelleVan.Textos.ClsCamposTextos).GetEnumerator
     End Function
     ''' <summary>
     ''' The flag is read from and written to the wrapped object, and any saving it triggers happens

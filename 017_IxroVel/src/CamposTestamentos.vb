@@ -27,14 +27,14 @@ Public Class CamposTestamentos
 	''' </summary>
 	Public ReadOnly Property CampoPorId(ByVal id As Short) As CampoTextos
 		Get
-			Return _obj.CampoPorId(id)
+			Return CastCacheHelper.CastCache(_obj.CampoPorId(id))
 		End Get
 	End Property
 
 
 	Public ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As CampoTextos
         Get
-            Return _obj.CampoPorNombre(strnombreCampo)
+            Return CastCacheHelper.CastCache(_obj.CampoPorNombre(strnombreCampo))
         End Get
     End Property
 
@@ -50,37 +50,37 @@ Public Class CamposTestamentos
     ''' </summary>
     Public ReadOnly Property Conyuge() As CampoTextos
 		Get
-			Return _obj.Conyuge
+			Return CastCacheHelper.CastCache(_obj.Conyuge)
 		End Get
 	End Property
 
     Public ReadOnly Property DNI() As CampoTextos
 		Get
-			Return _obj.DNI
+			Return CastCacheHelper.CastCache(_obj.DNI)
 		End Get
 	End Property
 
     Public ReadOnly Property Edad() As CampoTextos
 		Get
-			Return _obj.Edad
+			Return CastCacheHelper.CastCache(_obj.Edad)
 		End Get
 	End Property
 
     Public ReadOnly Property Estado() As CampoTextos
         Get
-            Return _obj.Estado
+            Return CastCacheHelper.CastCache(_obj.Estado)
         End Get
     End Property
 
     Public ReadOnly Property FechaAut() As CampoTextos
         Get
-            Return _obj.FechaAut
+            Return CastCacheHelper.CastCache(_obj.FechaAut)
         End Get
     End Property
 
     Public ReadOnly Property FechaNac() As CampoTextos
 		Get
-			Return _obj.FechaNac
+			Return CastCacheHelper.CastCache(_obj.FechaNac)
 		End Get
 	End Property
 
@@ -107,37 +107,37 @@ Public Class CamposTestamentos
 
     Public ReadOnly Property Hora() As CampoTextos
 		Get
-			Return _obj.Hora
+			Return CastCacheHelper.CastCache(_obj.Hora)
 		End Get
 	End Property
 
     Public ReadOnly Property LugarAut() As CampoTextos
         Get
-            Return _obj.LugarAut
+            Return CastCacheHelper.CastCache(_obj.LugarAut)
         End Get
     End Property
 
     Public ReadOnly Property LugarNac() As CampoTextos
 		Get
-			Return _obj.LugarNac
+			Return CastCacheHelper.CastCache(_obj.LugarNac)
 		End Get
 	End Property
 
     Public ReadOnly Property Madre() As CampoTextos
 		Get
-			Return _obj.Madre
+			Return CastCacheHelper.CastCache(_obj.Madre)
 		End Get
 	End Property
 
     Public ReadOnly Property MuniAut() As CampoTextos
         Get
-            Return _obj.MuniAut
+            Return CastCacheHelper.CastCache(_obj.MuniAut)
         End Get
     End Property
 
  Public ReadOnly Property MuniNac() As CampoTextos
         Get
-            Return _obj.MuniNac
+            Return CastCacheHelper.CastCache(_obj.MuniNac)
         End Get
     End Property
 
@@ -152,43 +152,43 @@ Public Class CamposTestamentos
 
     Public ReadOnly Property NumeroParte() As CampoTextos
         Get
-            Return _obj.NumeroParte
+            Return CastCacheHelper.CastCache(_obj.NumeroParte)
         End Get
     End Property
 
     Public ReadOnly Property Observaciones() As CampoTextos
         Get
-            Return _obj.Observaciones
+            Return CastCacheHelper.CastCache(_obj.Observaciones)
         End Get
     End Property
 
     Public ReadOnly Property Padre() As CampoTextos
         Get
-            Return _obj.Padre
+            Return CastCacheHelper.CastCache(_obj.Padre)
         End Get
     End Property
 
  Public ReadOnly Property ProvAut() As CampoTextos
         Get
-            Return _obj.ProvAut
+            Return CastCacheHelper.CastCache(_obj.ProvAut)
         End Get
     End Property
 
     Public ReadOnly Property ProvNac() As CampoTextos
 		Get
-			Return _obj.ProvNac
+			Return CastCacheHelper.CastCache(_obj.ProvNac)
 		End Get
 	End Property
 
     Public ReadOnly Property REC() As CampoTextos
         Get
-            Return _obj.REC
+            Return CastCacheHelper.CastCache(_obj.REC)
         End Get
     End Property
 
     Public ReadOnly Property Sexo() As CampoTextos
 		Get
-			Return _obj.Sexo
+			Return CastCacheHelper.CastCache(_obj.Sexo)
 		End Get
 	End Property
 

@@ -27,13 +27,13 @@ Public Class CamposTextos
     ''' </summary>
     Public ReadOnly Property CampoPorId(ByVal id As Short) As CampoTextos
         Get
-            Return _obj.CampoPorId(id)
+            Return CastCacheHelper.CastCache(_obj.CampoPorId(id))
         End Get
     End Property
 
     Public ReadOnly Property CampoPorNombre(ByVal strnombreCampo As String) As CampoTextos
         Get
-            Return _obj.CampoPorNombre(strnombreCampo)
+            Return CastCacheHelper.CastCache(_obj.CampoPorNombre(strnombreCampo))
         End Get
     End Property
 

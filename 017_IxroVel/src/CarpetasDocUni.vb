@@ -1,4 +1,4 @@
-Imports LorvivexConfig
+Imports PelleVan
 
 ''' <summary>
 ''' There is no parameterless constructor, so COM clients cannot create this class. It can only be

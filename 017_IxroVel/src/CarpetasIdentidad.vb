@@ -68,7 +68,7 @@ Public Class CarpetasIdentidad
 
     ReadOnly Property DocUni() As CarpetasDocUni
         Get
-            Return CType(_obj.DocUni, CarpetasDocUni)
+            Return CastCacheHelper.CastCache(_obj.DocUni)
         End Get
     End Property
 

@@ -76,7 +76,7 @@ Public Class CarpetasPolizas
 
     ReadOnly Property DocUni() As CarpetasDocUni
         Get
-            Return CType(_obj.DocUni, CarpetasDocUni)
+            Return CastCacheHelper.CastCache(_obj.DocUni)
         End Get
     End Property
 

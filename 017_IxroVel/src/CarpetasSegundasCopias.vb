@@ -9,9 +9,9 @@ Public Class CarpetasSegundasCopias
     ''' Held by reference like the other wrappers. A Nothing passed to New only fails on the first
     ''' member access.
     ''' </summary>
-    Private _obj As LorvivexConfig.CarpetasSegundasCopias
+    Private _obj As PelleVan.CarpetasSegundasCopias
 
-    Public Sub New(obj As LorvivexConfig.CarpetasSegundasCopias)
+    Public Sub New(obj As PelleVan.CarpetasSegundasCopias)
         _obj = obj
     End Sub
 

@@ -18,7 +18,7 @@ Friend Class CastCacheHelper
     Private Shared _ClsImagenes As New Generic.Dictionary(Of PelleVan.ClsImagenes, Imagenes)()
     Private Shared _ClsImpExp As New Generic.Dictionary(Of PelleVan.ClsImpExp, ImpExp)()
     Private Shared _ClsIndiceUnico As New Generic.Dictionary(Of PelleVan.ClsIndiceUnico, IndiceUnico)()
-    Private Shared _ClsOtrosENotarnet As New Generic.Dictionary(Of PelleVan.ClsOtrosENotarnet, OtrosENotarnet)()
+    Private Shared _ClsOtrosENotarnet As New Generic.Dictionary(Of PelleVan.ClsOtrosELorvivex, OtrosENotarnet)()
     Private Shared _ClsOVC As New Generic.Dictionary(Of PelleVan.ClsOVC, OVC)()
     Private Shared _ClsArchivos As New Generic.Dictionary(Of PelleVan.ClsArchivos, Archivos)()
 #End Region
@@ -86,7 +86,7 @@ Friend Class CastCacheHelper
     Private Shared _CarpetasSegundasCopias As New Generic.Dictionary(Of PelleVan.CarpetasSegundasCopias, CarpetasSegundasCopias)()
     Private Shared _ArchivosSegundasCopias As New Generic.Dictionary(Of PelleVan.ArchivosSegundasCopias, ArchivosSegundasCopias)()
     Private Shared _ClsIni As New Generic.Dictionary(Of PelleVan.ClsIni, Ini)()
-    Private Shared _ClsNotarnetIni As New Generic.Dictionary(Of PelleVan.ClsNotarnetIni, NotarnetIni)()
+    Private Shared _ClsNotarnetIni As New Generic.Dictionary(Of PelleVan.ClsLorvivexIni, NotarnetIni)()
     Private Shared _InisNotarnet As New Generic.Dictionary(Of PelleVan.ClsInisNotarnet, InisNotarnet)()
 
     ''' <summary>
@@ -141,7 +141,7 @@ Friend Class CastCacheHelper
 
         Return _ClsIndiceUnico.Item(value)
     End Function
-    Public Shared Function CastCache(ByVal value As PelleVan.ClsOtrosENotarnet) As OtrosENotarnet
+    Public Shared Function CastCache(ByVal value As PelleVan.ClsOtrosELorvivex) As OtrosENotarnet
         If Not _ClsOtrosENotarnet.ContainsKey(value) Then
             _ClsOtrosENotarnet.Add(value, New OtrosENotarnet(value))
         End If
@@ -537,7 +537,7 @@ Friend Class CastCacheHelper
 
         Return _ClsIni.Item(value)
     End Function
-    Public Shared Function CastCache(ByVal value As PelleVan.ClsNotarnetIni) As NotarnetIni
+    Public Shared Function CastCache(ByVal value As PelleVan.ClsLorvivexIni) As NotarnetIni
         If Not _ClsNotarnetIni.ContainsKey(value) Then
             _ClsNotarnetIni.Add(value, New NotarnetIni(value))
         End If

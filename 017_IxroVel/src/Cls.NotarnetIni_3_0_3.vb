@@ -16,17 +16,17 @@ Public Class NotarnetIni
     Public Const EventsId As String = "3dfb7558-6462-46c3-b6bf-d2e48f67dc6f"
 #End Region
 
-    Private _obj As ClsNotarnetIni
+    Private _obj As ClsLorvivexIni
 
     ''' <summary>
     ''' obj is stored unchecked, and if it is Nothing every member fails when called.
     ''' </summary>
-    Public Sub New(ByVal obj As ClsNotarnetIni)
+    Public Sub New(ByVal obj As ClsLorvivexIni)
         _obj = obj
     End Sub
 
     Public Function AppPath(Optional ByVal backSlash As Boolean = False) As String
-        ' Each INI member calls through ClsIni, so ClsNotarnetIni has to convert to ClsIni.
+        ' Each INI member calls through ClsIni, so ClsLorvivexIni has to convert to ClsIni.
         ' Results and errors come from there unchanged.
         AppPath = CType(_obj, ClsIni).AppPath(backSlash)
     End Function

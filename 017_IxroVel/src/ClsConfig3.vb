@@ -2,9 +2,7 @@ Imports System.Runtime.InteropServices
 
 
 '**************************************************************************************************************
-<Guid("1596b3f8-4cc8-4c1d-b9be-08c8202c3124"), _
-         ClassInterfaceAttribute(ClassInterfaceType.None), _
-         ComClass("1596b3f8-4cc8-4c1d-b9be-08c8202c3124", "69646d9c-986e-4a9d-8f53-27eec8637d66", "f273fb84-c66e-4872-9a27-a7ecd6ef7b2d")> _
+<ComClass("1596b3f8-4cc8-4c1d-b9be-08c8202c3124", "69646d9c-986e-4a9d-8f53-27eec8637d66", "f273fb84-c66e-4872-9a27-a7ecd6ef7b2d")> _
 Public Class CarpetasIndiceUnico
 
     ''' <summary>
@@ -102,9 +100,7 @@ Public Class CarpetasIndiceUnico
 
 End Class
 '**************************************************************************************************************
-<Guid("dd7177ce-3b2a-4d17-bb8f-687ce86d97eb"), _
-         ClassInterfaceAttribute(ClassInterfaceType.None), _
-         ComClass("dd7177ce-3b2a-4d17-bb8f-687ce86d97eb", "583afb54-4d8f-4117-bb7c-29d8651f4cac", "d37fa465-4093-4930-ab36-4ede927232d8")> _
+<ComClass("dd7177ce-3b2a-4d17-bb8f-687ce86d97eb", "583afb54-4d8f-4117-bb7c-29d8651f4cac", "d37fa465-4093-4930-ab36-4ede927232d8")> _
 Public Class IndiceUnico
 
     ''' <summary>
@@ -122,7 +118,7 @@ Public Class IndiceUnico
 
     Public ReadOnly Property Carpetas() As CarpetasIndiceUnico
         Get
-            Return _obj.Carpetas
+            Return CastCacheHelper.CastCache(_obj.Carpetas)
         End Get
     End Property
 
@@ -175,9 +171,7 @@ Public Class IndiceUnico
     '**************************************************************************************************************
 End Class
 '**************************************************************************************************************
-<Guid("5dd220c8-e072-443b-ac78-e145174a85dd"), _
-         ClassInterfaceAttribute(ClassInterfaceType.None), _
-         ComClass("5dd220c8-e072-443b-ac78-e145174a85dd", "b296f2d7-945a-4786-b7ee-21099a477b56", "ba7c2ac4-3030-4be0-a595-16bf55410a8d")> _
+<ComClass("5dd220c8-e072-443b-ac78-e145174a85dd", "b296f2d7-945a-4786-b7ee-21099a477b56", "ba7c2ac4-3030-4be0-a595-16bf55410a8d")> _
 Public Class FormatoFecha
 
     ''' <summary>
@@ -254,9 +248,7 @@ Public Class FormatoFecha
 
 End Class
 '**************************************************************************************************************
-<Guid("fe34afa4-b306-4e8c-8bab-eb4aac08e32d"), _
-         ClassInterfaceAttribute(ClassInterfaceType.None), _
-         ComClass("fe34afa4-b306-4e8c-8bab-eb4aac08e32d", "fa72fafb-0f0a-4169-8ba2-b83f74cd2e53", "5da22a8b-2de9-41d0-ae7f-a017d6ab9dd7")> _
+<ComClass("fe34afa4-b306-4e8c-8bab-eb4aac08e32d", "fa72fafb-0f0a-4169-8ba2-b83f74cd2e53", "5da22a8b-2de9-41d0-ae7f-a017d6ab9dd7")> _
 Public Class FormatoMoneda
     ''' <summary>
     ''' The GUIDs must match the ComClass attribute, as in CarpetasIndiceUnico.
@@ -328,9 +320,7 @@ Public Class FormatoMoneda
 
 End Class
 '**************************************************************************************************************
-<Guid("8aa054a6-0ce9-4d49-92dc-6eb1cfa10832"), _
-         ClassInterfaceAttribute(ClassInterfaceType.None), _
-         ComClass("8aa054a6-0ce9-4d49-92dc-6eb1cfa10832", "379d8b8e-5d6b-44b8-b44a-2644d8fb084b", "5cde8200-324d-4104-a95b-389b173a9854")> _
+<ComClass("8aa054a6-0ce9-4d49-92dc-6eb1cfa10832", "379d8b8e-5d6b-44b8-b44a-2644d8fb084b", "5cde8200-324d-4104-a95b-389b173a9854")> _
 Public Class ImpExp
     ''' <summary>
     ''' The GUIDs must match the ComClass attribute, as in CarpetasIndiceUnico.
@@ -361,9 +351,7 @@ Public Class ImpExp
 
 End Class
 '**************************************************************************************************************
-<Guid("708ad416-8b15-4fe6-8deb-0b92d0e1f143"), _
-         ClassInterfaceAttribute(ClassInterfaceType.None), _
-         ComClass("708ad416-8b15-4fe6-8deb-0b92d0e1f143", "8f82499d-12c1-40e1-9f2c-d665e0e92f17", "6c470779-7969-4a02-9d9d-548dd863875c")> _
+<ComClass("708ad416-8b15-4fe6-8deb-0b92d0e1f143", "8f82499d-12c1-40e1-9f2c-d665e0e92f17", "6c470779-7969-4a02-9d9d-548dd863875c")> _
 Public Class ListaStrings
     ''' <summary>
     ''' The GUIDs must match the ComClass attribute, as in CarpetasIndiceUnico.
@@ -422,9 +410,7 @@ Public Class ListaStrings
 
 End Class
 '**************************************************************************************************************
-<Guid("d0659fa5-53fe-431b-9f96-4245980e897c"), _
-         ClassInterfaceAttribute(ClassInterfaceType.None), _
-         ComClass("d0659fa5-53fe-431b-9f96-4245980e897c", "61d6e0ee-e0cc-453a-9099-ec7c1fd9063d", "405e5459-ecfd-4c34-8364-e111d38c1283")> _
+<ComClass("d0659fa5-53fe-431b-9f96-4245980e897c", "61d6e0ee-e0cc-453a-9099-ec7c1fd9063d", "405e5459-ecfd-4c34-8364-e111d38c1283")> _
 Public Class Mensajes
     ''' <summary>
     ''' The GUIDs must match the ComClass attribute, as in CarpetasIndiceUnico.

@@ -1,4 +1,4 @@
-Imports LorvivexConfig
+Imports PelleVan
 
 <ComClass("d3861f88-c62e-44be-a614-425b0ba82e99", "8fdec5a4-738d-49e9-93c5-49040ec7ebb4", "51678464-7778-4160-b19b-c29a7d4c15f6")> _
 Public Class ContadoresImpresion

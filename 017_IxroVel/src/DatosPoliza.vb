@@ -32,7 +32,7 @@ Public Class DatosPoliza
 
     ReadOnly Property DatosTestimonio() As DatosTestimonio
         Get
-            Return CType(_obj.DatosTestimonio, DatosTestimonio)
+            Return CastCacheHelper.CastCache(_obj.DatosTestimonio)
         End Get
     End Property
 

@@ -172,7 +172,7 @@ Public Class DatosTestimonio
         Get
             ' Returns the owning DatosPoliza. DatosPoliza.DatosTestimonio goes the other way, so
             ' COM callers can move between both records.
-            Return CType(_obj.Parent, DatosPoliza)
+            Return CastCacheHelper.CastCache(_obj.Parent)
         End Get
     End Property
 

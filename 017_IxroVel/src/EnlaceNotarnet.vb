@@ -32,13 +32,13 @@ Public Class EnlaceNotarnet
     ''' </summary>
     Public ReadOnly Property ActiveX() As IxroVel.ActiveX
         Get
-            Return _obj.ActiveX
+            Return CastCacheHelper.CastCache(_obj.ActiveX)
         End Get
     End Property
 
     Public ReadOnly Property Archivos() As IxroVel.Archivos
         Get
-            Return _obj.Archivos
+            Return CastCacheHelper.CastCache(_obj.Archivos)
         End Get
     End Property
 
@@ -50,31 +50,31 @@ Public Class EnlaceNotarnet
 
     Public ReadOnly Property Campos() As IxroVel.Campos
         Get
-            Return _obj.Campos
+            Return CastCacheHelper.CastCache(_obj.Campos)
         End Get
     End Property
 
     Public ReadOnly Property Carpetas() As CarpetasENotarnet
         Get
-            Return _obj.Carpetas
+            Return CastCacheHelper.CastCache(_obj.Carpetas)
         End Get
     End Property
 
     Public ReadOnly Property ConInfo() As ConInfo
         Get
-            Return _obj.ConInfo
+            Return CastCacheHelper.CastCache(_obj.ConInfo)
         End Get
     End Property
 
     Public ReadOnly Property ContadoresImpresion() As ContadoresImpresion
         Get
-            Return _obj.ContadoresImpresion
+            Return CastCacheHelper.CastCache(_obj.ContadoresImpresion)
         End Get
     End Property
 
     Public ReadOnly Property CV() As CV
         Get
-            Return _obj.CV
+            Return CastCacheHelper.CastCache(_obj.CV)
         End Get
     End Property
 
@@ -93,25 +93,25 @@ Public Class EnlaceNotarnet
 
     Public ReadOnly Property Imagenes() As IxroVel.Imagenes
         Get
-            Return _obj.Imagenes
+            Return CastCacheHelper.CastCache(_obj.Imagenes)
         End Get
     End Property
 
     Public ReadOnly Property ImpExp() As ImpExp
         Get
-            Return _obj.ImpExp
+            Return CastCacheHelper.CastCache(_obj.ImpExp)
         End Get
     End Property
 
     Public ReadOnly Property Impresoras() As Impresoras
         Get
-            Return _obj.Impresoras
+            Return CastCacheHelper.CastCache(_obj.Impresoras)
         End Get
     End Property
 
     Public ReadOnly Property IndiceUnico() As IndiceUnico
         Get
-            Return _obj.IndiceUnico
+            Return CastCacheHelper.CastCache(_obj.IndiceUnico)
         End Get
     End Property
 
@@ -122,25 +122,25 @@ Public Class EnlaceNotarnet
     End Property
     Public ReadOnly Property Notaria() As IxroVel.Notaria
         Get
-            Return _obj.Notaria
+            Return CastCacheHelper.CastCache(_obj.Notaria)
         End Get
     End Property
 
     Public ReadOnly Property Notarios() As IxroVel.Notarios
         Get
-            Return _obj.Notarios
+            Return CastCacheHelper.CastCache(_obj.Notarios)
         End Get
     End Property
 
     Public ReadOnly Property Otros() As OtrosENotarnet
         Get
-            Return _obj.Otros
+            Return CastCacheHelper.CastCache(_obj.Otros)
         End Get
     End Property
 
     Public ReadOnly Property OVC() As OVC
         Get
-            Return _obj.OVC
+            Return CastCacheHelper.CastCache(_obj.OVC)
         End Get
     End Property
 
@@ -165,7 +165,7 @@ Public Class EnlaceNotarnet
     End Property
     Public ReadOnly Property Verificaciones() As IxroVel.Verificaciones
         Get
-            Return _obj.Verificaciones
+            Return CastCacheHelper.CastCache(_obj.Verificaciones)
         End Get
     End Property
 

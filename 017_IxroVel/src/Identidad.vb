@@ -30,13 +30,13 @@ Public Class Identidad
 
     ReadOnly Property Archivos() As ArchivosIdentidad
         Get
-            Return CType(_obj.Archivos, ArchivosIdentidad)
+            Return CastCacheHelper.CastCache(_obj.Archivos)
         End Get
     End Property
 
     ReadOnly Property Carpetas() As CarpetasIdentidad
         Get
-            Return CType(_obj.Carpetas, CarpetasIdentidad)
+            Return CastCacheHelper.CastCache(_obj.Carpetas)
         End Get
     End Property
 
@@ -53,19 +53,19 @@ Public Class Identidad
 
     ReadOnly Property Notaria() As Notaria
         Get
-            Return CType(_obj.Notaria, Notaria)
+            Return CastCacheHelper.CastCache(_obj.Notaria)
         End Get
     End Property
 
     ReadOnly Property Notarios() As Notarios
         Get
-            Return CType(_obj.Notarios, Notarios)
+            Return CastCacheHelper.CastCache(_obj.Notarios)
         End Get
     End Property
 
     ReadOnly Property Otros() As OtrosIdentidad
         Get
-            Return CType(_obj.Otros, OtrosIdentidad)
+            Return CastCacheHelper.CastCache(_obj.Otros)
         End Get
     End Property
 End Class

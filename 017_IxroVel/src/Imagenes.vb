@@ -1,4 +1,4 @@
-Imports LorvivexConfig
+Imports PelleVan
 
 ''' <summary>
 ''' This class cannot be created from COM. It is only built from .NET code that holds a ClsImagenes.
@@ -43,19 +43,19 @@ Public Class Imagenes
 
     Public ReadOnly Property LogoLorvivex As String
         Get
-            Return _obj.LogoLorvivex
+            Return _obj.LogoNotarnet
         End Get
     End Property
 
     Public ReadOnly Property LogoLorvivexBN As String
         Get
-            Return _obj.LogoLorvivexBN
+            Return _obj.LogoNotarnetBN
         End Get
     End Property
 
     Public ReadOnly Property lorvivex As String
         Get
-            Return _obj.lorvivex
+            Return _obj.notarnet
         End Get
     End Property
 

@@ -1,4 +1,4 @@
-Imports LorvivexConfig
+Imports PelleVan
 
 ''' <summary>
 ''' This class has no parameterless constructor, so COM clients cannot create it. Members are

@@ -1,4 +1,4 @@
-Imports LorvivexConfig
+Imports PelleVan
 
 ''' <summary>
 ''' This class has no parameterless constructor, so COM clients cannot create it. Instances come
@@ -28,31 +28,31 @@ Public Class Impresoras
 #Region "Colección"
     Public ReadOnly Property CopiaAutorizada As Impresora
         Get
-            Return _obj.CopiaAutorizada
+            Return CastCacheHelper.CastCache(_obj.CopiaAutorizada)
         End Get
     End Property
 
     Public ReadOnly Property CopiaAutorizadaElectronica As Impresora
         Get
-            Return _obj.CopiaAutorizadaElectronica
+            Return CastCacheHelper.CastCache(_obj.CopiaAutorizadaElectronica)
         End Get
     End Property
 
     Public ReadOnly Property CopiaSimple As Impresora
         Get
-            Return _obj.CopiaSimple
+            Return CastCacheHelper.CastCache(_obj.CopiaSimple)
         End Get
     End Property
 
     Public ReadOnly Property Defecto As Impresora
         Get
-            Return _obj.Defecto
+            Return CastCacheHelper.CastCache(_obj.Defecto)
         End Get
     End Property
 
     Public ReadOnly Property Etiquetas As Impresora
         Get
-            Return _obj.Etiquetas
+            Return CastCacheHelper.CastCache(_obj.Etiquetas)
         End Get
     End Property
 
@@ -62,7 +62,7 @@ Public Class Impresoras
     ''' </summary>
     Public ReadOnly Property Impresora(strIdentificacion As String) As Impresora
         Get
-            Return _obj.Impresora(strIdentificacion)
+            Return CastCacheHelper.CastCache(_obj.Impresora(strIdentificacion))
         End Get
     End Property
 
@@ -72,31 +72,31 @@ Public Class Impresoras
     ''' </summary>
     Public ReadOnly Property Impresoras_ComoArray As Impresora()
         Get
-            Return _obj.Impresoras_ComoArray
+            Return CastCacheHelper.CastCache(_obj.Impresoras_ComoArray)
         End Get
     End Property
 
     Public ReadOnly Property Matriz As Impresora
         Get
-            Return _obj.Matriz
+            Return CastCacheHelper.CastCache(_obj.Matriz)
         End Get
     End Property
 
     Public ReadOnly Property Peticion As Impresora
         Get
-            Return _obj.Peticion
+            Return CastCacheHelper.CastCache(_obj.Peticion)
         End Get
     End Property
 
     Public ReadOnly Property Polizas As Impresora
         Get
-            Return _obj.Polizas
+            Return CastCacheHelper.CastCache(_obj.Polizas)
         End Get
     End Property
 
     Public ReadOnly Property Remision As Impresora
         Get
-            Return _obj.Remision
+            Return CastCacheHelper.CastCache(_obj.Remision)
         End Get
     End Property
 
@@ -115,7 +115,7 @@ Public Class Impresoras
 
     Public ReadOnly Property Testimonio As Impresora
         Get
-            Return _obj.Testimonio
+            Return CastCacheHelper.CastCache(_obj.Testimonio)
         End Get
     End Property
 #End Region

@@ -1,4 +1,4 @@
-Imports LorvivexConfig
+Imports PelleVan
 
 ''' <summary>
 ''' These must stay the same three GUIDs as the constants below, in the same order: class,

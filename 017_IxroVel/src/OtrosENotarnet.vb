@@ -15,7 +15,7 @@ Public Class OtrosENotarnet
     ''' its own, so a getter returns whatever the wrapped member returns at the time of the
     ''' call.
     ''' </summary>
-    Dim _obj As PelleVan.ClsOtrosENotarnet
+    Dim _obj As PelleVan.ClsOtrosELorvivex
 
     ''' <summary>
     ''' The only constructor takes an argument, so COM clients cannot create this class
@@ -23,7 +23,7 @@ Public Class OtrosENotarnet
     ''' unchecked: passing Nothing makes every later member throw NullReferenceException, which
     ''' a COM caller sees as a failed call.
     ''' </summary>
-    Sub New(ByVal obj As PelleVan.ClsOtrosENotarnet)
+    Sub New(ByVal obj As PelleVan.ClsOtrosELorvivex)
         Me._obj = obj
     End Sub
 
@@ -127,13 +127,13 @@ Public Class OtrosENotarnet
     ''' </summary>
     Public ReadOnly Property FormatoFecha() As FormatoFecha
         Get
-            Return Me._obj.FormatoFecha
+            Return CastCacheHelper.CastCache(Me._obj.FormatoFecha)
         End Get
     End Property
 
     Public ReadOnly Property FormatoMoneda() As FormatoMoneda
         Get
-            Return Me._obj.FormatoMoneda
+            Return CastCacheHelper.CastCache(Me._obj.FormatoMoneda)
         End Get
     End Property
 
@@ -179,25 +179,25 @@ Public Class OtrosENotarnet
     ''' </summary>
     Public ReadOnly Property ListaCausasComunicacion() As ListaStrings
         Get
-            Return Me._obj.ListaCausasComunicacion
+            Return CastCacheHelper.CastCache(Me._obj.ListaCausasComunicacion)
         End Get
     End Property
 
     Public ReadOnly Property ListaMarcadores() As ListaStrings
         Get
-            Return Me._obj.ListaMarcadores
+            Return CastCacheHelper.CastCache(Me._obj.ListaMarcadores)
         End Get
     End Property
 
     Public ReadOnly Property ListaRegistros() As ListaStrings
         Get
-            Return Me._obj.ListaRegistros
+            Return CastCacheHelper.CastCache(Me._obj.ListaRegistros)
         End Get
     End Property
 
     Public ReadOnly Property Mensajes() As Mensajes
         Get
-            Return Me._obj.Mensajes
+            Return CastCacheHelper.CastCache(Me._obj.Mensajes)
         End Get
     End Property
 
@@ -468,7 +468,7 @@ Public Class OtrosENotarnet
 
     Public ReadOnly Property UltimoValorUsado() As UltimoValorUsado
         Get
-            Return Me._obj.UltimoValorUsado
+            Return CastCacheHelper.CastCache(Me._obj.UltimoValorUsado)
         End Get
     End Property
 

@@ -18,14 +18,14 @@ Public Class OtrosPolizas
     ''' Nothing is stored in this wrapper, and changes are visible to any other holder of the same
     ''' object.
     ''' </summary>
-    Private _obj As LorvivexConfig.ClsOtrosPolizas
+    Private _obj As PelleVan.ClsOtrosPolizas
 
     ''' <summary>
     ''' This is the only constructor and it takes no default, so instances are obtained through
     ''' Polizas.Otros. Nothing is not checked here: it fails with NullReferenceException on the
     ''' first member access, not at construction.
     ''' </summary>
-    Public Sub New(obj As LorvivexConfig.ClsOtrosPolizas)
+    Public Sub New(obj As PelleVan.ClsOtrosPolizas)
         _obj = obj
     End Sub
 

@@ -12,7 +12,7 @@ Public Class Polizas
     ''' <summary>
     ''' Created together with the wrapper, so each Polizas instance gets a fresh ClsPolizas.
     ''' </summary>
-    Private _obj As New LorvivexConfig.ClsPolizas
+    Private _obj As New PelleVan.ClsPolizas
 
     Public ReadOnly Property Archivos As ArchivosPolizas
         Get

@@ -13,11 +13,11 @@ Public Class SegundasCopias
     ''' <summary>
     ''' Every member delegates to this inner instance, which the constructor creates once.
     ''' </summary>
-    Private _Obj As NotarnetConfig.SegundasCopias
+    Private _Obj As PelleVan.SegundasCopias
 
 
     Public Sub New()
-        Me._Obj = New NotarnetConfig.SegundasCopias
+        Me._Obj = New PelleVan.SegundasCopias
     End Sub
 
 

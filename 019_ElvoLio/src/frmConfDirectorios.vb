@@ -5,7 +5,7 @@ Imports ElvoLio.frmConfDirectorios
 Imports System.Reflection
 
 Public Class frmConfDirectorios
-    Public _en As EnlaceNotarnet
+    Public _en As Object
     ''' <summary>
     ''' Keyed by the button, so the click sender leads to its text box and property.
     ''' </summary>
@@ -73,7 +73,8 @@ Public Class frmConfDirectorios
         Next
     End Sub
 
-    Sub New(ByVal en As EnlaceNotarnet)
+    ''' <summary>en: the root of the generation that opens the form (its Carpetas and Archivos are read by name).</summary>
+    Sub New(ByVal en As Object)
 
         ' Llamada necesaria para el diseñador.
         InitializeComponent()

@@ -21,7 +21,7 @@ Public Class ClsEnlaceNotarnet
     Private _Inis As ClsInisNotarnet = Nothing
     Private _Carpetas As ClsCarpetasENotarnet = Nothing
     Private _Archivos As ClsArchivos = Nothing
-    Private _Otros As ClsOtrosENotarnet = Nothing
+    Private _Otros As ClsOtrosELorvivex = Nothing
     Private _Notarios As ClsNotarios = Nothing
     Private _Notaria As ClsNotaria = Nothing
     Private _Impresoras As ClsImpresoras = Nothing
@@ -120,7 +120,7 @@ Public Class ClsEnlaceNotarnet
             ' pointing at the previous folder.
             _Carpetas = New ClsCarpetasENotarnet(_Inis)
             _Archivos = New ClsArchivos(Me)
-            _Otros = New ClsOtrosENotarnet(Me)
+            _Otros = New ClsOtrosELorvivex(Me)
             _Notarios = New ClsNotarios(_Inis)
             _Notaria = New ClsNotaria(_Inis)
             _Impresoras = New ClsImpresoras(Me)
@@ -184,7 +184,7 @@ Public Class ClsEnlaceNotarnet
     End Property
 
     ''' <summary>Otros accesos directos</summary>
-    Public ReadOnly Property Otros() As ClsOtrosENotarnet
+    Public ReadOnly Property Otros() As ClsOtrosELorvivex
         Get
             Return _Otros
         End Get

@@ -35,7 +35,7 @@ Public Class ClsInisNotarnet
 
             ' Los directorios notarnet.ini/notaria.ini/OPER.ini/Notaruta.ini/Otorgant.ini/Prestamos.ini/Represen.ini/Sociedad.ini/Testam.ini/Escrit.ini se
             ' se almacenan en CommonApplicationData
-            _Notarnet = New ClsNotarnetIni(IO.Path.Combine(value, "Notarnet.ini"))
+            _Notarnet = New ClsLorvivexIni(IO.Path.Combine(value, "Notarnet.ini"))
             _DocUni = New ClsIni(IO.Path.Combine(value, "DOCUNI.ini"))
             _ListaCausasComunicacion = New ClsIni(IO.Path.Combine(value, "LISTACAUSASCOMUNICACION.ini"))
             _Listamar = New ClsIni(IO.Path.Combine(value, "Listamar.ini"))
@@ -192,8 +192,8 @@ Public Class ClsInisNotarnet
 
     ' notarnet.ini 
 
-    Private _Notarnet As ClsNotarnetIni = Nothing
-    Public ReadOnly Property Notarnet As ClsNotarnetIni
+    Private _Notarnet As ClsLorvivexIni = Nothing
+    Public ReadOnly Property Notarnet As ClsLorvivexIni
         Get
             Return _Notarnet
         End Get

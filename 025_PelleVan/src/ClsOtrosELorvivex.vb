@@ -9,63 +9,63 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 <ComVisible(False)> _
 Public Class ClsFormato
-    Protected _parent As ClsEnlaceLorvivex = Nothing
+    Protected _parent As ClsEnlaceNotarnet = Nothing
     Protected _Seccion As String = ""
 
     ''' <summary>
     ''' strNombreSeccion is fixed for the life of the object; every property here reads and writes
     ''' that section.
     ''' </summary>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex, ByVal strNombreSeccion As String)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet, ByVal strNombreSeccion As String)
         _parent = parent
         _Seccion = strNombreSeccion
     End Sub
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 
     Public Overridable Property Configurado() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Seccion, "Configurado", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Seccion, "Configurado", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Seccion, "Configurado", Value)
+            InisLorvivex.Notarnet.WriteEntry(_Seccion, "Configurado", Value)
         End Set
     End Property
     Public Overridable Property Mayusculas() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Seccion, "Mayusculas", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Seccion, "Mayusculas", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Seccion, "Mayusculas", Value)
+            InisLorvivex.Notarnet.WriteEntry(_Seccion, "Mayusculas", Value)
         End Set
     End Property
     Public Overridable Property Negrita() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Seccion, "Negrita", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Seccion, "Negrita", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Seccion, "Negrita", Value)
+            InisLorvivex.Notarnet.WriteEntry(_Seccion, "Negrita", Value)
         End Set
     End Property
     Public Overridable Property Subrayado() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Seccion, "Subrayado", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Seccion, "Subrayado", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Seccion, "Subrayado", Value)
+            InisLorvivex.Notarnet.WriteEntry(_Seccion, "Subrayado", Value)
         End Set
     End Property
     Public Overridable Property Cursiva() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Seccion, "Cursiva", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Seccion, "Cursiva", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Seccion, "Cursiva", Value)
+            InisLorvivex.Notarnet.WriteEntry(_Seccion, "Cursiva", Value)
         End Set
     End Property
 
@@ -79,7 +79,7 @@ End Class
 Public Class ClsFormatoFecha
     Inherits ClsFormato
 
-    Public Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Public Sub New(ByVal parent As ClsEnlaceNotarnet)
         MyBase.New(parent, "FormatoFecha")
     End Sub
 
@@ -129,10 +129,10 @@ Public Class ClsFormatoFecha
     ''' </summary>
     Public Property QuitarAño() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry(_Seccion, "QuitarAño", "")
+            Return InisLorvivex.Notarnet.ReadEntry(_Seccion, "QuitarAño", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry(_Seccion, "QuitarAño", Value)
+            InisLorvivex.Notarnet.WriteEntry(_Seccion, "QuitarAño", Value)
         End Set
     End Property
 End Class
@@ -143,7 +143,7 @@ End Class
 Public Class ClsFormatoMoneda
     Inherits ClsFormato
 
-    Public Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Public Sub New(ByVal parent As ClsEnlaceNotarnet)
         MyBase.New(parent, "Formato")
     End Sub
 
@@ -192,10 +192,10 @@ Public Class ClsFormatoMoneda
         Get
             ' The section name is written out here rather than taken from _Seccion. It matches the
             ' constructor's "Formato", so the two must change together.
-            Return InisLorvivex.Lorvivex.ReadEntry("Formato", "NoRepetirEuro", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Formato", "NoRepetirEuro", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Formato", "NoRepetirEuro", Value)
+            InisLorvivex.Notarnet.WriteEntry("Formato", "NoRepetirEuro", Value)
         End Set
     End Property
 End Class
@@ -204,14 +204,14 @@ End Class
 ''' Maps document types to IDs per CUV section in ConfGeneral.
 ''' </summary>
 Public Class ClsImpExp
-    Private _parent As ClsEnlaceLorvivex = Nothing
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Private _parent As ClsEnlaceNotarnet = Nothing
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         _parent = parent
     End Sub
 
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 
@@ -233,8 +233,8 @@ Public Class ClsImpExp
 
             ' The getter returns "" when ConfGeneral is absent or has no section for strCUV. The
             ' setter below throws instead.
-            If _parent.InisLorvivex.ConfGeneral Is Nothing Then Return ""
-            If Not _parent.InisLorvivex.ConfGeneral.ExisteSeccion(strCUV) Then Return ""
+            If _parent.InisNotarnet.ConfGeneral Is Nothing Then Return ""
+            If Not _parent.InisNotarnet.ConfGeneral.ExisteSeccion(strCUV) Then Return ""
 
             Return InisLorvivex.ConfGeneral.ReadEntry(strCUV, seccion, "")
         End Get
@@ -247,7 +247,7 @@ Public Class ClsImpExp
                 Case Else : Throw New Exception("Tipo de documento no válido: " & tipodoc.ToString)
             End Select
 
-            If _parent.InisLorvivex.ConfGeneral Is Nothing Then Throw New Exception("El archivo de configuracion 'ConfiguracionGeneral' no ha sido inicializado")
+            If _parent.InisNotarnet.ConfGeneral Is Nothing Then Throw New Exception("El archivo de configuracion 'ConfiguracionGeneral' no ha sido inicializado")
             InisLorvivex.ConfGeneral.WriteEntry(strCUV, seccion, value)
         End Set
     End Property
@@ -258,15 +258,15 @@ End Class
 ''' Message texts kept in the local configuration (ConfLocal), section Mensajes.
 ''' </summary>
 Public Class ClsMensajes
-    Private _parent As ClsEnlaceLorvivex = Nothing
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Private _parent As ClsEnlaceNotarnet = Nothing
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         _parent = parent
     End Sub
 
     <ComVisible(False)> _
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 
@@ -296,7 +296,7 @@ End Class
 ''' </summary>
 Public Class ClsOtrosELorvivex
     Private _ntnLibFactory As New IVelraNo_3_0_2.ClsFactory()
-    Private _parent As ClsEnlaceLorvivex = Nothing
+    Private _parent As ClsEnlaceNotarnet = Nothing
     Private _UltimoValorUsado As ClsUltimoValorUsado = Nothing
     Private _Mensajes As ClsMensajes = Nothing
     Private _FormatoFecha As ClsFormatoFecha = Nothing
@@ -306,107 +306,107 @@ Public Class ClsOtrosELorvivex
     Private _ListaRegistros As ClsListaStrings = Nothing
 
     ''' <summary>
-    ''' parent and parent.InisLorvivex must already be set, since the list objects are built from
+    ''' parent and parent.InisNotarnet must already be set, since the list objects are built from
     ''' its INI members here.
     ''' </summary>
-    Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+    Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
         _parent = parent
         _UltimoValorUsado = New ClsUltimoValorUsado(parent)
         _Mensajes = New ClsMensajes(parent)
         _FormatoFecha = New ClsFormatoFecha(parent)
         _FormatoMoneda = New ClsFormatoMoneda(parent)
-        _ListaCausasComunicacion = New ClsListaStrings(parent, parent.InisLorvivex.ListaCausasComunicacion, "lista")
-        _ListaMarcadores = New ClsListaStrings(parent, parent.InisLorvivex.Listamar, "listademarcadores")
-        _ListaRegistros = New ClsListaStrings(parent, parent.InisLorvivex.Lorvivex, "Registros")
+        _ListaCausasComunicacion = New ClsListaStrings(parent, parent.InisNotarnet.ListaCausasComunicacion, "lista")
+        _ListaMarcadores = New ClsListaStrings(parent, parent.InisNotarnet.Listamar, "listademarcadores")
+        _ListaRegistros = New ClsListaStrings(parent, parent.InisNotarnet.Notarnet, "Registros")
     End Sub
 
-    Friend ReadOnly Property InisLorvivex() As ClsInisLorvivex
+    Friend ReadOnly Property InisLorvivex() As ClsInisNotarnet
         Get
-            Return _parent.InisLorvivex
+            Return _parent.InisNotarnet
         End Get
     End Property
 
     Public Property Botonesgrandes() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.Botonesgrandes
+            Return InisLorvivex.Notarnet.Otros.Botonesgrandes
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.Botonesgrandes = Value
+            InisLorvivex.Notarnet.Otros.Botonesgrandes = Value
         End Set
     End Property
 
     Public Property Notarios() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.NOTARIOS
+            Return InisLorvivex.Notarnet.Otros.NOTARIOS
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.NOTARIOS = Value
+            InisLorvivex.Notarnet.Otros.NOTARIOS = Value
         End Set
     End Property
 
     Public Property Etiquetas() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.ETIQUETAS
+            Return InisLorvivex.Notarnet.Otros.ETIQUETAS
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.ETIQUETAS = Value
+            InisLorvivex.Notarnet.Otros.ETIQUETAS = Value
         End Set
     End Property
 
     Public Property TipoLetra() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.TipoLetra
+            Return InisLorvivex.Notarnet.Otros.TipoLetra
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.TipoLetra = Value
+            InisLorvivex.Notarnet.Otros.TipoLetra = Value
         End Set
     End Property
     Public Property TamañoLetra() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.TamañoLetra
+            Return InisLorvivex.Notarnet.Otros.TamañoLetra
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.TamañoLetra = Value
+            InisLorvivex.Notarnet.Otros.TamañoLetra = Value
         End Set
     End Property
     Public Property Interlineado() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.Interlineado
+            Return InisLorvivex.Notarnet.Otros.Interlineado
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.Interlineado = Value
+            InisLorvivex.Notarnet.Otros.Interlineado = Value
         End Set
     End Property
     Public Property EnPuntos() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.EnPuntos
+            Return InisLorvivex.Notarnet.Otros.EnPuntos
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.EnPuntos = Value
+            InisLorvivex.Notarnet.Otros.EnPuntos = Value
         End Set
     End Property
     Public Property SelloEncabezado() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.SelloEncabezado
+            Return InisLorvivex.Notarnet.Otros.SelloEncabezado
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.SelloEncabezado = Value
+            InisLorvivex.Notarnet.Otros.SelloEncabezado = Value
         End Set
     End Property
     Public Property SelloEnFirma() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.SelloEnFirma
+            Return InisLorvivex.Notarnet.Otros.SelloEnFirma
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.SelloEnFirma = Value
+            InisLorvivex.Notarnet.Otros.SelloEnFirma = Value
         End Set
     End Property
     Public Property Tabulaciones() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.Tabulaciones
+            Return InisLorvivex.Notarnet.Otros.Tabulaciones
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.Tabulaciones = Value
+            InisLorvivex.Notarnet.Otros.Tabulaciones = Value
         End Set
     End Property
 
@@ -416,24 +416,24 @@ Public Class ClsOtrosELorvivex
     ''' </summary>
     Public ReadOnly Property PA_MarcarEnviadoSiAvisos_Inicializado() As Boolean
         Get
-            Return _parent.InisLorvivex.ConfGeneral.ReadEntry("Partes-Actas", "MarcarComoEnviadoSiAvisos", "").Trim <> ""
+            Return _parent.InisNotarnet.ConfGeneral.ReadEntry("Partes-Actas", "MarcarComoEnviadoSiAvisos", "").Trim <> ""
         End Get
     End Property
 
     Public Property PartesActas_MarcarComoEnviadoSiAvisos() As Boolean
         Get
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 ' This is the only getter that checks ConfGeneral for Nothing. The other
                 ' ConfGeneral properties need it to be initialized.
-                If _parent.InisLorvivex.ConfGeneral Is Nothing Then Return False
+                If _parent.InisNotarnet.ConfGeneral Is Nothing Then Return False
                 ' A missing key falls back to "1" here, while the other boolean flags in this
                 ' class fall back to "".
-                Return .BoolFromStr(_parent.InisLorvivex.ConfGeneral.ReadEntry("Partes-Actas", "MarcarComoEnviadoSiAvisos", "1"))
+                Return .BoolFromStr(_parent.InisNotarnet.ConfGeneral.ReadEntry("Partes-Actas", "MarcarComoEnviadoSiAvisos", "1"))
             End With
         End Get
         Set(ByVal Value As Boolean)
-            With _parent.InisLorvivex.ConfGeneral
-                If _parent.InisLorvivex.ConfGeneral Is Nothing Then Throw New Exception("El archivo de configuración 'ConfiguracionGeneral' no se ha inicializado")
+            With _parent.InisNotarnet.ConfGeneral
+                If _parent.InisNotarnet.ConfGeneral Is Nothing Then Throw New Exception("El archivo de configuración 'ConfiguracionGeneral' no se ha inicializado")
                 .WriteEntry("Partes-Actas", "MarcarComoEnviadoSiAvisos", .StrFromBool(Value))
             End With
         End Set
@@ -446,12 +446,12 @@ Public Class ClsOtrosELorvivex
     ''' </summary>
     Public Property TipoDireccionCompleto() As Boolean
         Get
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 Return .BoolFromStr(.ReadEntry("Configuracion", "TipoDireccionCompleto", ""))
             End With
         End Get
         Set(ByVal Value As Boolean)
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 .WriteEntry("Configuracion", "TipoDireccionCompleto", .StrFromBool(Value))
             End With
         End Set
@@ -463,7 +463,7 @@ Public Class ClsOtrosELorvivex
     ''' </summary>
     Public ReadOnly Property TipoDireccionCompleto_Inicializado() As Boolean
         Get
-            If _parent.InisLorvivex.ConfGeneral.ReadEntry("Configuracion", "TipoDireccionCompleto", "") = "" Then
+            If _parent.InisNotarnet.ConfGeneral.ReadEntry("Configuracion", "TipoDireccionCompleto", "") = "" Then
                 Return False
             Else
                 Return True
@@ -473,19 +473,19 @@ Public Class ClsOtrosELorvivex
 
     Public Property TipoDireccionSufijoDe() As Boolean
         Get
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 Return .BoolFromStr(.ReadEntry("Configuracion", "TipoDireccionSufijoDe", ""))
             End With
         End Get
         Set(ByVal Value As Boolean)
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 .WriteEntry("Configuracion", "TipoDireccionSufijoDe", .StrFromBool(Value))
             End With
         End Set
     End Property
     Public ReadOnly Property TipoDireccionSufijoDe_Inicializado() As Boolean
         Get
-            If _parent.InisLorvivex.ConfGeneral.ReadEntry("Configuracion", "TipoDireccionSufijoDe", "") = "" Then
+            If _parent.InisNotarnet.ConfGeneral.ReadEntry("Configuracion", "TipoDireccionSufijoDe", "") = "" Then
                 Return False
             Else
                 Return True
@@ -509,13 +509,13 @@ Public Class ClsOtrosELorvivex
 
     Public Property CartaAviso0_OpcTextoRetirada() As Boolean
         Get
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 Return .BoolFromStr(.ReadEntry("Configuracion", _
                         "CartaAviso0-TextoRetirada", ""))
             End With
         End Get
         Set(ByVal Value As Boolean)
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 .WriteEntry("Configuracion", "CartaAviso0-TextoRetirada", _
                     .StrFromBool(Value))
             End With
@@ -657,17 +657,17 @@ Public Class ClsOtrosELorvivex
     ''' </summary>
     Public ReadOnly Property MostrarCasillaParticipesObligadosAlPago_Inicializado() As Boolean
         Get
-            Return _parent.InisLorvivex.ConfGeneral.ReadEntry("Configuracion", "MostrarCasillaParticipesObligadosAlPago", "").Trim <> ""
+            Return _parent.InisNotarnet.ConfGeneral.ReadEntry("Configuracion", "MostrarCasillaParticipesObligadosAlPago", "").Trim <> ""
         End Get
     End Property
     Public Property MostrarCasillaParticipesObligadosAlPago() As Boolean
         Get
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 Return .BoolFromStr(.ReadEntry("Configuracion", "MostrarCasillaParticipesObligadosAlPago", ""))
             End With
         End Get
         Set(ByVal Value As Boolean)
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 .WriteEntry("Configuracion", "MostrarCasillaParticipesObligadosAlPago", .StrFromBool(Value))
             End With
         End Set
@@ -676,7 +676,7 @@ Public Class ClsOtrosELorvivex
     Public Property TransmitenteyRegimen() As String
         Get
             Return _
-                _parent.InisLorvivex.ConfGeneral.ReadEntry("Configuracion", _
+                _parent.InisNotarnet.ConfGeneral.ReadEntry("Configuracion", _
                     "TransmitenteyRegimen", "")
         End Get
         Set(ByVal Value As String)
@@ -687,12 +687,12 @@ Public Class ClsOtrosELorvivex
 
     Public Property QuitarDomcilioConyugal() As Boolean
         Get
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 Return .BoolFromStr(.ReadEntry("Configuracion", "QuitarDomcilioConyugal", ""))
             End With
         End Get
         Set(ByVal Value As Boolean)
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 .WriteEntry("Configuracion", "QuitarDomcilioConyugal", _
                     .StrFromBool(Value))
             End With
@@ -701,13 +701,13 @@ Public Class ClsOtrosELorvivex
 
     Public Property QuitarRegimenLegal() As Boolean
         Get
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 Return .BoolFromStr(.ReadEntry("Configuracion", _
                         "QuitarRegimenLegal", ""))
             End With
         End Get
         Set(ByVal Value As Boolean)
-            With _parent.InisLorvivex.ConfGeneral
+            With _parent.InisNotarnet.ConfGeneral
                 .WriteEntry("Configuracion", "QuitarRegimenLegal", .StrFromBool(Value))
             End With
         End Set
@@ -718,10 +718,10 @@ Public Class ClsOtrosELorvivex
     ''' </summary>
     Public Property OficialPorDefecto() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("DefectoGestion", "IdOficial", "")
+            Return InisLorvivex.Notarnet.ReadEntry("DefectoGestion", "IdOficial", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("DefectoGestion", "IdOficial", Value)
+            InisLorvivex.Notarnet.WriteEntry("DefectoGestion", "IdOficial", Value)
         End Set
     End Property
 
@@ -785,21 +785,21 @@ Public Class ClsOtrosELorvivex
 
     Public Property PrimeraLinea() As String
         Get
-            Return InisLorvivex.Lorvivex.Otros.PrimeraLinea
+            Return InisLorvivex.Notarnet.Otros.PrimeraLinea
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.Otros.PrimeraLinea = Value
+            InisLorvivex.Notarnet.Otros.PrimeraLinea = Value
         End Set
     End Property
 
     Public Property BorrarDocPrepProtocolizar() As String
         Get
             Return _
-                InisLorvivex.Lorvivex.ReadEntry("PorDefecto", _
+                InisLorvivex.Notarnet.ReadEntry("PorDefecto", _
                     "BorrarDocPrepProtocolizar", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", _
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", _
                 "BorrarDocPrepProtocolizar", Value)
         End Set
     End Property
@@ -819,28 +819,28 @@ Public Class ClsOtrosELorvivex
     Public Property LimpiarParrafosYEspaciosAutomatico() As String
         Get
             Return _
-                InisLorvivex.Lorvivex.ReadEntry("PorDefecto", _
+                InisLorvivex.Notarnet.ReadEntry("PorDefecto", _
                     "LimpiarParrafosYEspaciosAutomatico", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", _
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", _
                 "LimpiarParrafosYEspaciosAutomatico", Value)
         End Set
     End Property
     Public Property GuardarAutoPoder() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("PorDefecto", "GuardarAutoPoder", "")
+            Return InisLorvivex.Notarnet.ReadEntry("PorDefecto", "GuardarAutoPoder", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", "GuardarAutoPoder", Value)
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", "GuardarAutoPoder", Value)
         End Set
     End Property
     Public Property SelloGrande() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("PorDefecto", "SelloGrande", "")
+            Return InisLorvivex.Notarnet.ReadEntry("PorDefecto", "SelloGrande", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("PorDefecto", "SelloGrande", Value)
+            InisLorvivex.Notarnet.WriteEntry("PorDefecto", "SelloGrande", Value)
         End Set
     End Property
     ''' <summary>
@@ -860,10 +860,10 @@ Public Class ClsOtrosELorvivex
 
     Public Property TipoEuro() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("TipoEuro", "TipoEuro", "")
+            Return InisLorvivex.Notarnet.ReadEntry("TipoEuro", "TipoEuro", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("TipoEuro", "TipoEuro", Value)
+            InisLorvivex.Notarnet.WriteEntry("TipoEuro", "TipoEuro", Value)
         End Set
     End Property
     Public ReadOnly Property ListaCausasComunicacion() As ClsListaStrings
@@ -930,10 +930,10 @@ Public Class ClsOtrosELorvivex
     End Property
     Public Property Tabulaciones_Formato() As String
         Get
-            Return InisLorvivex.Lorvivex.ReadEntry("Tabulaciones", "Formato", "")
+            Return InisLorvivex.Notarnet.ReadEntry("Tabulaciones", "Formato", "")
         End Get
         Set(ByVal Value As String)
-            InisLorvivex.Lorvivex.WriteEntry("Tabulaciones", "Formato", Value)
+            InisLorvivex.Notarnet.WriteEntry("Tabulaciones", "Formato", Value)
         End Set
     End Property
 

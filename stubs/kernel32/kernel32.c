@@ -13,13 +13,33 @@
 #include <stdlib.h>
 #include <string.h>
 #include <strings.h>
+#include <dirent.h>
+#include <sys/stat.h>
 
 typedef struct { char **v; int n; } Lines;
 
+/* Backslashes become slashes, and each part of the path that does not exist as written takes the
+ * name of the entry of its folder that differs only in case, as Windows' file names do. */
 static char *fix_path(const char *p)
 {
-    char *s = strdup(p ? p : ""), *c;
+    char *s = strdup(p ? p : ""), *c, *part;
     for (c = s; *c; c++) if (*c == '\\') *c = '/';
+    for (part = s; part && *part; part = strchr(part + 1, '/')) {
+        char *end = strchr(part + 1, '/'), save = end ? *end : 0;
+        struct stat st;
+        DIR *d;
+        struct dirent *e;
+        if (end) *end = 0;
+        if (*part == '/' && part[1] && stat(s, &st) != 0) {
+            *part = 0;
+            d = opendir(part == s ? "/" : s);
+            *part = '/';
+            while (d && (e = readdir(d)))
+                if (strcasecmp(e->d_name, part + 1) == 0) { memcpy(part + 1, e->d_name, strlen(e->d_name)); break; }
+            if (d) closedir(d);
+        }
+        if (end) *end = save;
+    }
     return s;
 }
 

@@ -12,7 +12,7 @@ Namespace Textos
     ''' goes through reflection over those same properties.
     ''' </summary>
     Public Class ClsCampos
-        Dim _Parent As ClsEnlaceLorvivex = Nothing
+        Dim _Parent As ClsEnlaceNotarnet = Nothing
         Dim _Constantes As ClsConstantesCampos = Nothing
 
         Dim _Compraventas As ClsCamposCompraVentas = Nothing
@@ -30,173 +30,173 @@ Namespace Textos
         Dim _Testamentos As ClsCamposTestamentos = Nothing
 
         ''' <summary>
-        ''' Needs parent with InisLorvivex already set up, because every set reads its settings
+        ''' Needs parent with InisNotarnet already set up, because every set reads its settings
         ''' object and path from there.
         ''' </summary>
-        Friend Sub New(ByVal parent As ClsEnlaceLorvivex)
+        Friend Sub New(ByVal parent As ClsEnlaceNotarnet)
             _Parent = parent
 
             ' Each set loads in its own Try, so one bad file does not stop the others. An invalid
             ' file (CamposException) or a missing one is restored from its embedded default and
             ' loaded again. Any other error only shows a message.
             Try
-                _Compraventas = New ClsCamposCompraVentas(_Parent, _Parent.InisLorvivex.CompVent)
+                _Compraventas = New ClsCamposCompraVentas(_Parent, _Parent.InisNotarnet.CompVent)
             Catch ex As CamposException
                 ' The retry runs only once and sits inside the Catch. If this second construction
                 ' throws, the sibling Catch blocks below do not catch it, and the exception leaves
                 ' the constructor.
-                ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, My.Resources.InisCamposResource.compvent)
-                _Compraventas = New ClsCamposCompraVentas(_Parent, _Parent.InisLorvivex.CompVent)
+                ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
+                _Compraventas = New ClsCamposCompraVentas(_Parent, _Parent.InisNotarnet.CompVent)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, My.Resources.InisCamposResource.compvent)
-                _Compraventas = New ClsCamposCompraVentas(_Parent, _Parent.InisLorvivex.CompVent)
+                ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
+                _Compraventas = New ClsCamposCompraVentas(_Parent, _Parent.InisNotarnet.CompVent)
             Catch ex As Exception
                 ' After this message the field stays Nothing, and the matching property returns
                 ' Nothing to callers.
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.CompVent.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.CompVent.Path & ": " & ex.Message)
             End Try
 
             Try
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, My.Resources.InisCamposResource.decher)
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+                ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
+                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, My.Resources.InisCamposResource.decher)
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+                ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
+                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.DecHer.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.DecHer.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, My.Resources.InisCamposResource.escrit)
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
+                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, My.Resources.InisCamposResource.escrit)
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
+                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Escrit.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Escrit.Path & ": " & ex.Message)
             End Try
             Try
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
+                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
+                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Legitimaciones.Path & ": " & ex.Message)
-            End Try
-
-            Try
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
-            Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, My.Resources.InisCamposResource.m198)
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
-            Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, My.Resources.InisCamposResource.m198)
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
-            Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.M198.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Legitimaciones.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, My.Resources.InisCamposResource.notaria)
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+                ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
+                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, My.Resources.InisCamposResource.notaria)
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+                ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
+                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Notaria.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.M198.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, My.Resources.InisCamposResource.objetos)
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
+                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, My.Resources.InisCamposResource.objetos)
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
+                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Objetos.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Notaria.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, My.Resources.InisCamposResource.oper)
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
+                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, My.Resources.InisCamposResource.oper)
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
+                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.OPER.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Objetos.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+                ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
+                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+                ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
+                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Otorgant.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.OPER.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
+                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
+                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Prestamo.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Otorgant.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, My.Resources.InisCamposResource.represen)
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
+                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, My.Resources.InisCamposResource.represen)
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
+                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Represen.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Prestamo.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
+                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
+                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Sociedad.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Represen.Path & ": " & ex.Message)
             End Try
 
             Try
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
             Catch ex As CamposException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, My.Resources.InisCamposResource.testam)
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
+                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
             Catch ex As IO.FileNotFoundException
-                ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, My.Resources.InisCamposResource.testam)
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+                ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
+                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
             Catch ex As Exception
-                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Testam.Path & ": " & ex.Message)
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Sociedad.Path & ": " & ex.Message)
+            End Try
+
+            Try
+                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+            Catch ex As CamposException
+                ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
+                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+            Catch ex As IO.FileNotFoundException
+                ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
+                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+            Catch ex As Exception
+                MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Testam.Path & ": " & ex.Message)
             End Try
 
             ' Created after all sets, whether or not any of them failed to load.
@@ -375,7 +375,7 @@ Namespace Textos
     ''' </summary>
     Public Class ClsCamposCompraVentas
         Inherits ClsCamposTextos
-        Sub New(ByVal en As ClsEnlaceLorvivex,
+        Sub New(ByVal en As ClsEnlaceNotarnet,
                 ByVal iniCompVent As ClsIni)
             MyBase.New(en, iniCompVent)
         End Sub

@@ -9,7 +9,7 @@ Namespace Textos
         ''' <summary>
         ''' Both arguments go straight to the base constructor and nothing is stored here.
         ''' </summary>
-        Public Sub New(ByVal en As ClsEnlaceLorvivex, ByVal ini As ClsIni)
+        Public Sub New(ByVal en As ClsEnlaceNotarnet, ByVal ini As ClsIni)
             MyBase.New(en, ini)
         End Sub
 

@@ -10,7 +10,7 @@ Namespace Textos
         ''' Both arguments go straight to the base constructor and no reference is kept here, so all
         ''' storage and loading stay in ClsCamposTextos.
         ''' </summary>
-        Public Sub New(ByVal en As ClsEnlaceLorvivex, ByVal ini As ClsIni)
+        Public Sub New(ByVal en As ClsEnlaceNotarnet, ByVal ini As ClsIni)
             MyBase.New(en, ini)
         End Sub
 
