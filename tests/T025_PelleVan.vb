@@ -352,4 +352,39 @@ Public Class T025_PelleVan
         End Try
         Assert.Equal({Path.Combine(_servidor, "Datos"), Path.Combine(_servidor, "Fax")}, vistas)
     End Sub
+
+    <Fact>
+    Public Sub OVC_InstalaElPaqueteDelServidor()
+        Dim en = Raiz()
+        Dim mensaje As String = ""
+        Assert.False(en.OVC.InstalarActualizar(mensaje))
+        Assert.StartsWith("La carpeta de archivos adicionales", mensaje)
+        Dim ovc As String = en.Carpetas.OVC
+        Directory.CreateDirectory(ovc)
+        File.WriteAllText(Path.Combine(ovc, "version.ini"), "[Principal]" & vbCrLf & "Archivo=instalar.sh" & vbCrLf)
+        File.WriteAllText(Path.Combine(ovc, "instalar.sh"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & Path.Combine(_servidor, "instalado") & "'" & vbLf)
+        Process.Start("chmod", "+x '" & Path.Combine(ovc, "instalar.sh") & "'").WaitForExit()
+        Assert.Equal(Path.Combine(ovc, "instalar.sh"), en.OVC.PathInstalador)
+        Assert.True(en.OVC.InstalarActualizar(mensaje))
+        Assert.Equal("/SILENT", File.ReadAllText(Path.Combine(_servidor, "instalado")).Trim())
+    End Sub
+
+    ''' <summary>
+    ''' OVC's download ends copying the version file and the package to the server in one call of
+    ''' the IFileOP that the VelraNo factory hands out (through 009 and 028 to shell32): both arrive.
+    ''' </summary>
+    <Fact>
+    Public Sub OVC_LosDosArchivosEnColaLleganAlServidor()
+        Gac.Preparar()
+        Dim temporal = TempFolder.Create()
+        File.WriteAllText(Path.Combine(temporal, "version.ini"), "[Principal]")
+        File.WriteAllText(Path.Combine(temporal, "NtnOVCSrvWeb.exe"), "paquete")
+        Dim fop = New IVelraNo_3_0_2.ClsFactory().NewClsFileOP()
+        fop.ConfirmOperation = False
+        fop.AddFiles(Path.Combine(temporal, "version.ini"), Path.Combine(_servidor, "version.ini"))
+        fop.AddFiles(Path.Combine(temporal, "NtnOVCSrvWeb.exe"), Path.Combine(_servidor, "NtnOVCSrvWeb.exe"))
+        Assert.True(fop.CopyFiles())
+        Assert.Equal("[Principal]", File.ReadAllText(Path.Combine(_servidor, "version.ini")))
+        Assert.Equal("paquete", File.ReadAllText(Path.Combine(_servidor, "NtnOVCSrvWeb.exe")))
+    End Sub
 End Class
