@@ -171,6 +171,20 @@ Public Class T025_PelleVan
     End Sub
 
     <Fact>
+    Public Sub ImpExpEImagenes()
+        Dim en = Raiz()
+        en.ImpExp.CorrespondenciaIdNotario("CUV1", 2) = "7"
+        Assert.Equal("", en.ImpExp.CorrespondenciaIdNotario("CUV2", 2))
+        Assert.Equal("7", New DalneRel.ClsIni(Path.Combine(_servidor, "Datos", "Configuraciongeneral.ini")).ReadEntry("CUV1", "MSysEscrituras"))
+        Assert.Equal("7", en.ImpExp.CorrespondenciaIdNotario("CUV1", 2))
+        Assert.Throws(Of Exception)(Sub() en.ImpExp.CorrespondenciaIdNotario("CUV1", 0) = "1")
+        en.Carpetas.Textos = Path.Combine(_servidor, "Textos")
+        en.Carpetas.Fax = Path.Combine(_servidor, "Fax")
+        Assert.Equal(Path.Combine(_servidor, "Textos", "LogoNotarnet.bmp"), en.Imagenes.LogoLorvivex)
+        Assert.Equal(Path.Combine(_servidor, "Fax", "cgn.bmp"), en.Imagenes.cgn)
+    End Sub
+
+    <Fact>
     Public Sub VerificacionesActiveXYOVC_RevisadoHoy()
         ' The dates are written as dd/MM/yyyy and read back in the office's culture.
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
