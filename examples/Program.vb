@@ -23,6 +23,9 @@ Module Program
             Case "welvemex" : WelveMexExample.Run(carpeta)
             Case Else
                 Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|welvemex")
+            Case "ixrovel" : IxroVelExample.Run(carpeta)
+            Case Else
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|ixrovel")
                 Return 1
         End Select
         Return 0

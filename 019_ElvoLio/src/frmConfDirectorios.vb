@@ -73,6 +73,7 @@ Public Class frmConfDirectorios
         Next
     End Sub
 
+    ''' <summary>en: the root of the generation that opens the form (its Carpetas and Archivos are read by name).</summary>
     Sub New(ByVal en As Object)
 
         ' Llamada necesaria para el diseñador.
