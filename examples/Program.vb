@@ -15,17 +15,11 @@ Module Program
             Case "licencias" : LicenciasExample.Run()
             Case "localization" : LocalizationExample.Run()
             Case "twain" : TwainExample.Run(carpeta)
-            Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|twain")
             Case "sollara" : SollaRaExample.Run(carpeta)
-            Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|sollara")
             Case "welvemex" : WelveMexExample.Run(carpeta)
-            Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|welvemex")
             Case "ixrovel" : IxroVelExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|ixrovel")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|sollara|welvemex|ixrovel")
                 Return 1
         End Select
         Return 0
