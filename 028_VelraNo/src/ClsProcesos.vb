@@ -10,7 +10,18 @@ Public Class ClsProcesos
 
     Private Function DeEstaSesion(ByVal procesos As Process()) As List(Of Process)
         Dim sesion As Integer = Process.GetCurrentProcess().SessionId
-        Return procesos.Where(Function(p) p.SessionId = sesion).ToList
+        Return procesos.Where(Function(p) EnSesion(p, sesion)).ToList
+    End Function
+
+    ''' <summary>
+    ''' A process that ends while the list is read belongs to no session.
+    ''' </summary>
+    Private Function EnSesion(ByVal p As Process, ByVal sesion As Integer) As Boolean
+        Try
+            Return p.SessionId = sesion
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
     End Function
 
     Public Function GetProcesses() As List(Of Process)
