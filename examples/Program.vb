@@ -14,8 +14,12 @@ Module Program
             Case "velrano" : VelraNoExample.Run(carpeta)
             Case "licencias" : LicenciasExample.Run()
             Case "localization" : LocalizationExample.Run()
+            Case "twain" : TwainExample.Run(carpeta)
+            Case "sollara" : SollaRaExample.Run(carpeta)
+            Case "welvemex" : WelveMexExample.Run(carpeta)
+            Case "ixrovel" : IxroVelExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|sollara|welvemex|ixrovel")
                 Return 1
         End Select
         Return 0

@@ -5,7 +5,7 @@ Imports ElvoLio.frmConfDirectorios
 Imports System.Reflection
 
 Public Class frmConfDirectorios
-    Public _en As EnlaceNotarnet
+    Public _en As Object
     ''' <summary>
     ''' Keyed by the button, so the click sender leads to its text box and property.
     ''' </summary>
@@ -73,7 +73,8 @@ Public Class frmConfDirectorios
         Next
     End Sub
 
-    Sub New(ByVal en As EnlaceNotarnet)
+    ''' <summary>en: the root of the generation that opens the form (its Carpetas and Archivos are read by name).</summary>
+    Sub New(ByVal en As Object)
 
         ' Llamada necesaria para el diseñador.
         InitializeComponent()
@@ -96,9 +97,10 @@ Public Class frmConfDirectorios
         ' Opens the dialog at the path already shown in the box.
         FolderBrowserDialog1.SelectedPath = cuadroTexto.Text
         If Me.FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Only the text box changes; the folder property is not written here, and on Cancel
-            ' the box keeps its previous text.
+            ' The box and the folder property take the chosen folder; on Cancel both keep their
+            ' previous value.
             cuadroTexto.Text = Me.FolderBrowserDialog1.SelectedPath
+            inf.PropiedadCarpeta.SetValue(inf.ObjetoCarpetas, cuadroTexto.Text, Nothing)
         End If
     End Sub
 End Class
