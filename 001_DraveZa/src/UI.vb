@@ -41,6 +41,18 @@ Public Class UI
     End Property
 
     Private _Name As String
+
+    ''' <summary>
+    ''' The file list's rows and its selected row, as FilesFolderListrView binds them.
+    ''' </summary>
+    Public ReadOnly Property ListaFicherosDocumentos() As List(Of FilesFolderListViewItem)
+        Get
+            Return _ListOfFilesFolderItem
+        End Get
+    End Property
+
+    Public Property DocumentoActivo() As FilesFolderListViewItem
+
     ''' <summary>
     ''' Name always starts equal to sText. Each FileInfo is wrapped in input order. Without a list,
     ''' ListOfFilesFolderItem stays Nothing, while an empty list gives an empty one, so readers must

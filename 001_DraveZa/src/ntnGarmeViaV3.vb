@@ -1,5 +1,5 @@
 Imports System.Windows
-Imports DraveZa.Localization
+Imports Lorvivex.GarmeVia.Localization
 ''' <summary>
 ''' Holds the digitizing component objects and the helpers that split a record ID and name out of a
 ''' file name.

@@ -5,7 +5,7 @@ Imports System.IO
 Imports System.Windows
 Imports System.Windows.Controls
 Imports System.Windows.Controls.Primitives
-Imports DraveZa.Localization
+Imports Lorvivex.GarmeVia.Localization
 Imports System.Windows.Input
 
 Namespace ViewModels
