@@ -131,6 +131,12 @@ Public Class T003_DigiEndorser
     ''' <summary>A TIFF of white bitonal pages, 850 x 1100 at 100 dpi, loaded as DigiPreview loads it.</summary>
     Private Function CargarTif(paginas As Integer) As Integer
         Dim ruta = Path.Combine(_carpeta, "doc.tif")
+        EscribirTif(ruta, paginas)
+        Return New GdPictureImaging().TiffCreateMultiPageFromFile(ruta)
+    End Function
+
+    ''' <summary>Writes a TIFF of white bitonal pages, 850 x 1100 at 100 dpi (001's tests read it too).</summary>
+    Friend Shared Sub EscribirTif(ruta As String, paginas As Integer)
         Using tif = Tiff.Open(ruta, "w")
             For p = 0 To paginas - 1
                 tif.SetField(TiffTag.IMAGEWIDTH, 850) : tif.SetField(TiffTag.IMAGELENGTH, 1100)
@@ -143,8 +149,7 @@ Public Class T003_DigiEndorser
                 tif.WriteDirectory()
             Next
         End Using
-        Return New GdPictureImaging().TiffCreateMultiPageFromFile(ruta)
-    End Function
+    End Sub
 
     ''' <summary>Saves the image as DigiPreview does and counts black pixels of each page inside the rectangle.</summary>
     Private Function Negros(id As Integer, zona As Rectangle) As Integer()
