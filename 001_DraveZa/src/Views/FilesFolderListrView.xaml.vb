@@ -24,7 +24,7 @@ Public Class FilesFolderListrView
 
     ''' <summary>
     ''' Each click clears any earlier sort, so only one ascending key is active at a time. The
-    ''' switch reads the header's Name. A Name that matches no case leaves the list unsorted.
+    ''' switch reads the header's Tag, which its style sets. A Tag that matches no case leaves the list unsorted.
     ''' </summary>
     Private Sub OnClick(sender As Object, ByVal args As RoutedEventArgs)
         Dim btnHeader As GridViewColumnHeader = TryCast(sender, GridViewColumnHeader)
@@ -32,7 +32,7 @@ Public Class FilesFolderListrView
             Dim view As ICollectionView = CollectionViewSource.GetDefaultView(lv.ItemsSource)
 
             view.SortDescriptions.Clear()
-            Select Case btnHeader.Name.ToString
+            Select Case btnHeader.Tag.ToString
                 Case "Type"
                     view.SortDescriptions.Add(New SortDescription("Type", ListSortDirection.Ascending))
                 Case "ColumnName"
