@@ -90,7 +90,7 @@ Module ntnGarmeViaV3
         Try
             Dim openFileDialog As New System.Windows.Forms.OpenFileDialog() With { _
                  .Filter = "Files (*.*)|*.*", _
-                 .Title = HKLocalizeResources.GetString(HKLocationSet.FilesExtensionTitle), _
+                 .Title = HKLocalizeResources.GetString(NameOf(HKLocationSet.FilesExtensionTitle)), _
                  .InitialDirectory = RutaSinProcesarGarmeVia() _
             }
 

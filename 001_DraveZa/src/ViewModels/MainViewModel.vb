@@ -327,7 +327,7 @@ Namespace ViewModels
                 Dim openFileDialog As New System.Windows.Forms.OpenFileDialog()
 
                 openFileDialog.Filter = "Files (*.*)|*.*"
-                openFileDialog.Title = HKLocalizeResources.GetString(HKLocationSet.FilesExtensionTitle)
+                openFileDialog.Title = HKLocalizeResources.GetString(NameOf(HKLocationSet.FilesExtensionTitle))
                 ' The file dialog opens in the folder that is currently loaded.
                 openFileDialog.InitialDirectory = DirectoryLoaded
 
