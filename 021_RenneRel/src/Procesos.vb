@@ -22,18 +22,26 @@ Public Class Procesos
     Public Function GetProcesses() As ListaProcesos
         Dim r As New ListaProcesos
         Dim lista As List(Of Process) = _obj.GetProcesses()
-        ' Keeps the inner list's order, one InfoProceso per Process, with no filtering here.
+        ' Keeps the inner list's order, one InfoProceso per Process; one that ends while it is
+        ' read is left out.
         For Each pr As Process In lista
-            r.Add(TypeConversionExtensions.Convert(pr))
+            AgregarSiSigue(r, pr)
         Next
         Return r
     End Function
+
+    Private Sub AgregarSiSigue(ByVal r As ListaProcesos, ByVal pr As Process)
+        Try
+            r.Add(TypeConversionExtensions.Convert(pr))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
 
     Public Function GetProcessesByName(processName As String) As ListaProcesos
         Dim r As New ListaProcesos
         Dim lista As List(Of Process) = _obj.GetProcessesByName(processName)
         For Each pr As Process In lista
-            r.Add(TypeConversionExtensions.Convert(pr))
+            AgregarSiSigue(r, pr)
         Next
         Return r
     End Function
