@@ -1,5 +1,5 @@
 Imports System.Windows
-Imports DraveZa.Localization
+Imports Lorvivex.GarmeVia.Localization
 ''' <summary>
 ''' Holds the digitizing component objects and the helpers that split a record ID and name out of a
 ''' file name.
@@ -90,7 +90,7 @@ Module ntnGarmeViaV3
         Try
             Dim openFileDialog As New System.Windows.Forms.OpenFileDialog() With { _
                  .Filter = "Files (*.*)|*.*", _
-                 .Title = HKLocalizeResources.GetString(HKLocationSet.FilesExtensionTitle), _
+                 .Title = HKLocalizeResources.GetString(NameOf(HKLocationSet.FilesExtensionTitle)), _
                  .InitialDirectory = RutaSinProcesarGarmeVia() _
             }
 
