@@ -1287,7 +1287,7 @@ Partial Public Class MainWindow
     ''' baseline clone, and later True calls do nothing. A False call clones the edited image into
     ''' the next slot and discards any redo states beyond it.
     ''' </summary>
-    Sub SaveGraphicState(ByVal InicioComando As Boolean)
+    Sub SaveGraphicState(Optional ByVal InicioComando As Boolean = True)
         Try
 
             If CurrentImage = 0 Then Exit Sub

@@ -182,7 +182,7 @@ Public Class GdPicturePDF
                        End Sub)
     End Function
 
-    ''' <summary>Adds the image of that id to the document; with DrawImage it also covers the selected page.</summary>
+    ''' <summary>Adds the image of that id to the document; with DrawImage it also covers a new last page of the image's size, then selected.</summary>
     Public Function AddImageFromGdPictureImage(ByVal ImageID As Integer, ByVal ImageMask As Boolean, ByVal DrawImage As Boolean) As String
         Dim img = New GdPictureImaging().Buscar(ImageID)
         If img Is Nothing OrElse Documento Is Nothing Then
@@ -192,7 +192,10 @@ Public Class GdPicturePDF
         Dim id = "Image" & Imagenes.Count
         Imagenes(id) = GdPictureImaging.ComoXImage(img.Pagina)
         Estado = GdPictureStatus.OK
-        If DrawImage AndAlso Pagina IsNot Nothing Then
+        If DrawImage Then
+            Pagina = Documento.AddPage()
+            Pagina.Width = XUnit.FromPoint(img.Pagina.Width * 72.0 / img.Pagina.HorizontalResolution)
+            Pagina.Height = XUnit.FromPoint(img.Pagina.Height * 72.0 / img.Pagina.VerticalResolution)
             Dim a = Origen, u = Unidad
             Origen = PdfOrigin.PdfOriginTopLeft : Unidad = PdfMeasurementUnit.PdfMeasurementUnitPoint
             Me.DrawImage(id, 0, 0, CSng(Pagina.Width.Point), CSng(Pagina.Height.Point))
