@@ -39,38 +39,38 @@ Public Class ntnProcesosdeImagenPDF
                 b = True
             End If
             If PrincipalSettings.Default.QuitarFondoNegro AndAlso esEscalaGris = False Then
-                oGdPictureImaging.FxBitonalErode4(Main.CurrentImage)
+                oGdPictureImaging.FxBitonalErode4(ImageId)
                 b = True
             End If
             If PrincipalSettings.Default.BordesNegros AndAlso esEscalaGris = False Then
-                oGdPictureImaging.CropBlackBordersEx(Main.CurrentImage)
+                oGdPictureImaging.CropBlackBordersEx(ImageId)
                 b = True
             End If
             If PrincipalSettings.Default.BordesBlancos AndAlso esEscalaGris = False Then
-                oGdPictureImaging.FxBitonalDespeckle(Main.CurrentImage, False)
+                oGdPictureImaging.FxBitonalDespeckle(ImageId, False)
                 b = True
             End If
             If PrincipalSettings.Default.QuitarGrapas AndAlso esEscalaGris = False Then
                 b = True
-                oGdPictureImaging.FxBitonalFillHolesHV(Main.CurrentImage)
+                oGdPictureImaging.FxBitonalFillHolesHV(ImageId)
             End If
 
 
             If PrincipalSettings.Default.QuitarManchasTinta = True AndAlso esEscalaGris = False Then
                 b = True
-                oGdPictureImaging.RemoveBlob(Main.CurrentImage, 20, 20, 100, 100, BlobRemoveMode.BlobRemoveModeFavorSpeed)
+                oGdPictureImaging.RemoveBlob(ImageId, 20, 20, 100, 100, BlobRemoveMode.BlobRemoveModeFavorSpeed)
             End If
             If PrincipalSettings.Default.QuitarHorizontales AndAlso esEscalaGris = False Then
-                oGdPictureImaging.RemoveLines(Main.CurrentImage, LineRemoveOrientation.LineRemoveHorizontal)
+                oGdPictureImaging.RemoveLines(ImageId, LineRemoveOrientation.LineRemoveHorizontal)
                 b = True
             End If
             If PrincipalSettings.Default.QuitarVerticales AndAlso esEscalaGris = False Then
 
-                oGdPictureImaging.RemoveLines(Main.CurrentImage, LineRemoveOrientation.LineRemoveVertical)
+                oGdPictureImaging.RemoveLines(ImageId, LineRemoveOrientation.LineRemoveVertical)
                 b = True
             End If
             If PrincipalSettings.Default.QuitarPerforaciones AndAlso esEscalaGris = False Then
-                oGdPictureImaging.RemoveHolePunch(Main.CurrentImage)
+                oGdPictureImaging.RemoveHolePunch(ImageId)
                 b = True
             End If
 
