@@ -119,9 +119,10 @@ Partial Public Class GdPictureImaging
         Return Cargar(FilePath)
     End Function
 
-    ''' <summary>A new one-page image of that size filled with the colour (1 bpp: bitonal).</summary>
+    ''' <summary>A new one-page image of that size, at 96 dpi, filled with the colour (1 bpp: bitonal).</summary>
     Public Function CreateNewGdPictureImage(ByVal Width As Integer, ByVal Height As Integer, ByVal BitDepth As Integer, ByVal BackColor As Color) As Integer
         Dim pagina As New Bitmap(Math.Max(1, Width), Math.Max(1, Height), PixelFormat.Format32bppArgb)
+        pagina.SetResolution(96, 96)
         Using g = Graphics.FromImage(pagina)
             g.Clear(BackColor)
         End Using
@@ -633,7 +634,7 @@ Partial Public Class GdPictureImaging
         Return RecortarMargen(ImageID, Function(c) Math.Abs(Gris(c) - fondo) <= 5)
     End Function
 
-    ''' <summary>Crops the black margins (rows and columns that are all black).</summary>
+    ''' <summary>Crops the black margins (rows and columns that are all black); a page that is all margin stays.</summary>
     Public Function CropBlackBordersEx(ByVal ImageID As Integer, Optional ByVal Confidence As Integer = 98, Optional ByVal SkipLinesCount As Integer = 0) As GdPictureStatus
         Return RecortarMargen(ImageID, Function(c) Gris(c) < 128)
     End Function
@@ -649,6 +650,7 @@ Partial Public Class GdPictureImaging
         While abajo > arriba AndAlso fila(abajo) : abajo -= 1 : End While
         While izquierda < derecha AndAlso columna(izquierda) : izquierda += 1 : End While
         While derecha > izquierda AndAlso columna(derecha) : derecha -= 1 : End While
+        If arriba = abajo AndAlso fila(arriba) Then Return Estado
         Return Crop(ImageID, izquierda, arriba, derecha - izquierda + 1, abajo - arriba + 1)
     End Function
 #End Region

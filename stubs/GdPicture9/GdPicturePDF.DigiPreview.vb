@@ -199,7 +199,7 @@ Partial Public Class GdPicturePDF
     End Function
 
     Public Function PageHasText() As Boolean
-        Return Regex.IsMatch(Contenido(), "(\)|\])\s*(Tj|TJ|'|"")(\s|$)")
+        Return Regex.IsMatch(Contenido(), "(\)|\]|>)\s*(Tj|TJ|'|"")(\s|$)")
     End Function
 
     ''' <summary>A path that is stroked or filled.</summary>
@@ -207,7 +207,7 @@ Partial Public Class GdPicturePDF
         Return Regex.IsMatch(Contenido(), "\s(re|l|c|v|y)\s+(.*\s)?(S|s|f|F|f\*|B|B\*|b|b\*)(\s|$)")
     End Function
 
-    ''' <summary>The literal strings the page shows (Tj, TJ), one line each.</summary>
+    ''' <summary>The literal strings the page shows (Tj, TJ), one line each; hex strings (glyph ids) are not read.</summary>
     Public Function GetPageText() As String
         Dim texto As New Text.StringBuilder
         For Each m As Match In Regex.Matches(Contenido(), "(\((?:\\.|[^\\)])*\)|\[(?:[^\]])*\])\s*(Tj|TJ)")
@@ -273,7 +273,8 @@ Partial Public Class GdPicturePDF
             Return 0
         End If
         Dim ancho = TamañoPagina().Width
-        If ancho > 0 Then mapa.SetResolution(mapa.Width * 72 / ancho, mapa.Width * 72 / ancho)
+        Dim dpi = If(ancho > 0, mapa.Width * 72 / ancho, 96)
+        mapa.SetResolution(dpi, dpi)
         Estado = GdPictureStatus.OK
         Dim imaging As New GdPictureImaging()
         Dim id = imaging.CrearImagen(mapa)
