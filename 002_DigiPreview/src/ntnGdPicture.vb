@@ -12,8 +12,7 @@ Module ntnGdPicture
     Public oGdPictureImaging As New GdPictureImaging()
     Public oGdPicturepdf As New GdPicturePDF()
 
-    ''' <summary>The OCR resources (dictionaries) beside the program, and the language read.</summary>
-    Public strpathOCR As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OCR")
+    ''' <summary>The language the OCR reads, with its dictionaries in Configuracion.RutaMotorOCRspa.</summary>
     Private Const IdiomaOCR As String = "spa"
     Private Const ResolucionOCR As Single = 200
 
@@ -76,7 +75,7 @@ Module ntnGdPicture
             For pagina As Integer = 1 To oGdPictureImaging.TiffGetPageCount(ImageId)
                 oGdPictureImaging.TiffSelectPage(ImageId, pagina)
                 pdf.AddImageFromGdPictureImage(ImageId, False, True)
-                If OCR Then pdf.OcrPage(IdiomaOCR, strpathOCR, "", ResolucionOCR)
+                If OCR Then pdf.OcrPage(IdiomaOCR, RutaMotorOCRspa(), "", ResolucionOCR)
             Next
             oGdPictureImaging.TiffSelectPage(ImageId, Math.Max(paginaActual, 1))
             If pdf.SaveToFile(FichConvert, False) <> GdPictureStatus.OK Then
@@ -96,7 +95,7 @@ Module ntnGdPicture
     Public Sub PDFCargadoToPDFOCRSalida_Secuencial(ByVal RutaSalida As String, ByVal Main As MainWindow)
         For pagina As Integer = 1 To oGdPicturepdf.GetPageCount()
             oGdPicturepdf.SelectPage(pagina)
-            oGdPicturepdf.OcrPage(IdiomaOCR, strpathOCR, "", ResolucionOCR)
+            oGdPicturepdf.OcrPage(IdiomaOCR, RutaMotorOCRspa(), "", ResolucionOCR)
         Next
         GuardarPDFCargado(RutaSalida, Main)
     End Sub
@@ -107,7 +106,7 @@ Module ntnGdPicture
     ''' copies' pages in order.
     ''' </summary>
     Public Sub PDFCargadoToPDFOCRSalida_Paralelo(ByVal RutaSalida As String, ByVal Main As MainWindow)
-        Dim copia As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".pdf")
+        Dim copia As String = Path.Combine(RutaCarpetaTemporal(), Guid.NewGuid().ToString() & ".pdf")
         oGdPicturepdf.SaveToFile(copia, False)
         Dim paginas As Integer = oGdPicturepdf.GetPageCount()
         Dim leidas(paginas) As GdPicturePDF
@@ -118,7 +117,7 @@ Module ntnGdPicture
                          leidas(pagina) = New GdPicturePDF()
                          leidas(pagina).LoadFromFile(copia, False)
                          leidas(pagina).SelectPage(pagina)
-                         leidas(pagina).OcrPage(IdiomaOCR, strpathOCR, "", ResolucionOCR)
+                         leidas(pagina).OcrPage(IdiomaOCR, RutaMotorOCRspa(), "", ResolucionOCR)
                      End Sub)
         File.Delete(copia)
         Dim salida As New GdPicturePDF()
