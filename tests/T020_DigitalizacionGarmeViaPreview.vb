@@ -48,7 +48,9 @@ Public Class T020_DigitalizacionGarmeViaPreview
         Directory.CreateDirectory(instalacion)
         Dim visor = Path.Combine(instalacion, "DigiPreview.exe")
         File.WriteAllText(visor, "#!/bin/sh" & vbLf & "printf '%s|' ""$@"" > """ & visor & ".args""" & vbLf)
-        Process.Start("chmod", "+x """ & visor & """").WaitForExit()
+        Using chmod = Process.Start("chmod", "+x """ & visor & """")
+            chmod.WaitForExit()
+        End Using
         Dim previas = Registry.CurrentUser.CreateSubKey("Software\Lorvivex\GarmeVia")
         Dim guardadas = previas.GetValueNames().ToDictionary(Function(n) n, Function(n) previas.GetValue(n))
         Dim nombre = ConfigEscaner.EscanerNombre

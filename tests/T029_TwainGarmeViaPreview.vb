@@ -4,6 +4,7 @@ Imports System.IO
 Imports BitMiracle.LibTiff.Classic
 Imports GdPicture9
 Imports Lorvivex.Data.ScanSnap.Entities
+Imports Microsoft.Win32
 Imports TwainGarmeViaPreview
 
 ''' <summary>
@@ -145,6 +146,22 @@ Public Class T029_TwainGarmeViaPreview
         Dim leidas = Paginas(ruta)
         Assert.Equal({110, 120, 130}, leidas.Select(Function(p) p.Item1))
         Assert.All(leidas, Sub(p) Assert.Equal(1, p.Item2))
+    End Sub
+
+    <Fact>
+    Public Sub RegistrarAplicacionLlamante_RegistraElProgramaConSuPerfilScanSnap()
+        Dim programa = Process.GetCurrentProcess().ProcessName
+        Dim clave = If(Environment.Is64BitOperatingSystem, "SOFTWARE\Wow6432Node\PFU\ScanSnap Extension\", "SOFTWARE\PFU\ScanSnap Extension\") & programa
+        Registry.LocalMachine.DeleteSubKeyTree(clave, False)
+        Try
+            Call New ScanSnapDigitalizar().RegistrarAplicacionLlamante()
+            Using registro = Registry.LocalMachine.OpenSubKey(clave)
+                Dim perfil = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Lorvivex", "GarmeVia", programa & ".ScanSnapProfile.ini")
+                Assert.Equal(perfil, CStr(registro.GetValue("ProfileIni")).Replace("\"c, Path.DirectorySeparatorChar))
+            End Using
+        Finally
+            Registry.LocalMachine.DeleteSubKeyTree(clave, False)
+        End Try
     End Sub
 
     <Fact>

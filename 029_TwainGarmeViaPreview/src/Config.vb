@@ -4,7 +4,7 @@
 ''' through ntnTwainIdentidad. The list holds the TWAIN sources and the ScanSnaps online, these as
 ''' "ScanSnap_" and their model, the name that ScanSnapDigitalizar reads.
 ''' </summary>
-<Runtime.InteropServices.Guid("5E0D8C1B-7F0A-4C57-9B0E-2A3C5D7E9F11")>
+<Runtime.InteropServices.Guid("0B892BC2-B079-4CD3-91D2-92AF7D76ABA2")>
 Public Class Config
     Implements IConfig
 
