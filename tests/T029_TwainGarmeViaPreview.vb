@@ -216,6 +216,23 @@ Public Class T029_TwainGarmeViaPreview
     End Sub
 
     <Fact>
+    Public Sub Rotar180Grados_GuardaLaImagenGirada()
+        Hojas(_carpeta, 1)
+        Dim tif = Path.Combine(_carpeta, "cara.tif")
+        Dim id = oGdPictureImaging.CreateGdPictureImageFromFile(Path.Combine(_carpeta, "hoja1.png"))
+        Dim rotar As New obmezaRotarImagen(tif) With {._ImageId = id}
+
+        Assert.Equal(EResultado.Correcto, rotar.Rotar180Grados().Codigo)
+
+        oGdPictureImaging.ReleaseGdPictureImage(rotar._ImageId)
+        Using s As New MemoryStream(File.ReadAllBytes(tif)), girada As New Bitmap(s)
+            ' The black square of the page's top left corner is now at its bottom right.
+            Assert.Equal(Color.White.ToArgb(), girada.GetPixel(15, 15).ToArgb())
+            Assert.Equal(Color.Black.ToArgb(), girada.GetPixel(girada.Width - 15, girada.Height - 15).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Resultado_DaElMensajeDeSuCodigoEnElIdiomaConfigurado()
         Dim cancelado As New Resultado With {.Codigo = EResultado.RC_CANCEL}
         Dim propio As New Resultado With {.Codigo = EResultado.General, .Texto = "Sin papel"}
