@@ -61,6 +61,39 @@ Public Class T023_LorvivexGarmeViaHotkeys
     End Sub
 
     <Fact>
+    Public Sub GarmeVia_GuardaLasCarpetasYArchivaEnElExpediente()
+        ' As HotkeysController looks a case file up and PanelDeControl files the waiting documents.
+        Dim carpeta = TempFolder.Create()
+        Dim sinProcesar = Path.Combine(carpeta, "SinProcesar")
+        Directory.CreateDirectory(sinProcesar)
+        Directory.CreateDirectory(Path.Combine(carpeta, "Expedientes", "2024-7"))
+        File.WriteAllText(Path.Combine(sinProcesar, "escrito.pdf"), "%PDF")
+        Dim guardadas As Dictionary(Of String, Object)
+        Using clave = Registry.CurrentUser.CreateSubKey("Software\Lorvivex\GarmeVia")
+            guardadas = clave.GetValueNames().ToDictionary(Function(n) n, Function(n) clave.GetValue(n))
+        End Using
+        Try
+            obmezaGarmeViaV3.GuardarRutaSinProcesar(sinProcesar)
+            obmezaGarmeViaV3.GuardarRutaExpedientesDigigGen(Path.Combine(carpeta, "Expedientes"))
+            Assert.Equal(sinProcesar, obmezaGarmeViaV3.RutaSinProcesarGarmeVia())
+            Assert.Equal("", obmezaGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn("2024-8"))
+            Dim expediente As String = obmezaGarmeViaV3.clsGarmeVia.ExisteExpedienteNtn("2024-7")
+            Assert.NotEqual("", expediente)
+            obmezaGarmeViaV3.ProcesarCopiaGarmeVia("2024-7")
+            Assert.Single(Directory.GetFiles(expediente))
+        Finally
+            Using clave = Registry.CurrentUser.CreateSubKey("Software\Lorvivex\GarmeVia")
+                For Each valor In clave.GetValueNames()
+                    clave.DeleteValue(valor)
+                Next
+                For Each par In guardadas
+                    clave.SetValue(par.Key, par.Value)
+                Next
+            End Using
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ControladorDeInicio_PoneYQuitaElProgramaDeLaClaveRun()
         Dim arranque As New ControladorDeInicioDuranteArranque()
         arranque.EstablecerInicioEnElArranque(True)
