@@ -86,4 +86,51 @@ Public Class T019_ElvoLio
         Assert.False(enlace.Carpetas.VerificarCarpetasNoIU(errores, avisos, ignorar))
         Assert.DoesNotContain(errores, Function(e) e.Contains("ClsCarpetas.Gestion "))
     End Sub
+
+    ''' <summary>
+    ''' AbrirConfDirectorios as the main application calls it (a modal dialog under Xvfb): a timer
+    ''' of the test reads the saved folders in its boxes, picks a new data folder through the
+    ''' button's folder dialog and closes it.
+    ''' </summary>
+    <Fact>
+    Public Sub AbrirConfDirectorios_MuestraLasCarpetasYGuardaLaElegida()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        Dim nueva = Path.Combine(_raiz, "DatosNuevos")
+        Directory.CreateDirectory(nueva)
+        enlace.Carpetas.Gestion = Path.Combine(_raiz, "Gestion")
+        Dim mostradas As New List(Of String), imagenes As Boolean = False, pasos = 0
+        Using reloj As New Timer With {.Interval = 300}
+            AddHandler reloj.Tick,
+                Sub()
+                    pasos += 1
+                    Dim formularios = Application.OpenForms.Cast(Of Form)().ToList()
+                    Dim conf = formularios.FirstOrDefault(Function(f) TypeOf f Is frmConfDirectorios)
+                    Dim dialogo = formularios.FirstOrDefault(Function(f) f IsNot conf)
+                    If pasos > 40 Then
+                        formularios.ForEach(Sub(f) f.Close())
+                    ElseIf dialogo IsNot Nothing Then
+                        Todos(dialogo).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                    ElseIf conf IsNot Nothing AndAlso mostradas.Count = 0 Then
+                        mostradas.Add(conf.Controls.Find("tbDirDatos", True)(0).Text)
+                        mostradas.Add(conf.Controls.Find("tbDirGestion", True)(0).Text)
+                        imagenes = DirectCast(conf.Controls.Find("btnSelDirDatos", True)(0), Button).Image IsNot Nothing
+                        conf.Controls.Find("tbDirDatos", True)(0).Text = nueva
+                        Dim boton = DirectCast(conf.Controls.Find("btnSelDirDatos", True)(0), Button)
+                        conf.BeginInvoke(New Action(AddressOf boton.PerformClick))
+                    ElseIf conf IsNot Nothing Then
+                        conf.Close()
+                    End If
+                End Sub
+            reloj.Start()
+            enlace.Carpetas.AbrirConfDirectorios()
+            reloj.Stop()
+        End Using
+        Assert.Equal({_datos, Path.Combine(_raiz, "Gestion")}, mostradas)
+        Assert.True(imagenes)
+        Assert.Equal(nueva, Ini("Notarnet.ini").ReadEntry("Otros", "rutadatos"))
+    End Sub
+
+    Private Shared Function Todos(control As Control) As IEnumerable(Of Control)
+        Return control.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Todos(c)))
+    End Function
 End Class
