@@ -4,8 +4,8 @@ Imports ElvoLio
 
 ' The configuration root as the main application creates it, over a configuration folder whose
 ' Notarnet.ini names the data folder (RutaDatos): Configuraciongeneral.ini beside it, Fax.ini and
-' impresor.ini in its parent's Fax folder. %APPDATA% (Mono: XDG_CONFIG_HOME), where
-' ConfiguracionLocal.ini is kept, is pointed at a fresh folder.
+' impresor.ini in its parent's Fax folder (an installation holds it). %APPDATA% (Mono:
+' XDG_CONFIG_HOME), where ConfiguracionLocal.ini is kept, is pointed at a fresh folder.
 <Collection("AppData")>
 Public Class T019_ElvoLio
     Implements IClassFixture(Of FtpServer), IDisposable
@@ -21,6 +21,7 @@ Public Class T019_ElvoLio
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(_raiz, "appdata"))
         Directory.CreateDirectory(_conf)
         Directory.CreateDirectory(_datos)
+        Directory.CreateDirectory(Path.Combine(_raiz, "Datos", "Fax"))
         Ini("Notarnet.ini").WriteEntry("Otros", "RutaDatos", _datos)
     End Sub
 
@@ -133,4 +134,94 @@ Public Class T019_ElvoLio
     Private Shared Function Todos(control As Control) As IEnumerable(Of Control)
         Return control.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Todos(c)))
     End Function
+
+    <Fact>
+    Public Sub Otros_CadaValorEnSuArchivo()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        enlace.Otros.TipoLetra = "Arial"
+        enlace.Otros.FormatoFecha.Negrita = "1"
+        enlace.Otros.NumPeticionFax = "41"
+        enlace.Otros.Serie_UltimoNumero = "2026/7"
+        enlace.Otros.Mensajes.AlProtocolo = "Revisar"
+        enlace.Notaria.Nombre = "Notaría Mayor"
+        enlace.Notarios.Nombre(1) = "Ana Ruiz"
+        enlace.Notarios.Nombre(2) = "Luis Gil"
+        enlace.Archivos.BdControlIntervenciones = "consultas.mdb"
+        Dim notarnet = Ini("Notarnet.ini")
+        Assert.Equal("Arial", notarnet.ReadEntry("Otros", "TipoLetra"))
+        Assert.Equal("1", notarnet.ReadEntry("FormatoFecha", "Negrita"))
+        Assert.Equal("Notaría Mayor", notarnet.ReadEntry("Notaria", "Nombre"))
+        Assert.Equal("Luis Gil", notarnet.ReadEntry("Notarios", "Notario 2"))
+        Assert.Equal(2, enlace.Notarios.NumeroNotarios)
+        Assert.Equal("41", New ClsIni(Path.Combine(_raiz, "Datos", "Fax", "Fax.ini")).ReadEntry("fax", "fax"))
+        Assert.Equal("2026/7", Ini("Serie.ini").ReadEntry("serie", "UltimoNumero"))
+        Assert.Equal("consultas.mdb", New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini")).ReadEntry("Datos Externos", "RutaConsultas-BdExterna"))
+        Dim local = Path.Combine(_raiz, "appdata", "Notarnet", "NotarnetConfig", "ConfiguracionLocal.ini")
+        Assert.Equal("Revisar", New ClsIni(local).ReadEntry("Mensajes", "AlProtocolo"))
+
+        Assert.True(enlace.Otros.PartesActas_MarcarComoEnviadoSiAvisos)
+        Assert.False(enlace.Otros.PA_MarcarEnviadoSiAvisos_Inicializado)
+        enlace.Otros.PartesActas_MarcarComoEnviadoSiAvisos = False
+        Assert.False(enlace.Otros.PartesActas_MarcarComoEnviadoSiAvisos)
+        Assert.True(enlace.Otros.PA_MarcarEnviadoSiAvisos_Inicializado)
+
+        Ini("Listamar.ini").WriteEntry("listademarcadores", "0", "Comparecencia")
+        Ini("Listamar.ini").WriteEntry("listademarcadores", "1", "Otorgamiento")
+        Ini("Listamar.ini").WriteEntry("listademarcadores", "Ultimo", "1")
+        Assert.Equal("Comparecencia|Otorgamiento", enlace.Otros.ListaMarcadores.Lista("|"))
+    End Sub
+
+    <Fact>
+    Public Sub ImpresorasYContadores_PerfilesEnNotarnetIniYContadoresEnImpresorIni()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        enlace.Impresoras.Matriz.Nombre = "PDF"
+        enlace.Impresoras.Matriz.Bandeja = "2"
+        enlace.Impresoras.SolucionarPredeterminada = "1"
+        Assert.Equal("PDF", Ini("Notarnet.ini").ReadEntry("Matriz", "Impresora"))
+        Assert.Equal("2", Ini("Notarnet.ini").ReadEntry("Matriz", "Bandeja"))
+        Assert.Equal("1", Ini("Notarnet.ini").ReadEntry("ImpresionNotarnet", "SolucionarPredeterminada"))
+        Assert.Same(enlace.Impresoras.CopiaSimple, enlace.Impresoras.Impresora("copiasimple"))
+        Assert.Null(enlace.Impresoras.Impresora("Ninguna"))
+        Assert.Equal(10, enlace.Impresoras.Impresoras_ComoArray.Length)
+
+        enlace.ContadoresImpresion.Serie("Matriz") = "A"
+        enlace.ContadoresImpresion.Folio("Matriz") = "125"
+        Dim contadores As New ClsIni(Path.Combine(_raiz, "Datos", "Fax", "impresor.ini"))
+        Assert.Equal("A", contadores.ReadEntry("Matriz", "SERIE"))
+        Assert.Equal("125", contadores.ReadEntry("Matriz", "FOLIO"))
+    End Sub
+
+    <Fact>
+    Public Sub IndiceUnico_PuestoDelNiuSinoDelServidorNiuSinoGestion()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        enlace.Carpetas.Gestion = Path.Combine(_raiz, "Gestion")
+        Using clave = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\NIU")
+            clave.DeleteValue("Path", False)
+            Assert.Equal(Path.Combine(_raiz, "Gestion"), enlace.IndiceUnico.Carpetas.Puesto)
+            clave.SetValue("Path", Path.Combine(_raiz, "Puesto"))
+            Try
+                Assert.Equal(Path.Combine(_raiz, "Puesto"), enlace.IndiceUnico.Carpetas.Puesto)
+            Finally
+                clave.DeleteValue("Path", False)
+            End Try
+        End Using
+        Directory.CreateDirectory(Path.Combine(_raiz, "Datos", "Instalar", "Notarnet", "Gestion", "NIU"))
+        enlace.IndiceUnico.Carpetas.Puesto = Path.Combine(_raiz, "Puesto2")
+        Dim niu As New ClsIni(Path.Combine(_raiz, "Datos", "Instalar", "Notarnet", "Gestion", "NIU", "NIU_Notarnet"))
+        Assert.Equal(Path.Combine(_raiz, "Puesto2"), niu.ReadEntry("Parametros", "CarpetaPuesto"))
+        Assert.Equal(Path.Combine(_raiz, "Puesto2"), enlace.IndiceUnico.Carpetas.Puesto)
+
+        enlace.IndiceUnico.FechaActualizarNIU = "01/02/2026"
+        Assert.Equal("01/02/2026", New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini")).ReadEntry("Actualizar-NIU", "Fecha"))
+    End Sub
+
+    <Fact>
+    Public Sub ImpExp_CorrespondenciaPorTipoDeDocumento()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        enlace.ImpExp.CorrespondenciaIdNotario("CUV7", TipoDocImpExp.Poliza) = "3"
+        Assert.Equal("3", New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini")).ReadEntry("CUV7", "Polizas"))
+        Assert.Equal("3", enlace.ImpExp.CorrespondenciaIdNotario("CUV7", TipoDocImpExp.Poliza))
+        Assert.Equal("", enlace.ImpExp.CorrespondenciaIdNotario("CUV8", TipoDocImpExp.Escritura))
+        Assert.Throws(Of Exception)(Function() enlace.ImpExp.CorrespondenciaIdNotario("CUV7", TipoDocImpExp.None))
+    End Sub
 End Class
