@@ -224,4 +224,41 @@ Public Class T019_ElvoLio
         Assert.Equal("", enlace.ImpExp.CorrespondenciaIdNotario("CUV8", TipoDocImpExp.Escritura))
         Assert.Throws(Of Exception)(Function() enlace.ImpExp.CorrespondenciaIdNotario("CUV7", TipoDocImpExp.None))
     End Sub
+
+    <Fact>
+    Public Sub Campos_UnArchivoQueFaltaSeHaceConLosValoresPorDefectoYUnCambioSeGuarda()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        Assert.Equal(12, enlace.Campos.Compraventas.NumeroCampos)
+        Assert.Equal("Adquisicion_Codigo", Ini("CompVent.ini").ReadEntry("ListaCampos", "0"))
+        Assert.Equal("95", Ini("otorgant.ini").ReadEntry("ListaCampos", "Ultimo"))
+        Dim campo = enlace.Campos.Escrituras.CampoPorNombre("Fecha")
+        Assert.NotNull(campo)
+        campo.Descripcion = "Fecha de la escritura"
+        campo.Valor = "hoy"
+        Assert.Equal("Fecha de la escritura", Ini("ESCRIT.ini").ReadEntry("Descripcion", campo.Id.ToString()))
+        Assert.Equal("hoy", Ini("ESCRIT.ini").ReadEntry("Valores", "Fecha"))
+    End Sub
+
+    <Fact>
+    Public Sub Campos_UnArchivoConHuecosSeRenumeraYGuardaCopia()
+        File.WriteAllLines(Path.Combine(_conf, "Testam.ini"), {"[ListaCampos]", "0=Testador", "2=Fecha", "Ultimo=3",
+                                                               "[Descripcion]", "2=Fecha del testamento", "[Valores]", "Fecha=ayer"})
+        Dim enlace As New EnlaceNotarnet(_conf)
+        Dim campo = enlace.Campos.Testamentos.CampoPorNombre("Fecha")
+        Assert.Equal(1, campo.Id)
+        Assert.Equal("Fecha del testamento", campo.Descripcion)
+        Assert.Equal("Fecha", Ini("Testam.ini").ReadEntry("ListaCampos", "1"))
+        Assert.Equal("2", Ini("Testam.ini").ReadEntry("ListaCampos", "Ultimo"))
+        Assert.Equal("ayer", Ini("Testam.ini").ReadEntry("Valores", "Fecha"))
+        Assert.Equal("Fecha", New ClsIni(Path.Combine(_conf, "Testam.ini.bak")).ReadEntry("ListaCampos", "2"))
+        Assert.False(File.Exists(Path.Combine(_conf, "Testam.ini.new")))
+    End Sub
+
+    <Fact>
+    Public Sub Campos_UnArchivoSinListaDeCamposRecibeLosValoresPorDefecto()
+        File.WriteAllLines(Path.Combine(_conf, "M198.ini"), {"[Aspecto]", "0=Negrita"})
+        Dim enlace As New EnlaceNotarnet(_conf)
+        Assert.Equal(36, enlace.Campos.M198.NumeroCampos)
+        Assert.Equal("Negrita", Ini("M198.ini").ReadEntry("Aspecto", "0"))
+    End Sub
 End Class

@@ -33,8 +33,10 @@ static Lines read_lines(const char *file)
     while (fgets(buf, sizeof buf, f)) {
         size_t n = strlen(buf);
         while (n && (buf[n - 1] == '\n' || buf[n - 1] == '\r')) buf[--n] = 0;
+        /* A text that Mono writes in its ANSI encoding (UTF-8 here) begins with a byte-order mark. */
+        int bom = l.n == 0 && !strncmp(buf, "\xEF\xBB\xBF", 3) ? 3 : 0;
         l.v = realloc(l.v, sizeof(char *) * (l.n + 1));
-        l.v[l.n++] = strdup(buf);
+        l.v[l.n++] = strdup(buf + bom);
     }
     fclose(f);
     return l;
