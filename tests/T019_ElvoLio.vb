@@ -261,4 +261,45 @@ Public Class T019_ElvoLio
         Assert.Equal(36, enlace.Campos.M198.NumeroCampos)
         Assert.Equal("Negrita", Ini("M198.ini").ReadEntry("Aspecto", "0"))
     End Sub
+
+    ''' <summary>
+    ''' The download stops where the FTP address is read from cv.mdb (Jet): here that file is missing.
+    ''' </summary>
+    <Fact>
+    Public Sub OVC_DescargarActualizacionNecesitaLaCarpetaYElControlDeVersiones()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        Dim mensaje As String = ""
+        Assert.False(enlace.OVC.DescargarActualizacion(mensaje))
+        Assert.Equal("La carpeta de la oficina virtual de catastro en el servidor no existe o no es accesible", mensaje)
+        Directory.CreateDirectory(enlace.Carpetas.OVC)
+        Assert.False(enlace.OVC.DescargarActualizacion(mensaje))
+        Assert.Equal("No se ha encontrado el archivo de control de versiones en la ubicación esperada: " &
+                     Path.Combine(_raiz, "Datos", "Instalar", "Notarnet", "cv.mdb"), mensaje)
+    End Sub
+
+    <Fact>
+    Public Sub OVC_InstalaElPaqueteDelServidorSiNoHayNingunoYAnotaLaRevision()
+        Dim enlace As New EnlaceNotarnet(_conf)
+        Directory.CreateDirectory(enlace.Carpetas.OVC)
+        Dim marca = Path.Combine(_raiz, "instalado.txt")
+        Dim paquete = Path.Combine(enlace.Carpetas.OVC, "Paquete.exe")
+        File.WriteAllText(paquete, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & marca & "'" & vbLf)
+        Process.Start("chmod", "+x '" & paquete & "'").WaitForExit()
+        File.WriteAllLines(Path.Combine(enlace.Carpetas.OVC, "version.ini"), {"[Principal]", "Archivo=Paquete.exe"})
+        Assert.Equal(paquete, enlace.OVC.PathInstalador)
+        Dim mensaje As String = ""
+        Assert.True(enlace.OVC.InstalarActualizar(mensaje))
+        Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
+
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            Assert.False(enlace.OVC.RevisadaHoy())
+            enlace.OVC.AsignarRevisionHoy()
+            Assert.True(enlace.OVC.RevisadaHoy())
+            Assert.Equal(Date.Today.ToString("dd/MM/yyyy"), New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini")).ReadEntry("OVC-Notarnet", "Fecha"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
 End Class
