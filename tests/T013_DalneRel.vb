@@ -78,6 +78,23 @@ Public Class T013_DalneRel
         Assert.False(Directory.Exists(destino))
     End Sub
 
+    ''' <summary>
+    ''' Two files queued in one call, each to its own destination (as ClsOVC queues version.ini and
+    ''' the installer): both arrive.
+    ''' </summary>
+    <Fact>
+    Public Sub FileOP_CopiaCadaArchivoDeLaListaASuDestino()
+        File.WriteAllText(Path.Combine(_dir, "version.ini"), "[Principal]")
+        File.WriteAllText(Path.Combine(_dir, "Paquete.exe"), "paquete")
+        Dim op As New ClsFileOP()
+        op.ConfirmOperation = False
+        op.AddFiles(Path.Combine(_dir, "version.ini"), Path.Combine(_dir, "OVC", "version.ini"))
+        op.AddFiles(Path.Combine(_dir, "Paquete.exe"), Path.Combine(_dir, "OVC", "Paquete.exe"))
+        Assert.True(op.CopyFiles())
+        Assert.Equal("[Principal]", File.ReadAllText(Path.Combine(_dir, "OVC", "version.ini")))
+        Assert.Equal("paquete", File.ReadAllText(Path.Combine(_dir, "OVC", "Paquete.exe")))
+    End Sub
+
     <Fact>
     Public Sub FileOP_FallaSinOrigenYRenombraAlColisionar()
         Dim op As New ClsFileOP()
