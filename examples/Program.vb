@@ -12,8 +12,9 @@ Module Program
             Case "digiendorser" : DigiEndorserExample.Run(carpeta)
             Case "rennerel" : RenneRelExample.Run(carpeta)
             Case "velrano" : VelraNoExample.Run(carpeta)
+            Case "notarnet" : NotarnetExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|notarnet")
                 Return 1
         End Select
         Return 0
