@@ -5,7 +5,11 @@ Imports ElvoLio.frmConfDirectorios
 Imports System.Reflection
 
 Public Class frmConfDirectorios
-    Public _en As EnlaceNotarnet
+    ''' <summary>
+    ''' The root of any generation that opens the form (019's EnlaceNotarnet, and the roots of 006, 008
+    ''' and 025): its Carpetas and Archivos are reached by name.
+    ''' </summary>
+    Public _en As Object
     ''' <summary>
     ''' Keyed by the button, so the click sender leads to its text box and property.
     ''' </summary>
@@ -73,7 +77,7 @@ Public Class frmConfDirectorios
         Next
     End Sub
 
-    Sub New(ByVal en As EnlaceNotarnet)
+    Sub New(ByVal en As Object)
 
         ' Llamada necesaria para el diseñador.
         InitializeComponent()
