@@ -18,8 +18,9 @@ Module Program
             Case "sollara" : SollaRaExample.Run(carpeta)
             Case "welvemex" : WelveMexExample.Run(carpeta)
             Case "ixrovel" : IxroVelExample.Run(carpeta)
+            Case "notarnet" : NotarnetExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|sollara|welvemex|ixrovel")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|sollara|welvemex|ixrovel|notarnet")
                 Return 1
         End Select
         Return 0

@@ -5,6 +5,10 @@ Imports ElvoLio.frmConfDirectorios
 Imports System.Reflection
 
 Public Class frmConfDirectorios
+    ''' <summary>
+    ''' The root of any generation that opens the form (019's EnlaceNotarnet, and the roots of 006, 008
+    ''' and 025): its Carpetas and Archivos are reached by name.
+    ''' </summary>
     Public _en As Object
     ''' <summary>
     ''' Keyed by the button, so the click sender leads to its text box and property.
