@@ -13,7 +13,7 @@ Imports WPFLocalizeExtension.Engine
 ' The reader 001 where it touches no WPF type: its command line, folder and file loading (in the
 ' background as the view model runs it), paging, two-way transitions, the file list's filter and the
 ' GarmeVia calls (NtnGarmeVia.* by ProgId, options under HKCU\Software\Lorvivex\GarmeVia).
-<Collection("GarmeVia")>
+<Collection("AppData")>
 Public Class T001_DraveZa
     Implements IDisposable
 
