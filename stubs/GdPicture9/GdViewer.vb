@@ -53,6 +53,7 @@ Public Class GdViewer
                 paginas.Add(Tuple.Create(id, i))
             Next
         End If
+        If paginas.Count = 0 Then Return GdPictureStatus.UnknownImageFormat
         Dim actual = 0
         Dim imprimir As PrintPageEventHandler =
             Sub(sender, e)
@@ -66,7 +67,9 @@ Public Class GdViewer
             Impresion.Print()
         Finally
             RemoveHandler Impresion.PrintPage, imprimir
-            imaging.ClearGdPicture()
+            For Each id In paginas.Select(Function(p) p.Item1).Distinct
+                imaging.ReleaseGdPictureImage(id)
+            Next
         End Try
         Return GdPictureStatus.OK
     End Function
