@@ -1,5 +1,5 @@
 ' Stand-in for the GarmeVia document manager's COM server under its other ProgIds,
-' NtnGarmeVia.ClsOpcGarmeVia and NtnGarmeVia.ClsEscanGarmeVia (001 and 002 create them so; not to be had): the
+' NtnGarmeVia.ClsOpcGarmeVia and NtnGarmeVia.ClsEscanGarmeVia (what 001 creates; not to be had): the
 ' same objects as ObmezaGarmeVia.*, with the options under the names that end in Ntn.
 Namespace Global.NtnGarmeVia
 
