@@ -12,9 +12,10 @@ Module Program
             Case "digiendorser" : DigiEndorserExample.Run(carpeta)
             Case "rennerel" : RenneRelExample.Run(carpeta)
             Case "velrano" : VelraNoExample.Run(carpeta)
+            Case "notarnet" : NotarnetExample.Run(carpeta)
             Case "ixrovel" : IxroVelExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|ixrovel")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|notarnet|ixrovel")
                 Return 1
         End Select
         Return 0
