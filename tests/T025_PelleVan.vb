@@ -343,28 +343,41 @@ Public Class T025_PelleVan
         Assert.Equal("Se esperaba una cadena de 10 caracteres numéricos", segundas.Archivos.LastError)
     End Sub
     <Fact>
-    Public Sub AbrirConfDirectorios_MuestraLasCarpetasGuardadas()
+    Public Sub AbrirConfDirectorios_MuestraLasCarpetasYGuardaLaElegida()
         Dim en = Raiz()
         en.Carpetas.Fax = Path.Combine(_servidor, "Fax")
+        Dim nueva = Directory.CreateDirectory(Path.Combine(_servidor, "DatosNuevos")).FullName
         Dim vistas As New List(Of String)
+        ' On each tick: the folder dialog is accepted; the form's boxes are read and the data folder's
+        ' button is pressed (its dialog opening at the new folder); then the form is closed.
+        Dim pasos = 0
         Dim alAbrir As EventHandler =
             Sub()
-                For Each f As Form In Application.OpenForms
-                    If f.Name = "frmConfDirectorios" AndAlso f.Visible Then
-                        vistas.Add(f.Controls.Find("tbDirDatos", True)(0).Text)
-                        vistas.Add(f.Controls.Find("tbDirFax", True)(0).Text)
-                        f.Close()
-                        Exit For
-                    End If
-                Next
+                pasos += 1
+                Dim abiertos = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+                Dim conf = abiertos.FirstOrDefault(Function(f) f.Name = "frmConfDirectorios")
+                Dim dialogo = abiertos.FirstOrDefault(Function(f) f IsNot conf)
+                If pasos > 50 Then
+                    abiertos.ForEach(Sub(f) f.Close())
+                ElseIf dialogo IsNot Nothing Then
+                    dialogo.AcceptButton.PerformClick()
+                ElseIf conf IsNot Nothing AndAlso vistas.Count = 0 Then
+                    vistas.Add(conf.Controls.Find("tbDirDatos", True)(0).Text)
+                    vistas.Add(conf.Controls.Find("tbDirFax", True)(0).Text)
+                    conf.Controls.Find("tbDirDatos", True)(0).Text = nueva
+                    conf.BeginInvoke(New Action(AddressOf DirectCast(conf.Controls.Find("btnSelDirDatos", True)(0), Button).PerformClick))
+                ElseIf conf IsNot Nothing Then
+                    conf.Close()
+                End If
             End Sub
-        AddHandler Application.Idle, alAbrir
-        Try
+        Using reloj As New Timer With {.Interval = 200}
+            AddHandler reloj.Tick, alAbrir
+            reloj.Start()
             en.AbrirConfDirectorios()
-        Finally
-            RemoveHandler Application.Idle, alAbrir
-        End Try
+            reloj.Stop()
+        End Using
         Assert.Equal({Path.Combine(_servidor, "Datos"), Path.Combine(_servidor, "Fax")}, vistas)
+        Assert.Equal(nueva, Ini("Notarnet.ini").ReadEntry("Otros", "RutaDatos"))
     End Sub
 
     <Fact>
