@@ -157,6 +157,7 @@ Public Class T006_SollaRa
         Dim id = testam.Sexo.Id
         Assert.Equal("Sexo del testador", Ini(Path.Combine(_conf, "Testam.ini"), "Descripcion", CStr(id)))
         Assert.Equal("Sexo del testador", New ClsEnlaceLorvivex(_conf).Campos.Testamentos.Sexo.Descripcion)
+        Assert.Same(testam, enlace.Campos.DevolverObjetoCampos("TESTAMENTOS"))
     End Sub
 
     <Fact>
@@ -172,6 +173,10 @@ Public Class T006_SollaRa
         Assert.Equal("2", Ini(legit, "ListaCampos", "Ultimo"))
         Assert.Contains("3=Parte1", File.ReadAllText(legit & ".bak"))
         Assert.False(File.Exists(legit & ".new"))
+
+        ' A file with no field numbers at all is taken for damaged: the defaults are written after it.
+        File.WriteAllText(Path.Combine(_conf, "M198.ini"), "[Aspecto]" & vbCrLf & "0=Negrita" & vbCrLf)
+        Assert.Equal(36, New ClsEnlaceLorvivex(_conf).Campos.M198.NumeroCampos)
     End Sub
 
     <Fact>

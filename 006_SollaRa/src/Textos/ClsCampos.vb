@@ -313,9 +313,9 @@ Namespace Textos
         ' GetProperties returns properties in no guaranteed order, so if two field sets share a
         ' ConstanteAsociada, which one is returned is not fixed.
         For Each pi As Reflection.PropertyInfo In piInicializados
-            ' IsSubclassOf is false for the base type itself, so only properties declared with a
-            ' type derived from ClsCamposTextos are compared.
-            If pi.PropertyType.IsSubclassOf(GetType(ISollaRa.Textos.ClsCamposTextos)) Then
+            ' Only properties whose type is a field set (an interface that inherits ClsCamposTextos)
+            ' are compared.
+            If GetType(ISollaRa.Textos.ClsCamposTextos).IsAssignableFrom(pi.PropertyType) Then
                 Dim cct As ISollaRa.Textos.ClsCamposTextos = pi.GetValue(Me, Nothing)
                 ' Under Option Compare Text this match ignores case. A Nothing argument compares
                 ' equal to an empty ConstanteAsociada.
