@@ -62,10 +62,12 @@ Public Class ClsCampos
         End Try
     End Function
 
-    ' Escribe el contenido por defecto al final del archivo de campos (creándolo si no existe)
+    ' Escribe el contenido por defecto al final del archivo de campos (creándolo si no existe), en
+    ' la página de códigos del sistema y sin marca de orden de bytes, como lo leen los archivos ini
     Private Sub ExtraerRecursoIni(ByVal strPath As String, ByVal strContenido As String)
-        Using sw As New IO.StreamWriter(strPath, True, System.Text.Encoding.Default)
-            sw.WriteLine(strContenido)
+        Dim bytes() As Byte = System.Text.Encoding.Default.GetBytes(strContenido & vbCrLf)
+        Using fs As New IO.FileStream(strPath, IO.FileMode.Append)
+            fs.Write(bytes, 0, bytes.Length)
         End Using
     End Sub
 

@@ -1,0 +1,172 @@
+Imports System.IO
+Imports DalneRel
+Imports PrileMex
+
+' The configuration root as the main application creates it: by its COM name (the parameterless
+' constructor, which also makes the VelraNo factory the root's objects use), then pointed at a
+' configuration folder whose Notarnet.ini names the data folder (RutaDatos). The VelraNo objects
+' come through the GAC factory (tests/Gac.vb lays out %windir% with 009); %APPDATA%, where
+' ConfiguracionLocal.ini is kept, is a fresh folder.
+<Collection("AppData")>
+Public Class T008_PrileMex
+    Implements IClassFixture(Of FtpServer), IDisposable
+
+    Private ReadOnly _ftp As FtpServer
+    Private ReadOnly _raiz As String = TempFolder.Create()
+    Private ReadOnly _conf As String = Path.Combine(_raiz, "Conf")
+    Private ReadOnly _datos As String = Path.Combine(_raiz, "Datos", "Config")
+    Private ReadOnly _windir As String = Environment.GetEnvironmentVariable("windir")
+    Private ReadOnly _xdg As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+
+    Public Sub New(ftp As FtpServer)
+        _ftp = ftp
+        Gac.Preparar()
+        Directory.CreateDirectory(_conf)
+        Directory.CreateDirectory(_datos)
+        Ini("Notarnet.ini").WriteEntry("Otros", "RutaDatos", _datos)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("windir", _windir)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _xdg)
+    End Sub
+
+    Private Function Ini(nombre As String) As ClsIni
+        Return New ClsIni(Path.Combine(_conf, nombre))
+    End Function
+
+    ''' <summary>The root as the main application makes it: CreateObject, then its folder.</summary>
+    Private Function Enlace() As IPrileMex.IEnlaceLorvivex
+        Dim db As IPrileMex.IEnlaceLorvivex = CreateObject("PrileMex.ClsEnlaceNotarnet")
+        db.DirectorioRaizConf = _conf
+        Return db
+    End Function
+
+    <Fact>
+    Public Sub Raiz_CreadaPorComSobreWindirYSuCarpeta()
+        Dim db As IPrileMex.IEnlaceLorvivex = CreateObject("PrileMex.ClsEnlaceNotarnet")
+        Assert.Equal(Environment.GetEnvironmentVariable("windir"), db.DirectorioRaizConf)
+        db.DirectorioRaizConf = _conf
+        db.TituloVentana = "Notaría de Prueba"
+        Assert.Equal("Notaría de Prueba", Ini("Notarnet.ini").ReadEntry("Título Ventana", "Título"))
+        Assert.Equal("PrileMex", db.Nombre)
+        Assert.Equal(_datos, db.Carpetas.Datos)
+    End Sub
+    <Fact>
+    Public Sub Carpetas_CadaCarpetaEnSuClaveRaizServidorYElAdministradorDeDirectorios()
+        Dim db = Enlace()
+        db.Carpetas.Carpeta("protocolos") = Path.Combine(_raiz, "Datos", "Protocol")
+        Assert.Equal(Path.Combine(_raiz, "Datos", "Protocol"), Ini("Notarnet.ini").ReadEntry("Otros", "RutaProtocolos"))
+        Assert.Equal(Path.Combine(_raiz, "Datos"), db.Carpetas.RaizServidor)
+        Assert.Null(db.Carpetas.Carpeta("NoEsCarpeta"))
+        Assert.Contains("Gestion", db.Carpetas.Carpetas_ComoArray)
+
+        Dim servidor = Path.Combine(_raiz, "Servidor")
+        Assert.True(db.Carpetas.AsignarRutaRaizServidor(servidor))
+        Assert.Equal(servidor & "\Datos", db.Carpetas.Datos)
+        Assert.Equal(servidor & "\Protocol", db.Carpetas.Protocolos)
+        Dim notaruta = Ini("Notaruta.ini")
+        Assert.Equal("&Protocolos", notaruta.ReadEntry("AdministradorDirectorios", "DirName0"))
+        Assert.Equal(servidor & "\Protocol", notaruta.ReadEntry("AdministradorDirectorios", "DirPath0"))
+        Assert.Equal("*.doc", notaruta.ReadEntry("AdministradorDirectorios", "DirExt2"))
+        Assert.True(db.Carpetas.AdministradorDirectorios.Entrada(IPrileMex.AdmDirDirectoriosFijos.Modelos).EsFija)
+        Assert.False(db.Carpetas.AdministradorDirectorios.Entrada(CType(50, IPrileMex.AdmDirDirectoriosFijos)).EsFija)
+
+        Assert.True(db.Carpetas.AsignarRutaRaizPuesto(Path.Combine(_raiz, "Puesto")))
+        Assert.Equal(Path.Combine(_raiz, "Puesto") & "\Trabajo\DocPrep", db.Carpetas.DocumentosPreparacion)
+        Assert.Equal(Path.Combine(_raiz, "Puesto"), db.Carpetas.RaizPuesto)
+    End Sub
+
+    <Fact>
+    Public Sub VerificarCarpetas_SeparaErroresYAvisosPorLaImportanciaDeCadaCarpeta()
+        Dim db = Enlace()
+        db.Carpetas.Gestion = Path.Combine(_raiz, "Gestion")
+        Dim errores() As String = Nothing, avisos() As String = Nothing, ignorar() As String = Nothing
+        Assert.False(db.Carpetas.VerificarCarpetasNoIU(errores, avisos, ignorar))
+        Assert.Contains("El directorio ClsCarpetasENotarnet.Gestion no existe o no es accesible: " & Path.Combine(_raiz, "Gestion"), errores)
+        Assert.Contains("El directorio ClsCarpetasENotarnet.Protocolos no está configurado", errores)
+        Assert.DoesNotContain(errores, Function(e) e.Contains("ClsCarpetasENotarnet.Datos "))
+        Assert.Contains(avisos, Function(a) a.Contains(".Log "))
+
+        Directory.CreateDirectory(Path.Combine(_raiz, "Gestion"))
+        db.Carpetas.VerificarCarpetasNoIU(errores, avisos, ignorar)
+        Assert.DoesNotContain(errores, Function(e) e.Contains("ClsCarpetasENotarnet.Gestion "))
+    End Sub
+
+    <Fact>
+    Public Sub ArchivosOtrosNotariaYNotarios_LeenYEscribenSusArchivosIni()
+        Dim db = Enlace()
+        db.Carpetas.Gestion = Path.Combine(_raiz, "Gestion")
+        Assert.Equal(Path.Combine(_raiz, "Gestion", "Expedien.mdb"), db.Archivos.ExpedientesMdb)
+        Assert.Equal(Path.Combine(_datos, "Notario.mdb"), db.Archivos.NotarioMdb)
+
+        db.Otros.TipoLetra = "Arial"
+        db.Otros.TipoDireccionCompleto = True
+        db.Otros.Serie_UltimoNumero = "41"
+        Assert.Equal("Arial", Ini("Notarnet.ini").ReadEntry("Otros", "TipoLetra"))
+        Assert.True(db.Otros.TipoDireccionCompleto_Inicializado)
+        Assert.Equal("41", Ini("Serie.ini").ReadEntry("serie", "UltimoNumero"))
+        Dim general As New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini"))
+        Assert.NotEqual("", general.ReadEntry("Configuracion", "TipoDireccionCompleto"))
+        Assert.Equal(ISollaRa.EnumActLey10_2010.Si, db.Otros.ActLey10_2010)
+        Assert.Equal("1", general.ReadEntry("Sociedades", "ActLey10_2010"))
+        general.WriteEntry("Sociedades", "ActLey10_2010", "7")
+        Assert.Equal(ISollaRa.EnumActLey10_2010.Personalizado, db.Otros.ActLey10_2010)
+        Assert.True(db.Otros.PartesActas_MarcarComoEnviadoSiAvisos)
+        Assert.True(db.Otros.AbrirExpedientesAlIniciar)
+
+        db.Otros.ListaMarcadores.Entrada(0) = "Comparecen"
+        db.Otros.ListaMarcadores.Entrada(1) = "Otorgan"
+        Assert.Equal("Comparecen|Otorgan", db.Otros.ListaMarcadores.Lista("|"))
+
+        db.Notaria.Nombre = "Notaría Centro"
+        Assert.Equal("Notaría Centro", Ini("Notarnet.ini").ReadEntry("Notaria", "Nombre"))
+        db.Notarios.Nombre(1) = "Ana Pérez"
+        db.Notarios.Nombre(2) = "Luis Gil"
+        Assert.Equal(2, db.Notarios.NumeroNotarios)
+        Assert.Equal("Luis Gil", Ini("Notarnet.ini").ReadEntry("Notarios", "Notario 2"))
+    End Sub
+
+    <Fact>
+    Public Sub ImpresorasYContadores_PerfilesEnNotarnetIniYContadoresEnImpresorIni()
+        Dim db = Enlace()
+        db.Impresoras.Matriz.Nombre = "Laser 1"
+        db.Impresoras.Matriz.Bandeja = "2"
+        Assert.Equal("Laser 1", Ini("Notarnet.ini").ReadEntry(db.Impresoras.Matriz.Identificador, "Impresora"))
+        Assert.Same(db.Impresoras.Matriz, db.Impresoras.Impresora(db.Impresoras.Matriz.Identificador))
+        Assert.Equal(10, db.Impresoras.Impresoras_ComoArray.Length)
+
+        Directory.CreateDirectory(Path.Combine(_raiz, "Datos", "Fax"))
+        db = Enlace()
+        db.ContadoresImpresion.Folio("Matriz") = "120"
+        Dim impresor As New ClsIni(Path.Combine(_raiz, "Datos", "Fax", "impresor.ini"))
+        Assert.Equal("120", impresor.ReadEntry("Matriz", "FOLIO"))
+    End Sub
+
+    <Fact>
+    Public Sub Campos_ArchivoQueFaltaSeHaceDeLosValoresPorDefectoYSeGuardaCadaCambio()
+        Dim db = Enlace()
+        Dim prestamo = db.Campos.Prestamo
+        Assert.True(File.Exists(Path.Combine(_conf, "Prestamo.ini")))
+        Assert.Equal(100, prestamo.NumeroCampos)
+        Assert.Equal(13, db.Campos.DevolverObjetosCampos().Length)
+        Assert.Same(db.Campos.Otorgantes, db.Campos.DevolverObjetoCampos(db.Campos.Constantes.C_TIPOOTO))
+
+        Dim campo = db.Campos.Testamentos.CampoPorNombre(Ini("Testam.ini").ReadEntry("ListaCampos", "0"))
+        campo.Valor = "Abierto"
+        Assert.Equal("Abierto", Ini("Testam.ini").ReadEntry("Valores", campo.Nombre))
+    End Sub
+
+    <Fact>
+    Public Sub Campos_ArchivoConHuecosSeRenumeraYGuardaCopia()
+        File.WriteAllText(Path.Combine(_conf, "CompVent.ini"), "[ListaCampos]" & vbLf & "0=Gastos" & vbLf & "2=Posesion" & vbLf & "Ultimo=3" & vbLf & "[Valores]" & vbLf & "Posesion=Inmediata" & vbLf)
+        Dim db = Enlace()
+        Assert.Equal(2, db.Campos.Compraventas.NumeroCampos)
+        Dim compvent = Ini("CompVent.ini")
+        Assert.Equal("Posesion", compvent.ReadEntry("ListaCampos", "1"))
+        Assert.Equal("2", compvent.ReadEntry("ListaCampos", "Ultimo"))
+        Assert.Equal("Inmediata", db.Campos.Compraventas.CampoPorNombre("Posesion").Valor)
+        Assert.Contains("2=Posesion", File.ReadAllText(Path.Combine(_conf, "CompVent.ini.bak")))
+        Assert.False(File.Exists(Path.Combine(_conf, "CompVent.ini.new")))
+    End Sub
+End Class
