@@ -169,4 +169,112 @@ Public Class T008_PrileMex
         Assert.Contains("2=Posesion", File.ReadAllText(Path.Combine(_conf, "CompVent.ini.bak")))
         Assert.False(File.Exists(Path.Combine(_conf, "CompVent.ini.new")))
     End Sub
+    ''' <summary>
+    ''' The workstation's folder of the unique index: the NIU server's setting when the INI names
+    ''' none (the NIU stand-in reads HKCU\Software\NIU), and the INI's once it is written.
+    ''' </summary>
+    <Fact>
+    Public Sub IndiceUnico_PuestoDelServidorNIUYFechasEnLaConfiguracion()
+        Dim niu = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\NIU")
+        Dim anterior = niu.GetValue("Path")
+        niu.SetValue("Path", Path.Combine(_raiz, "PuestoNIU"))
+        Directory.CreateDirectory(Path.Combine(_raiz, "Datos", "Instalar", "Notarnet", "Gestion", "NIU"))
+        Try
+            Dim db = Enlace()
+            Assert.Equal(Path.Combine(_raiz, "PuestoNIU"), db.IndiceUnico.Carpetas.Puesto)
+            db.IndiceUnico.Carpetas.Puesto = Path.Combine(_raiz, "Puesto")
+            Assert.Equal(Path.Combine(_raiz, "Puesto"), db.IndiceUnico.Carpetas.Puesto)
+        Finally
+            If anterior Is Nothing Then niu.DeleteValue("Path") Else niu.SetValue("Path", anterior)
+            niu.Dispose()
+        End Try
+        Dim db2 = Enlace()
+        db2.IndiceUnico.FechaActualizarNIU = "01/02/2026"
+        db2.IndiceUnico.IgnorarActualizacionServidor = True
+        Assert.Equal("01/02/2026", New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini")).ReadEntry("Actualizar-NIU", "Fecha"))
+        Assert.True(Enlace().IndiceUnico.IgnorarActualizacionServidor)
+        Assert.Equal(Path.Combine(_datos, "IndiceUnico"), db2.IndiceUnico.Carpetas.Raiz)
+    End Sub
+
+    ''' <summary>
+    ''' OVC: the installer of the server's OVC folder (named in its version.ini) is run silently
+    ''' when no version is installed, and the day's check is noted. The update's download starts
+    ''' from the FTP address in cv.mdb (Jet), which can't be read here: without cv.mdb it stops there.
+    ''' </summary>
+    <Fact>
+    Public Sub OVC_InstalaElPaqueteDelServidorYAnotaLaRevisionDelDia()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            Dim db = Enlace()
+            Dim ovc = db.OVC.CarpetaOVC
+            Directory.CreateDirectory(ovc)
+            Call New ClsIni(Path.Combine(ovc, "version.ini")).WriteEntry("Principal", "Archivo", "instalar.sh")
+            Dim instalador = Path.Combine(ovc, "instalar.sh")
+            File.WriteAllText(instalador, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & Path.Combine(_raiz, "instalado.txt") & """" & vbLf)
+            Process.Start("chmod", "+x """ & instalador & """").WaitForExit()
+            Assert.Equal(instalador, db.OVC.PathInstalador)
+            Dim mensaje As String = ""
+            Assert.True(db.OVC.InstalarActualizar(mensaje), mensaje)
+            Assert.Equal("/SILENT", File.ReadAllText(Path.Combine(_raiz, "instalado.txt")).Trim())
+
+            Assert.False(db.OVC.RevisadaHoy())
+            db.OVC.AsignarRevisionHoy()
+            Assert.True(db.OVC.RevisadaHoy())
+            Assert.Equal(Date.Today.ToString("dd/MM/yyyy"), New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini")).ReadEntry("OVC-Notarnet", "Fecha"))
+            db.ActiveX.AsignarRegistroHoy()
+            Assert.True(db.ActiveX.RegistradosHoy())
+
+            File.Delete(instalador)
+            Assert.False(db.OVC.DescargarActualizacion(mensaje))
+            Assert.Contains(db.Archivos.CvMdb, mensaje)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' AbrirConfDirectorios as the main application calls it (019's modal dialog, under Xvfb): a
+    ''' timer of the test reads the saved folders in its boxes, picks a new data folder through the
+    ''' button's folder dialog and closes it.
+    ''' </summary>
+    <Fact>
+    Public Sub AbrirConfDirectorios_MuestraLasCarpetasYGuardaLaElegida()
+        Dim db = Enlace()
+        Dim nueva = Path.Combine(_raiz, "DatosNuevos")
+        Directory.CreateDirectory(nueva)
+        db.Carpetas.Gestion = Path.Combine(_raiz, "Gestion")
+        Dim mostradas As New List(Of String), pasos = 0
+        Using reloj As New Timer With {.Interval = 300}
+            AddHandler reloj.Tick,
+                Sub()
+                    pasos += 1
+                    Dim formularios = Application.OpenForms.Cast(Of Form)().ToList()
+                    Dim conf = formularios.FirstOrDefault(Function(f) TypeOf f Is ElvoLio.frmConfDirectorios)
+                    Dim dialogo = formularios.FirstOrDefault(Function(f) f IsNot conf)
+                    If pasos > 40 Then
+                        formularios.ForEach(Sub(f) f.Close())
+                    ElseIf dialogo IsNot Nothing Then
+                        Todos(dialogo).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                    ElseIf conf IsNot Nothing AndAlso mostradas.Count = 0 Then
+                        mostradas.Add(conf.Controls.Find("tbDirDatos", True)(0).Text)
+                        mostradas.Add(conf.Controls.Find("tbDirGestion", True)(0).Text)
+                        conf.Controls.Find("tbDirDatos", True)(0).Text = nueva
+                        Dim boton = DirectCast(conf.Controls.Find("btnSelDirDatos", True)(0), Button)
+                        conf.BeginInvoke(New Action(AddressOf boton.PerformClick))
+                    ElseIf conf IsNot Nothing Then
+                        conf.Close()
+                    End If
+                End Sub
+            reloj.Start()
+            db.AbrirConfDirectorios()
+            reloj.Stop()
+        End Using
+        Assert.Equal({_datos, Path.Combine(_raiz, "Gestion")}, mostradas)
+        Assert.Equal(nueva, Ini("Notarnet.ini").ReadEntry("Otros", "RutaDatos"))
+    End Sub
+
+    Private Shared Function Todos(control As Control) As IEnumerable(Of Control)
+        Return control.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Todos(c)))
+    End Function
 End Class
