@@ -274,6 +274,25 @@ Public Class T008_PrileMex
         Assert.Equal(nueva, Ini("Notarnet.ini").ReadEntry("Otros", "RutaDatos"))
     End Sub
 
+    ''' <summary>
+    ''' The policies' root (ClsPolizas, also made by COM): a policy's folder under the scanned
+    ''' policies' folder by year, notary and number range, made as it is first used, and its data INI.
+    ''' </summary>
+    <Fact>
+    Public Sub Polizas_DatosDeUnaPolizaEnSuCarpetaPorAnioNotarioYNumero()
+        Dim polizas As IPrileMex.IPolizas = CreateObject("PrileMex.ClsPolizas")
+        polizas.DirectorioRaizConf = _conf
+        polizas.Carpetas.DocUni.Polizas = Path.Combine(_raiz, "Polizas")
+        Directory.CreateDirectory(Path.Combine(_raiz, "Polizas"))
+        polizas.Otros.Notarios = "2"
+        Assert.Equal("23\Nota01\N-1-1500\01230045", polizas.Archivos.cRutaPolizas("01230045", False))
+        Assert.True(Directory.Exists(Path.Combine(_raiz, "Polizas", "23", "Nota01", "N-1-1500")))
+        Dim ini = Path.Combine(_raiz, "Polizas", "23", "Nota01", "N-1-1500", "01230045.ini")
+        polizas.NewDatosPolizaFromPath(ini).FechaFirma = "03/04/2023"
+        Assert.Equal("03/04/2023", New ClsIni(ini).ReadEntry("DatosPoliza", "FechaFirma"))
+        Assert.Equal("0045", polizas.Archivos.ExtraerNumeroDeProtocoloCompleto("01230045"))
+    End Sub
+
     Private Shared Function Todos(control As Control) As IEnumerable(Of Control)
         Return control.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Todos(c)))
     End Function
