@@ -13,8 +13,9 @@ Module Program
             Case "rennerel" : RenneRelExample.Run(carpeta)
             Case "velrano" : VelraNoExample.Run(carpeta)
             Case "welvemex" : WelveMexExample.Run(carpeta)
+            Case "sollara" : SollaRaExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|welvemex")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|welvemex|sollara")
                 Return 1
         End Select
         Return 0
