@@ -223,7 +223,7 @@ Public Class T027_WelveMex
     End Sub
 
     <Fact>
-    Public Sub Ovc_SinCarpetaOSinControlDeVersionesNoDescarga()
+    Public Sub Ovc_SinControlDeVersionesNoDescargaYElPaqueteSeInstala()
         Dim enlace = Me.Enlace()
         Dim mensaje As String = ""
         Assert.False(enlace.OVC.DescargarActualizacion(mensaje))
@@ -233,5 +233,12 @@ Public Class T027_WelveMex
         Assert.Equal("No se ha encontrado el archivo de control de versiones en la ubicación esperada: " & enlace.CV.PathCvMdb, mensaje)
         Assert.False(enlace.OVC.InstalarActualizar(mensaje))
         Assert.Contains("no existe", mensaje)
+
+        ' With the package in the OVC folder (a script standing for it), it is run silently.
+        Dim marca = Path.Combine(_raiz, "instalado.txt")
+        File.WriteAllText(enlace.OVC.PathInstalador, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & marca & "'" & vbLf)
+        Process.Start("chmod", "+x '" & enlace.OVC.PathInstalador & "'").WaitForExit()
+        Assert.True(enlace.OVC.InstalarActualizar(mensaje), mensaje)
+        Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
     End Sub
 End Class
