@@ -241,4 +241,25 @@ Public Class T027_WelveMex
         Assert.True(enlace.OVC.InstalarActualizar(mensaje), mensaje)
         Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
     End Sub
+    <Fact>
+    Public Sub ActiveX_LasUtilidadesDeInstalarSeEjecutan()
+        Dim enlace = Me.Enlace()
+        Dim mensaje As String = ""
+        Assert.False(enlace.ActiveX.RegistrarControlesActiveX(mensaje))
+        Assert.Contains(Path.Combine(_servidor, "Instalar"), mensaje)
+        Dim utilidades = Path.Combine(_servidor, "Instalar", "UtlLorvivex")
+        Directory.CreateDirectory(utilidades)
+        Assert.False(enlace.ActiveX.DesactivarBloqueoImaging(mensaje))
+        Assert.Contains("ControlesImaging.exe", mensaje)
+
+        ' Scripts stand for the Windows utilities: each leaves its arguments in a file.
+        For Each utilidad In {"RegistrarLibreriasActiveX.exe", "ControlesImaging.exe"}
+            File.WriteAllText(Path.Combine(utilidades, utilidad), "#!/bin/sh" & vbLf & "echo ""ok $1"" > '" & Path.Combine(_raiz, utilidad & ".txt") & "'" & vbLf)
+            Process.Start("chmod", "+x '" & Path.Combine(utilidades, utilidad) & "'").WaitForExit()
+        Next
+        Assert.True(enlace.ActiveX.RegistrarControlesActiveX(mensaje), mensaje)
+        Assert.True(enlace.ActiveX.DesactivarBloqueoImaging(mensaje), mensaje)
+        Assert.Equal("ok", File.ReadAllText(Path.Combine(_raiz, "RegistrarLibreriasActiveX.exe.txt")).Trim())
+        Assert.Equal("ok false", File.ReadAllText(Path.Combine(_raiz, "ControlesImaging.exe.txt")).Trim())
+    End Sub
 End Class
