@@ -15,11 +15,12 @@ Module Program
             Case "licencias" : LicenciasExample.Run()
             Case "localization" : LocalizationExample.Run()
             Case "twain" : TwainExample.Run(carpeta)
-            Case "sollara" : SollaRaExample.Run(carpeta)
             Case "welvemex" : WelveMexExample.Run(carpeta)
+            Case "sollara" : SollaRaExample.Run(carpeta)
             Case "ixrovel" : IxroVelExample.Run(carpeta)
+            Case "notarnet" : NotarnetExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|sollara|welvemex|ixrovel")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|welvemex|sollara|ixrovel|notarnet")
                 Return 1
         End Select
         Return 0

@@ -4,6 +4,7 @@ Imports System.IO
 Imports BitMiracle.LibTiff.Classic
 Imports GdPicture9
 Imports Lorvivex.Data.ScanSnap.Entities
+Imports Microsoft.Win32
 Imports TwainGarmeViaPreview
 
 ''' <summary>
@@ -148,6 +149,22 @@ Public Class T029_TwainGarmeViaPreview
     End Sub
 
     <Fact>
+    Public Sub RegistrarAplicacionLlamante_RegistraElProgramaConSuPerfilScanSnap()
+        Dim programa = Process.GetCurrentProcess().ProcessName
+        Dim clave = If(Environment.Is64BitOperatingSystem, "SOFTWARE\Wow6432Node\PFU\ScanSnap Extension\", "SOFTWARE\PFU\ScanSnap Extension\") & programa
+        Registry.LocalMachine.DeleteSubKeyTree(clave, False)
+        Try
+            Call New ScanSnapDigitalizar().RegistrarAplicacionLlamante()
+            Using registro = Registry.LocalMachine.OpenSubKey(clave)
+                Dim perfil = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Lorvivex", "GarmeVia", programa & ".ScanSnapProfile.ini")
+                Assert.Equal(perfil, CStr(registro.GetValue("ProfileIni")).Replace("\"c, Path.DirectorySeparatorChar))
+            End Using
+        Finally
+            Registry.LocalMachine.DeleteSubKeyTree(clave, False)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Config_ListaYSeleccionaEscaneres()
         Dim config As New Config()
         Assert.Equal({"Escaner A", "Escaner B", "Vacio", "ScanSnap_IX500"}, config.ObtenerListaEscaneres())
@@ -196,6 +213,23 @@ Public Class T029_TwainGarmeViaPreview
         Assert.Equal({"001.jpg", "002.jpg", "003.jpg", "004.jpg"}, movidos.Select(Function(f) f.Substring(f.Length - 7)))
         Assert.Equal({"a1", "r1", "a2", "r2"}, movidos.Select(Function(f) File.ReadAllText(f)))
         Assert.Equal(EResultado.ErrorRutas, New ScanSnapSV600_Intercalador().MoverListaArchivos(caras, "").Codigo)
+    End Sub
+
+    <Fact>
+    Public Sub Rotar180Grados_GuardaLaImagenGirada()
+        Hojas(_carpeta, 1)
+        Dim tif = Path.Combine(_carpeta, "cara.tif")
+        Dim id = oGdPictureImaging.CreateGdPictureImageFromFile(Path.Combine(_carpeta, "hoja1.png"))
+        Dim rotar As New obmezaRotarImagen(tif) With {._ImageId = id}
+
+        Assert.Equal(EResultado.Correcto, rotar.Rotar180Grados().Codigo)
+
+        oGdPictureImaging.ReleaseGdPictureImage(rotar._ImageId)
+        Using s As New MemoryStream(File.ReadAllBytes(tif)), girada As New Bitmap(s)
+            ' The black square of the page's top left corner is now at its bottom right.
+            Assert.Equal(Color.White.ToArgb(), girada.GetPixel(15, 15).ToArgb())
+            Assert.Equal(Color.Black.ToArgb(), girada.GetPixel(girada.Width - 15, girada.Height - 15).ToArgb())
+        End Using
     End Sub
 
     <Fact>
