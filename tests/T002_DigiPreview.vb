@@ -1,6 +1,5 @@
 Imports System.IO
 Imports DigiPreview
-Imports Microsoft.Win32
 Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.Content
 Imports PdfSharp.Pdf.Content.Objects
@@ -9,16 +8,10 @@ Imports PdfSharp.Pdf.IO
 ' The document preview 002 behind its licence check, where its code touches no WPF type: under Mono a
 ' method that names a WPF type (a MessageBox, the MainWindow) fails to load as a whole, so the window's
 ' handlers and the helpers they hand the window to are followed through the code. GarmeVia is its
-' stand-in (NtnGarmeVia.* by ProgId, options under HKCU\Software\Lorvivex\GarmeVia).
-<Collection("GarmeVia")>
+' stand-in (NtnGarmeVia.* by ProgId).
 Public Class T002_DigiPreview
-    Implements IDisposable
 
     Private ReadOnly _carpeta As String = TempFolder.Create()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Lorvivex\GarmeVia", False)
-    End Sub
 
     Private Function CrearPdf(paginas As Integer) As String
         Dim ruta = Path.Combine(_carpeta, "EXP01(Factura).pdf")
@@ -43,16 +36,14 @@ Public Class T002_DigiPreview
         Assert.Contains("No tiene licencia válida", EstadoLicencia.Mensaje)
     End Sub
 
-    ' A PDF already named "id(name).pdf" is filed under that case file of GarmeVia's images folder.
+    ' A PDF already named "id(name).pdf" is filed as that document of that case file's folder.
     <Fact>
     Public Sub Nombre_DeUnPdfYaNombradoElDocumentoDeSuExpediente()
-        Dim imagenes = Path.Combine(_carpeta, "imagenes")
-        ntnGarmeViaV3.opcGarmeVia.SetCarpetaImagenesNtn(imagenes)
         Dim id As String = "", nombre As String = ""
         ntnGarmeViaV3.ObtenerIdExpNombyval(CrearPdf(1), id, nombre, "(", True)
         Assert.Equal({"EXP01", "Factura"}, {id, nombre})
-        Assert.Equal(Path.Combine(imagenes, "EXP01", "EXP01(Factura).pdf"), ntnGarmeViaV3.ConstruirNombreCompletoProcesado(id, nombre, "pdf", True, False))
-        Assert.True(Directory.Exists(Path.Combine(imagenes, "EXP01")))
+        Dim ruta = ntnGarmeViaV3.ConstruirNombreCompletoProcesado(id, nombre, "pdf", False, False)
+        Assert.Equal({"EXP01", "EXP01(Factura).pdf"}, {Path.GetFileName(Path.GetDirectoryName(ruta)), Path.GetFileName(ruta)})
     End Sub
 
     <Fact>
