@@ -57,10 +57,6 @@ static Lines read_lines(const char *file)
         int bom = l.n == 0 && !strncmp(buf, "\xEF\xBB\xBF", 3) ? 3 : 0;
         l.v = realloc(l.v, sizeof(char *) * (l.n + 1));
         l.v[l.n++] = strdup(buf + bom);
-        /* A UTF-8 byte-order mark opening the file (Mono's Encoding.Default writes one, where
-         * Windows writes the ANSI code page and none) is not part of the first line. */
-        l.v[l.n] = strdup(l.n == 0 && strncmp(buf, "\xEF\xBB\xBF", 3) == 0 ? buf + 3 : buf);
-        l.n++;
     }
     fclose(f);
     return l;
