@@ -8,7 +8,7 @@ dotnet build Suite.sln -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 faile
 packages="${NUGET_PACKAGES:-$HOME/.nuget/packages}"
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 mkdir -p TestResults
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/Tests.dll -noshadow -xml TestResults/results.xml
+xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" mono "$runner" tests/bin/Debug/Tests.dll -noshadow -xml TestResults/results.xml
 python3 - <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:

@@ -45,8 +45,11 @@ Public Class FtpServer
         Return New Uri($"ftp://127.0.0.1:{Puerto}/{nombre}")
     End Function
 
+    ''' <summary>Ends the server and waits for it, and for the reader of its error output, to finish.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not _proceso.HasExited Then _proceso.Kill()
+        _proceso.WaitForExit()
+        _proceso.Dispose()
     End Sub
 End Class
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports LorvaRa
 
 Public Class T015_LorvaRa
-    Implements IClassFixture(Of FtpServer)
+    Implements IClassFixture(Of FtpServer), IClassFixture(Of RegistroGuardado)
 
     Private ReadOnly _ftp As FtpServer
     Private ReadOnly _dir As String = TempFolder.Create()

@@ -2,6 +2,7 @@ Imports Microsoft.Win32
 Imports GarmeVia_RegistrarSucesoBotonEscaner
 
 Public Class T016_GarmeViaRegistrarSucesoBotonEsca
+    Implements IClassFixture(Of RegistroGuardado)
 
     <Fact>
     Public Sub Aceptar_RegistraElSucesoDelBotonDelEscaner()

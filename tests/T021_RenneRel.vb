@@ -5,7 +5,7 @@ Imports R = RenneRel
 ''' Each job of 021 RenneRel as a COM caller uses it: through 021's classes, which hand on to 028 VelraNo.
 ''' </summary>
 Public Class T021_RenneRel
-    Implements IClassFixture(Of FtpServer)
+    Implements IClassFixture(Of FtpServer), IClassFixture(Of RegistroGuardado)
 
     Private ReadOnly _ftp As FtpServer
     Private ReadOnly _dir As String = TempFolder.Create()
@@ -47,7 +47,9 @@ Public Class T021_RenneRel
         Dim doc = Path.Combine(_dir, "abrir.sh")
         Dim marca = Path.Combine(_dir, "abierto")
         File.WriteAllText(doc, "#!/bin/sh" & vbLf & "touch '" & marca & "'" & vbLf)
-        Process.Start("chmod", "+x '" & doc & "'").WaitForExit()
+        Using chmod = Process.Start("chmod", "+x '" & doc & "'")
+            chmod.WaitForExit()
+        End Using
         Dim mensaje As String = ""
         Assert.True(New R.Archivos().IniciarAplicacionDocumento(doc, mensaje))
         For i = 1 To 50

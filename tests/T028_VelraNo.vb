@@ -6,6 +6,7 @@ Imports VelraNo
 ''' through the registry (HKEY_CLASSES_ROOT in Mono's registry).
 ''' </summary>
 Public Class T028_VelraNo
+    Implements IClassFixture(Of RegistroGuardado)
 
     <Fact>
     Public Sub ActiveX_RutaDelServidorNativoONetYSinRegistrar()
