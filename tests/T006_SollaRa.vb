@@ -9,6 +9,8 @@ Imports SollaRa
 ''' </summary>
 <Collection("AppData")>
 Public Class T006_SollaRa
+    Implements IClassFixture(Of RegistroGuardado)
+
     Private ReadOnly _raiz As String = TempFolder.Create()
     Private ReadOnly _conf As String
 
@@ -64,7 +66,7 @@ Public Class T006_SollaRa
         Assert.Equal("&FAX", Ini(notaruta, "AdministradorDirectorios", "DirName10"))
         Assert.Equal(carpetas.Fax, Ini(notaruta, "AdministradorDirectorios", "DirPath10"))
         Assert.Equal("*.PET", Ini(notaruta, "AdministradorDirectorios", "DirExt11"))
-        Assert.Equal(Me.Parrafos(carpetas), Ini(notaruta, "AdministradorDirectorios", "DirPath35"))
+        Assert.Equal(carpetas.Parrafos.Raiz, Ini(notaruta, "AdministradorDirectorios", "DirPath35"))
         Assert.True(carpetas.AdministradorDirectorios.Entrada(ISollaRa.AdmDirDirectoriosFijos.Fax).EsFija)
 
         ' Peticiones and Remisiones exist only once their folders do.
@@ -72,10 +74,6 @@ Public Class T006_SollaRa
         Directory.CreateDirectory(Path.Combine(carpetas.Fax, "Peticion"))
         Assert.Equal(Path.Combine(carpetas.Fax, "Peticion", "Acta.pet"), enlace.Archivos.ConstruirNombrePeticion("Acta"))
     End Sub
-
-    Private Function Parrafos(carpetas As ISollaRa.ClsCarpetas) As String
-        Return carpetas.Parrafos.Raiz
-    End Function
 
     <Fact>
     Public Sub Carpetas_AbrirConfDirectoriosMuestraLasCarpetasGuardadas()
@@ -216,7 +214,9 @@ Public Class T006_SollaRa
         ' Installing runs the package in the OVC folder silently (here a script standing for it).
         Dim marca = Path.Combine(_raiz, "instalado.txt")
         File.WriteAllText(enlace.OVC.PathInstalador, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & marca & "'" & vbLf)
-        Process.Start("chmod", "+x '" & enlace.OVC.PathInstalador & "'").WaitForExit()
+        Using chmod = Process.Start("chmod", "+x '" & enlace.OVC.PathInstalador & "'")
+            chmod.WaitForExit()
+        End Using
         Assert.True(enlace.OVC.InstalarActualizar(mensaje), mensaje)
         Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
     End Sub
