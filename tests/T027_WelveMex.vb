@@ -8,7 +8,7 @@ Imports WelveMex
 ' 009's adapters in a %windir% laid out as the GAC; %APPDATA% (ConfiguracionLocal.ini) is fresh.
 <Collection("AppData")>
 Public Class T027_WelveMex
-    Implements IDisposable
+    Implements IClassFixture(Of RegistroGuardado), IDisposable
 
     Private ReadOnly _windir As String = Environment.GetEnvironmentVariable("windir")
     Private ReadOnly _xdg As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
@@ -125,7 +125,9 @@ Public Class T027_WelveMex
         Assert.Equal("Fecha de la escritura", escrit.ReadEntry("Descripcion", CStr(escrituras.Fecha.Id)))
         Assert.Equal("Fecha de la escritura", Enlace().Campos.Escrituras.CampoPorNombre("Fecha").Descripcion)
         Assert.Same(escrituras.Fecha, escrituras.CampoPorId(CShort(escrituras.Fecha.Id)))
-        Assert.Equal(13, Enlace().Campos.DevolverObjetosCampos().Length)
+        Dim campos = Enlace().Campos
+        Assert.Equal(13, campos.DevolverObjetosCampos().Length)
+        Assert.Same(campos.Prestamo, campos.DevolverObjetoCampos("prestamos"))
     End Sub
 
     <Fact>
@@ -237,7 +239,9 @@ Public Class T027_WelveMex
         ' With the package in the OVC folder (a script standing for it), it is run silently.
         Dim marca = Path.Combine(_raiz, "instalado.txt")
         File.WriteAllText(enlace.OVC.PathInstalador, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & marca & "'" & vbLf)
-        Process.Start("chmod", "+x '" & enlace.OVC.PathInstalador & "'").WaitForExit()
+        Using chmod = Process.Start("chmod", "+x '" & enlace.OVC.PathInstalador & "'")
+            chmod.WaitForExit()
+        End Using
         Assert.True(enlace.OVC.InstalarActualizar(mensaje), mensaje)
         Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
     End Sub
@@ -255,7 +259,9 @@ Public Class T027_WelveMex
         ' Scripts stand for the Windows utilities: each leaves its arguments in a file.
         For Each utilidad In {"RegistrarLibreriasActiveX.exe", "ControlesImaging.exe"}
             File.WriteAllText(Path.Combine(utilidades, utilidad), "#!/bin/sh" & vbLf & "echo ""ok $1"" > '" & Path.Combine(_raiz, utilidad & ".txt") & "'" & vbLf)
-            Process.Start("chmod", "+x '" & Path.Combine(utilidades, utilidad) & "'").WaitForExit()
+            Using chmod = Process.Start("chmod", "+x '" & Path.Combine(utilidades, utilidad) & "'")
+                chmod.WaitForExit()
+            End Using
         Next
         Assert.True(enlace.ActiveX.RegistrarControlesActiveX(mensaje), mensaje)
         Assert.True(enlace.ActiveX.DesactivarBloqueoImaging(mensaje), mensaje)
