@@ -4,10 +4,7 @@ Imports System.IO
 Imports System.Runtime.InteropServices
 Imports BelneTro
 
-''' <summary>
-''' COM clients bind to these class, interface and event GUIDs, so they must stay fixed.
-''' </summary>
-<ComClass("2CF1EA10-9178-47BA-B82E-46AC65266AC2", "712E5992-B30B-4E66-A8CB-F272C57AFB5B", "8D68AD8F-6D11-440D-AF3B-74ED4C6315AA")> _
+<ComClass()> _
 Public Class ClsArchivos
     Implements IWelveMex.ClsArchivos
 

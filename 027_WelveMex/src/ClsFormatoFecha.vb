@@ -1,6 +1,6 @@
 Imports IWelveMex
 
-<ComClass("677D3485-40ED-4788-9308-61EBF58B27AC", "88F5BB45-C662-4F50-91DC-28C13DAA8557", "57B63715-ECEB-46B7-A875-DA84753FB209")> _
+<ComClass()> _
 Partial Public Class ClsFormatoFecha
     Inherits ClsFormato
     Implements IWelveMex.ClsFormatoFecha

@@ -1,5 +1,5 @@
 Imports IWelveMex
-<ComClass("98BFF799-0E24-41E1-9AD7-0A70C1D17591", "09FFD7B1-58C3-4030-9035-3576F829FC11", "DC25C3B5-FB99-49F2-BDA3-F9961807E717")> _
+<ComClass()> _
 Partial Public Class ClsFormatoMoneda
     Inherits ClsFormato
     Implements IWelveMex.ClsFormatoMoneda

@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports IWelveMex
 
-<ComClass("C01B2A8A-A869-4B0C-931C-EB7F1B527A8F", "0920BB34-E2FB-4D50-8065-C8F7FD5B8B01", "BC373E63-CF3B-4A82-B8E7-B5EE0C6C1271")> _
+<ComClass()> _
 Public Class ClsImpExp
     Implements IWelveMex.ClsImpExp
     Private _parent As ClsEnlaceNotarnet = Nothing

@@ -1,6 +1,6 @@
 Imports IWelveMex
 
-<ComClass("525A236F-0D98-4C4E-870F-D4D73B12DF02", "EA4EBCEA-CE4A-46C2-A6E3-BE0ED747AA59", "7FB428E6-F1A3-4C67-8856-59C87ED6B461")> _
+<ComClass()> _
 Public Class ClsIndiceUnico
     Implements IWelveMex.ClsIndiceUnico
 

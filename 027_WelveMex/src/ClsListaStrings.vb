@@ -2,7 +2,7 @@ Option Compare Text
 Imports System.Runtime.InteropServices
 Imports IWelveMex
 
-<ComClass("9393AEA7-5A17-4214-8B15-C8A7212C939C", "B9702650-12EE-453F-8AF7-21FA23BE0D2C", "D8DCBCA1-6875-421C-8FF6-64C73640E6C0")> _
+<ComClass()> _
 Public Class ClsListaStrings
     Implements IWelveMex.ClsListaStrings
     Private _parent As ClsEnlaceNotarnet = Nothing

@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports IWelveMex
 
-<ComClass("D6886248-3BDD-415C-B33A-E60F6529EE59", "1DA88BDF-8DAB-4A29-AAA4-0A62B65F1E29", "56FCD9A0-B200-4552-9CB2-62B4831F05C5")> _
+<ComClass()> _
 Public Class ClsMensajes
     Implements IWelveMex.ClsMensajes
     Private _parent As ClsEnlaceNotarnet = Nothing

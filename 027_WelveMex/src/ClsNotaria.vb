@@ -1,6 +1,6 @@
 Imports IWelveMex
 
-<ComClass("02B29ACB-2876-4F5B-B2CD-E6A6527C8055", "18A525E5-2425-4FD2-B94F-A0A18E454D8A", "51C378D0-AF38-4B90-9D82-5E60F472016E")> _
+<ComClass()> _
 Public Class ClsNotaria
     Implements IWelveMex.ClsNotaria
 

@@ -1,6 +1,6 @@
 Imports IWelveMex
 
-<ComClass("D39824B3-ACD1-4319-A4F6-0669BDE38E1A", "690129A3-91D3-44ED-A58D-7935F738FA76", "87A17EFD-7A21-4A2C-8D59-8F42AA1DF514")> _
+<ComClass()> _
 Public Class ClsNotarios
     Implements IWelveMex.ClsNotarios
 

@@ -5,7 +5,7 @@ Imports IWelveMex
 Imports Microsoft.Win32
 Imports System.IO
 
-<ComClass("5C3B2B20-7403-46AE-B847-AF329577B029", "8FBA8FF4-67B8-44C8-B682-0AF8C1DE5FBF", "8D64ACA9-D349-478F-9D2B-55F75006FA82")> _
+<ComClass()> _
 Public Class ClsOVC
     Implements IWelveMex.ClsOVC
 

@@ -6,11 +6,7 @@ Imports IWelveMex
 Imports System.IO
 Imports System.Environment
 
-''' <summary>
-''' The three GUIDs are the class, interface and event identifiers COM clients are registered
-''' against. Changing any of them breaks existing callers.
-''' </summary>
-<Microsoft.VisualBasic.ComClass("E16A6970-3A9B-4982-8740-F298A28B36C4", "2B5203C6-050D-4E83-8918-E12267CF16A2", "E5398618-4334-4A7C-ABC2-D0AB0BFF7391")> Public Class ClsOtros
+<Microsoft.VisualBasic.ComClass()> Public Class ClsOtros
     Implements IWelveMex.ClsOtros
 
     ''' <summary>

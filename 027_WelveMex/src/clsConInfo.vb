@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-<Microsoft.VisualBasic.ComClass("A2D597E0-555F-43CB-AE68-37ABFB8AF31F", "529AC9CD-0E49-4B05-9409-D807E315501B", "8D58A283-D836-470D-8DC7-D8D325BCF373")> _
+<Microsoft.VisualBasic.ComClass()> _
 Public Class ClsConInfo
     Implements IDisposable
     Implements IWelveMex.ClsConInfo

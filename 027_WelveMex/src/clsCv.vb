@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Esta clase encapsula la configuración del control de versiones
 ''' </summary>
-<Microsoft.VisualBasic.ComClass("BEB8D351-9D40-4241-BC44-3A18207696FD", "372687C2-7491-43A3-BAF1-59BDFE3C8E0C", "B0BCABEE-10B3-470D-BB54-65415DDA3DD5")> _
+<Microsoft.VisualBasic.ComClass()> _
 Public Class ClsCV
     Implements IWelveMex.ClsCV
 

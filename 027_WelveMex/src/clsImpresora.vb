@@ -2,7 +2,7 @@
 ''' One print profile. Every property reads or writes a key in the INI section named by
 ''' Identificador. Nothing is cached: each Get reads the file and each Set writes it at once.
 ''' </summary>
-<Microsoft.VisualBasic.ComClass("A9A1821F-96BC-42F4-BC39-095E1D96D48A", "D135C1FE-3C7D-41E1-9C2C-5F26FFC6543A", "8B9DD12F-D1C8-493C-895A-23785075030C")> _
+<Microsoft.VisualBasic.ComClass()> _
 Public Class ClsImpresora
     Implements IWelveMex.ClsImpresora
 

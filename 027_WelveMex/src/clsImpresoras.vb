@@ -4,7 +4,7 @@ Option Compare Text
 ''' Option Compare Text at the top of this file makes every "=" and "&lt;&gt;" on strings here
 ''' case-insensitive.
 ''' </summary>
-<Microsoft.VisualBasic.ComClass("5C671EA6-D149-4B7F-B8B5-6D425EBBE439", "22DD5BC7-81C9-4EFA-AF31-9F34E2912100", "CF03D738-7268-4163-A2CF-9558BFFEEC24")> _
+<Microsoft.VisualBasic.ComClass()> _
 Public Class ClsImpresoras
     Implements IWelveMex.ClsImpresoras
 
