@@ -14,8 +14,9 @@ Module Program
             Case "velrano" : VelraNoExample.Run(carpeta)
             Case "welvemex" : WelveMexExample.Run(carpeta)
             Case "sollara" : SollaRaExample.Run(carpeta)
+            Case "notarnet" : NotarnetExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|welvemex|sollara")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|welvemex|sollara|notarnet")
                 Return 1
         End Select
         Return 0
