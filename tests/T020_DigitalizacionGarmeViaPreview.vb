@@ -11,7 +11,7 @@ Imports TwainGarmeViaPreview
 ''' </summary>
 <Collection("AppData")>
 Public Class T020_DigitalizacionGarmeViaPreview
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of RegistroGuardado)
 
     Private ReadOnly _carpeta As String = TempFolder.Create()
 
