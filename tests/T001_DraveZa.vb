@@ -182,6 +182,21 @@ Public Class T001_DraveZa
     End Sub
 
     <Fact>
+    Public Sub ListaDeArchivos_SuBotonOcultaYMuestraLosArchivos()
+        Dim entrada As New UI("Carpeta" & vbCrLf & "Cargada", _carpeta, {New FileInfo(Crear("a.pdf"))}.ToList)
+        Dim avisos As New List(Of String)
+        AddHandler entrada.PropertyChanged, Sub(s, e) avisos.Add(e.PropertyName)
+        Dim boton = entrada.LayoutToolBars("ArchivosDirectorio").LayoutToolBar
+        For Each mostrado In {False, True}
+            boton.IsChecked = True ' the radio button checks itself before it runs the command
+            entrada.LayoutCommand.Command.Execute(boton)
+            Assert.Equal(mostrado, boton.IsChecked)
+            Assert.Equal(mostrado, entrada.ListaFicherosDocumentos IsNot Nothing)
+        Next
+        Assert.Equal({"ListaFicherosDocumentos", "ListaFicherosDocumentos"}, avisos)
+    End Sub
+
+    <Fact>
     Public Sub GarmeVia_CarpetasYArchivadoDeDocumentos()
         Dim imagenes = Path.Combine(_carpeta, "expedientes")
         Dim sinProcesar = Directory.CreateDirectory(Path.Combine(_carpeta, "sinprocesar")).FullName

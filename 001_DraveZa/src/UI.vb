@@ -1,4 +1,5 @@
 Public Class UI
+    Inherits Caliburn.Micro.PropertyChangedBase
 
     Public Property TextInfo() As String
         Get
@@ -43,15 +44,30 @@ Public Class UI
     Private _Name As String
 
     ''' <summary>
-    ''' The file list's rows and its selected row, as FilesFolderListrView binds them.
+    ''' The file list's rows and its selected row, as FilesFolderListrView binds them. The rows are
+    ''' left out while the list's button (LayoutToolBars("ArchivosDirectorio")) hides them.
     ''' </summary>
     Public ReadOnly Property ListaFicherosDocumentos() As List(Of FilesFolderListViewItem)
         Get
-            Return _ListOfFilesFolderItem
+            Return If(LayoutToolBar.IsChecked, _ListOfFilesFolderItem, Nothing)
         End Get
     End Property
 
     Public Property DocumentoActivo() As FilesFolderListViewItem
+
+    ''' <summary>
+    ''' The file list's status-bar button, which shows or hides the folder's files: the view reaches it
+    ''' under its key, as the list pane ("ArchivosDirectorio") that owns it, and runs its command
+    ''' (LayoutCommand). CmsImageList is handed to the button as it is.
+    ''' </summary>
+    Public ReadOnly Property LayoutToolBar As LayoutToolBar
+    Public ReadOnly Property LayoutToolBars As New Dictionary(Of String, UI)
+    Public ReadOnly Property LayoutCommand As LayoutToolBar
+        Get
+            Return LayoutToolBar
+        End Get
+    End Property
+    Public Property CmsImageList As Object
 
     ''' <summary>
     ''' Name always starts equal to sText. Each FileInfo is wrapped in input order. Without a list,
@@ -63,6 +79,8 @@ Public Class UI
         _Name = _TextInfo
 
         _DirectorioName = sdirectoryname
+        _LayoutToolBar = New LayoutToolBar("Archivos del directorio", Sub() NotifyOfPropertyChange(Function() ListaFicherosDocumentos))
+        _LayoutToolBars.Add("ArchivosDirectorio", Me)
 
         If sListOfFilesDirectory IsNot Nothing Then
             _ListOfFilesFolderItem = New List(Of FilesFolderListViewItem)
