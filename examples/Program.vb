@@ -12,8 +12,9 @@ Module Program
             Case "digiendorser" : DigiEndorserExample.Run(carpeta)
             Case "rennerel" : RenneRelExample.Run(carpeta)
             Case "velrano" : VelraNoExample.Run(carpeta)
+            Case "prilemex" : PrileMexExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|prilemex")
                 Return 1
         End Select
         Return 0
