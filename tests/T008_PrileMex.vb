@@ -293,6 +293,30 @@ Public Class T008_PrileMex
         Assert.Equal("0045", polizas.Archivos.ExtraerNumeroDeProtocoloCompleto("01230045"))
     End Sub
 
+    ''' <summary>
+    ''' The identity root (ClsIdentidad, by COM): the scanning module's folders in Notarnet.ini, Word's
+    ''' startup folder under Textos, and their check, where the Windows folder is an error and the
+    ''' module's log a warning.
+    ''' </summary>
+    <Fact>
+    Public Sub Identidad_CarpetasDelModuloDeEscaneoYSuVerificacion()
+        Dim identidad As IPrileMex.IIdentidad = CreateObject("PrileMex.ClsIdentidad")
+        identidad.DirectorioRaizConf = _conf
+        identidad.Carpetas.InstalacionDI = Path.Combine(_raiz, "EscanDI")
+        Assert.Equal(Path.Combine(_raiz, "EscanDI"), Ini("Notarnet.ini").ReadEntry("ModuloEscan", "RutaInstalacionDI"))
+        Assert.Equal(Path.Combine(_raiz, "EscanDI", "Log"), identidad.Carpetas.Log)
+        identidad.Carpetas.Textos = Path.Combine(_raiz, "Textos")
+        Directory.CreateDirectory(Path.Combine(_raiz, "Textos", "Inicio"))
+        Assert.Equal(Path.Combine(_raiz, "Textos", "Inicio"), identidad.Carpetas.TextosInicioWord)
+        Dim errores() As String = Nothing, avisos() As String = Nothing, ignorar() As String = Nothing
+        Assert.True(identidad.Carpetas.VerificarCarpetasNoIU(errores, avisos, ignorar))
+        Assert.Null(errores)
+        Assert.Contains("El directorio ClsCarpetasIdentidad.Log no existe o no es accesible: " & Path.Combine(_raiz, "EscanDI", "Log"), avisos)
+        Environment.SetEnvironmentVariable("windir", Path.Combine(_raiz, "no existe"))
+        Assert.False(identidad.Carpetas.VerificarCarpetasNoIU(errores, avisos, ignorar))
+        Assert.Contains(errores, Function(e) e.StartsWith("El directorio ClsCarpetasIdentidad.Windows no existe"))
+    End Sub
+
     Private Shared Function Todos(control As Control) As IEnumerable(Of Control)
         Return control.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Todos(c)))
     End Function
