@@ -17,6 +17,7 @@ Public Class ClsOtrosENotarnet
     Public Const InterfaceId As String = "B74E1A3C-9D52-4F06-8E2B-6A1C3D5E7F80"
     Public Const EventsId As String = "0D2F4B6A-8C1E-4A3B-9D5F-7E9A1B3C5D6E"
 
+    Private _ntnLibFactory As New ClsVelraNoFactory
     Private _parent As ClsEnlaceNotarnet = Nothing
     Private _UltimoValorUsado As ClsUltimoValorUsado = Nothing
     Private _Mensajes As ClsMensajes = Nothing
@@ -467,14 +468,14 @@ Public Class ClsOtrosENotarnet
         Get
             Dim pathIniFax As String = IO.Path.Combine(_parent.Carpetas.Fax, "Fax.ini")
             If Not IO.File.Exists(pathIniFax) Then Return ""
-            Return _parent.NtnLibFactory.NewClsIni(pathIniFax).ReadEntry("Fax", "Fax", "")
+            Return _ntnLibFactory.NewClsIni(pathIniFax).ReadEntry("Fax", "Fax", "")
         End Get
         Set(ByVal Value As String)
             Dim pathIniFax As String = IO.Path.Combine(_parent.Carpetas.Fax, "Fax.ini")
             If Not IO.File.Exists(pathIniFax) Then
                 Throw New IO.IOException("La carpeta " & _parent.Carpetas.Fax & " no existe o no es accesible")
             End If
-            _parent.NtnLibFactory.NewClsIni(pathIniFax).WriteEntry("Fax", "Fax", Value)
+            _ntnLibFactory.NewClsIni(pathIniFax).WriteEntry("Fax", "Fax", Value)
         End Set
     End Property
 
@@ -494,8 +495,8 @@ Public Class ClsOtrosENotarnet
             If Not _parent.CV.ObtenerUrlActualizaciones(strUrl, strError) Then Exit Sub
             If Not strUrl.EndsWith("/") Then strUrl &= "/"
             Dim temp As String = My.Computer.FileSystem.GetTempFileName
-            If _parent.NtnLibFactory.NewClsFtp.DownloadFromFtp(New Uri(strUrl & "version.ini"), temp, strError, "", "") Then
-                Dim nuevo As String = _parent.NtnLibFactory.NewClsIni(temp).ReadEntry("Opciones", "url-codigos-postales", "")
+            If _ntnLibFactory.NewClsFtp.DownloadFromFtp(New Uri(strUrl & "version.ini"), temp, strError, "", "") Then
+                Dim nuevo As String = _ntnLibFactory.NewClsIni(temp).ReadEntry("Opciones", "url-codigos-postales", "")
                 If nuevo <> "" AndAlso nuevo <> urlCodigosPostales Then urlCodigosPostales = nuevo
                 _parent.Verificaciones.FechaUrlCodigosPostales = Today.ToShortDateString()
             End If
