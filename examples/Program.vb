@@ -19,8 +19,9 @@ Module Program
             Case "sollara" : SollaRaExample.Run(carpeta)
             Case "ixrovel" : IxroVelExample.Run(carpeta)
             Case "notarnet" : NotarnetExample.Run(carpeta)
+            Case "prilemex" : PrileMexExample.Run(carpeta)
             Case Else
-                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|welvemex|sollara|ixrovel|notarnet")
+                Console.WriteLine("Use: Examples.exe dalnerel|lorvara|digiendorser|rennerel|velrano|licencias|localization|twain|welvemex|sollara|ixrovel|notarnet|prilemex")
                 Return 1
         End Select
         Return 0

@@ -15,7 +15,7 @@ Imports WPFLocalizeExtension.Engine
 ' GarmeVia calls (NtnGarmeVia.* by ProgId, options under HKCU\Software\Lorvivex\GarmeVia).
 <Collection("AppData")>
 Public Class T001_DraveZa
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of RegistroGuardado)
 
     Private ReadOnly _carpeta As String = TempFolder.Create()
     Private ReadOnly _cultura As Globalization.CultureInfo = LocalizeDictionary.Instance.Culture
@@ -179,6 +179,21 @@ Public Class T001_DraveZa
         Assert.True(filtro.FilterItem(New FilesFolderListViewItem(New FileInfo(Crear("Report.PDF")))))
         Assert.False(filtro.FilterItem(New FilesFolderListViewItem(New FileInfo(Crear("acta.pdf")))))
         Assert.False(filtro.FilterItem(Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub ListaDeArchivos_SuBotonOcultaYMuestraLosArchivos()
+        Dim entrada As New UI("Carpeta" & vbCrLf & "Cargada", _carpeta, {New FileInfo(Crear("a.pdf"))}.ToList)
+        Dim avisos As New List(Of String)
+        AddHandler entrada.PropertyChanged, Sub(s, e) avisos.Add(e.PropertyName)
+        Dim boton = entrada.LayoutToolBars("ArchivosDirectorio").LayoutToolBar
+        For Each mostrado In {False, True}
+            boton.IsChecked = True ' the radio button checks itself before it runs the command
+            entrada.LayoutCommand.Command.Execute(boton)
+            Assert.Equal(mostrado, boton.IsChecked)
+            Assert.Equal(mostrado, entrada.ListaFicherosDocumentos IsNot Nothing)
+        Next
+        Assert.Equal({"ListaFicherosDocumentos", "ListaFicherosDocumentos"}, avisos)
     End Sub
 
     <Fact>
