@@ -34,8 +34,8 @@ Public Class ClsEscanGarmeVia
 
     ''' <summary>
     ''' Files the document in case file IdExpediente (made when missing; with no id, the file name's part
-    ''' before "(", else its name), copied when Copiar, else moved. When the case file holds a file of
-    ''' that name already, nothing is filed, Duplicado names it and the result is False.
+    ''' before "(", else its name), copied when Copiar, else moved; Duplicado names the document's path
+    ''' there. When the case file holds a file of that name already, nothing is filed and the result is False.
     ''' </summary>
     Public Function ProcesarArchivoGarmeVia(ByVal RutaArchivo As String, ByVal Copiar As Boolean, ByVal Opcion1 As Boolean, ByVal Opcion2 As Boolean,
                                             ByVal Opcion3 As Boolean, ByVal IdExpediente As String, ByVal Nombre As String,
@@ -46,10 +46,8 @@ Public Class ClsEscanGarmeVia
         End If
         If Not String.IsNullOrEmpty(Nombre) Then archivo = IdExpediente & "(" & Nombre & ")" & Path.GetExtension(archivo)
         Dim destino = Path.Combine(CarpetaExpediente(IdExpediente), archivo)
-        If File.Exists(destino) Then
-            Duplicado = destino
-            Return False
-        End If
+        Duplicado = destino
+        If File.Exists(destino) Then Return False
         Directory.CreateDirectory(CarpetaExpediente(IdExpediente))
         If Copiar Then File.Copy(RutaArchivo, destino) Else File.Move(RutaArchivo, destino)
         Return True
