@@ -26,6 +26,7 @@ Partial Public Class GdViewer
             Return ZoomActual
         End Get
         Set(value As Double)
+            If value = ZoomActual Then Return
             ZoomActual = value
             RaiseEvent AfterZoomChange()
         End Set
@@ -45,11 +46,12 @@ Partial Public Class GdViewer
         End Get
     End Property
 
+    ''' <summary>Shows the image (or PDF) at its selected page.</summary>
     Public Function DisplayFromGdPictureImage(ByVal ImageID As Integer) As GdPictureStatus
         If New GdPictureImaging().Buscar(ImageID) Is Nothing Then Return GdPictureStatus.InvalidParameter
         Pdf = Nothing
         Imagen = ImageID
-        DisplayPage(1)
+        DisplayPage(Math.Max(1, New GdPictureImaging().TiffGetCurrentPage(ImageID)))
         Return GdPictureStatus.OK
     End Function
 
@@ -57,7 +59,7 @@ Partial Public Class GdViewer
         If oGdPicturePDF Is Nothing OrElse oGdPicturePDF.GetPageCount() = 0 Then Return GdPictureStatus.InvalidParameter
         Imagen = 0
         Pdf = oGdPicturePDF
-        DisplayPage(1)
+        DisplayPage(Math.Max(1, oGdPicturePDF.GetCurrentPage()))
         Return GdPictureStatus.OK
     End Function
 
