@@ -9,7 +9,7 @@ Imports PrileMex
 ' ConfiguracionLocal.ini is kept, is a fresh folder.
 <Collection("AppData")>
 Public Class T008_PrileMex
-    Implements IClassFixture(Of FtpServer), IDisposable
+    Implements IClassFixture(Of FtpServer), IDisposable, IClassFixture(Of RegistroGuardado)
 
     Private ReadOnly _ftp As FtpServer
     Private ReadOnly _raiz As String = TempFolder.Create()
@@ -212,7 +212,9 @@ Public Class T008_PrileMex
             Call New ClsIni(Path.Combine(ovc, "version.ini")).WriteEntry("Principal", "Archivo", "instalar.sh")
             Dim instalador = Path.Combine(ovc, "instalar.sh")
             File.WriteAllText(instalador, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & Path.Combine(_raiz, "instalado.txt") & """" & vbLf)
-            Process.Start("chmod", "+x """ & instalador & """").WaitForExit()
+            Using chmod = Process.Start("chmod", "+x """ & instalador & """")
+                chmod.WaitForExit()
+            End Using
             Assert.Equal(instalador, db.OVC.PathInstalador)
             Dim mensaje As String = ""
             Assert.True(db.OVC.InstalarActualizar(mensaje), mensaje)
@@ -288,8 +290,9 @@ Public Class T008_PrileMex
         Assert.Equal("23\Nota01\N-1-1500\01230045", polizas.Archivos.cRutaPolizas("01230045", False))
         Assert.True(Directory.Exists(Path.Combine(_raiz, "Polizas", "23", "Nota01", "N-1-1500")))
         Dim ini = Path.Combine(_raiz, "Polizas", "23", "Nota01", "N-1-1500", "01230045.ini")
-        polizas.NewDatosPolizaFromPath(ini).FechaFirma = "03/04/2023"
+        polizas.NewDatosPolizaFromNumeroCompleto("01230045").FechaFirma = "03/04/2023"
         Assert.Equal("03/04/2023", New ClsIni(ini).ReadEntry("DatosPoliza", "FechaFirma"))
+        Assert.Equal("03/04/2023", polizas.NewDatosPolizaFromPath(ini).FechaFirma)
         Assert.Equal("0045", polizas.Archivos.ExtraerNumeroDeProtocoloCompleto("01230045"))
     End Sub
 
