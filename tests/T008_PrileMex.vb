@@ -94,7 +94,7 @@ Public Class T008_PrileMex
     End Sub
 
     <Fact>
-    Public Sub ArchivosOtrosNotariaYNotarios_LeenYEscribenSusArchivosIni()
+    Public Sub ArchivosOtrosImpExpNotariaYNotarios_LeenYEscribenSusArchivosIni()
         Dim db = Enlace()
         db.Carpetas.Gestion = Path.Combine(_raiz, "Gestion")
         Assert.Equal(Path.Combine(_raiz, "Gestion", "Expedien.mdb"), db.Archivos.ExpedientesMdb)
@@ -118,6 +118,11 @@ Public Class T008_PrileMex
         db.Otros.ListaMarcadores.Entrada(0) = "Comparecen"
         db.Otros.ListaMarcadores.Entrada(1) = "Otorgan"
         Assert.Equal("Comparecen|Otorgan", db.Otros.ListaMarcadores.Lista("|"))
+
+        db.ImpExp.CorrespondenciaIdNotario("CUV7", IPrileMex.TipoDocImpExp.Contrato) = "31"
+        Assert.Equal("31", general.ReadEntry("CUV7", "MSysEscrituras"))
+        Assert.Equal("", db.ImpExp.CorrespondenciaIdNotario("CUV8", IPrileMex.TipoDocImpExp.Escritura))
+        Assert.Throws(Of Exception)(Function() db.ImpExp.CorrespondenciaIdNotario("CUV7", IPrileMex.TipoDocImpExp.Expediente))
 
         db.Notaria.Nombre = "Notaría Centro"
         Assert.Equal("Notaría Centro", Ini("Notarnet.ini").ReadEntry("Notaria", "Nombre"))
