@@ -21,19 +21,17 @@ Module PrileMexExample
         Dim db As IPrileMex.IEnlaceLorvivex = CreateObject("PrileMex.ClsEnlaceNotarnet")
         db.DirectorioRaizConf = conf
         db.Carpetas.Datos = datos
-        db.DirectorioRaizConf = conf
         db.TituloVentana = "Notaría de Ejemplo"
         db.Notaria.Nombre = "Notaría Centro"
         db.Notarios.Nombre(1) = "Ana Pérez"
         db.Otros.TipoLetra = "Arial"
-        db.Otros.TipoDireccionCompleto = True
         db.Impresoras.Matriz.Nombre = "Laser 1"
 
         Console.WriteLine(db.Nombre & " " & db.Version & ", configuration in " & db.DirectorioRaizConf)
         Console.WriteLine("Window title: " & db.TituloVentana)
         Console.WriteLine("Data folder: " & db.Carpetas.Datos & " (server root " & db.Carpetas.RaizServidor & ")")
         Console.WriteLine("Notary's office: " & db.Notaria.Nombre & ", notaries: " & db.Notarios.NumeroNotarios & " (" & db.Notarios.Nombre(1) & ")")
-        Console.WriteLine("Typeface: " & db.Otros.TipoLetra & ", full address: " & db.Otros.TipoDireccionCompleto)
+        Console.WriteLine("Typeface: " & db.Otros.TipoLetra)
         Console.WriteLine("Deeds printer: " & db.Impresoras.Matriz.Nombre)
         Console.WriteLine("Loan fields: " & db.Campos.Prestamo.NumeroCampos & " (from the default Prestamo.ini)")
         Console.WriteLine("Files written: " & String.Join(", ", Directory.GetFiles(conf).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f)))
