@@ -9,7 +9,7 @@ Imports PrileMex
 ' ConfiguracionLocal.ini is kept, is a fresh folder.
 <Collection("AppData")>
 Public Class T008_PrileMex
-    Implements IClassFixture(Of FtpServer), IDisposable
+    Implements IClassFixture(Of FtpServer), IDisposable, IClassFixture(Of RegistroGuardado)
 
     Private ReadOnly _ftp As FtpServer
     Private ReadOnly _raiz As String = TempFolder.Create()
@@ -94,7 +94,7 @@ Public Class T008_PrileMex
     End Sub
 
     <Fact>
-    Public Sub ArchivosOtrosNotariaYNotarios_LeenYEscribenSusArchivosIni()
+    Public Sub ArchivosOtrosImpExpNotariaYNotarios_LeenYEscribenSusArchivosIni()
         Dim db = Enlace()
         db.Carpetas.Gestion = Path.Combine(_raiz, "Gestion")
         Assert.Equal(Path.Combine(_raiz, "Gestion", "Expedien.mdb"), db.Archivos.ExpedientesMdb)
@@ -118,6 +118,11 @@ Public Class T008_PrileMex
         db.Otros.ListaMarcadores.Entrada(0) = "Comparecen"
         db.Otros.ListaMarcadores.Entrada(1) = "Otorgan"
         Assert.Equal("Comparecen|Otorgan", db.Otros.ListaMarcadores.Lista("|"))
+
+        db.ImpExp.CorrespondenciaIdNotario("CUV7", IPrileMex.TipoDocImpExp.Contrato) = "31"
+        Assert.Equal("31", general.ReadEntry("CUV7", "MSysEscrituras"))
+        Assert.Equal("", db.ImpExp.CorrespondenciaIdNotario("CUV8", IPrileMex.TipoDocImpExp.Escritura))
+        Assert.Throws(Of Exception)(Function() db.ImpExp.CorrespondenciaIdNotario("CUV7", IPrileMex.TipoDocImpExp.Expediente))
 
         db.Notaria.Nombre = "Notaría Centro"
         Assert.Equal("Notaría Centro", Ini("Notarnet.ini").ReadEntry("Notaria", "Nombre"))
@@ -212,7 +217,9 @@ Public Class T008_PrileMex
             Call New ClsIni(Path.Combine(ovc, "version.ini")).WriteEntry("Principal", "Archivo", "instalar.sh")
             Dim instalador = Path.Combine(ovc, "instalar.sh")
             File.WriteAllText(instalador, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & Path.Combine(_raiz, "instalado.txt") & """" & vbLf)
-            Process.Start("chmod", "+x """ & instalador & """").WaitForExit()
+            Using chmod = Process.Start("chmod", "+x """ & instalador & """")
+                chmod.WaitForExit()
+            End Using
             Assert.Equal(instalador, db.OVC.PathInstalador)
             Dim mensaje As String = ""
             Assert.True(db.OVC.InstalarActualizar(mensaje), mensaje)
@@ -288,8 +295,9 @@ Public Class T008_PrileMex
         Assert.Equal("23\Nota01\N-1-1500\01230045", polizas.Archivos.cRutaPolizas("01230045", False))
         Assert.True(Directory.Exists(Path.Combine(_raiz, "Polizas", "23", "Nota01", "N-1-1500")))
         Dim ini = Path.Combine(_raiz, "Polizas", "23", "Nota01", "N-1-1500", "01230045.ini")
-        polizas.NewDatosPolizaFromPath(ini).FechaFirma = "03/04/2023"
+        polizas.NewDatosPolizaFromNumeroCompleto("01230045").FechaFirma = "03/04/2023"
         Assert.Equal("03/04/2023", New ClsIni(ini).ReadEntry("DatosPoliza", "FechaFirma"))
+        Assert.Equal("03/04/2023", polizas.NewDatosPolizaFromPath(ini).FechaFirma)
         Assert.Equal("0045", polizas.Archivos.ExtraerNumeroDeProtocoloCompleto("01230045"))
     End Sub
 
