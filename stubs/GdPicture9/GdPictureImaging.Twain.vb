@@ -132,13 +132,11 @@ Partial Public Class GdPictureImaging
                 Dim argb = Pixeles(p)
                 For i As Integer = 0 To argb.Length - 1
                     Dim c = argb(i)
-                    Dim gris = (((c >> 16) And &HFF) * 299 + ((c >> 8) And &HFF) * 587 + (c And &HFF) * 114) \ 1000
-                    If TipoPixel = TwainPixelType.TwainBW Then gris = If(gris < 128, 0, 255)
-                    argb(i) = &HFF000000 Or (gris << 16) Or (gris << 8) Or gris
+                    Dim tono = Gris(c)
+                    If TipoPixel = TwainPixelType.TwainBW Then tono = If(tono < 128, 0, 255)
+                    argb(i) = &HFF000000 Or (tono << 16) Or (tono << 8) Or tono
                 Next
-                Dim datos = p.LockBits(New Rectangle(0, 0, p.Width, p.Height), ImageLockMode.WriteOnly, PixelFormat.Format32bppArgb)
-                Marshal.Copy(argb, 0, datos.Scan0, argb.Length)
-                p.UnlockBits(datos)
+                EscribirPixeles(p, argb)
             End If
             img.Bitonal(n) = TipoPixel = TwainPixelType.TwainBW
         Next
@@ -269,7 +267,7 @@ Partial Public Class GdPictureImaging
         Dim img = Buscar(ImageID)
         If img Is Nothing Then Return False
         Dim argb = Pixeles(img.Pagina)
-        Dim blancos = argb.Count(Function(c) ((c >> 16) And &HFF) * 299 + ((c >> 8) And &HFF) * 587 + (c And &HFF) * 114 >= 224000)
+        Dim blancos = argb.Count(Function(c) Gris(c) >= 224)
         Return blancos * 100.0 >= argb.Length * Confidence
     End Function
 
