@@ -35,4 +35,5 @@ End Module
 
 <CollectionDefinition("AppData")>
 Public Class GacCollection
+    Implements ICollectionFixture(Of RegistroGuardado)
 End Class

@@ -1,9 +1,9 @@
 ''' <summary>
 ''' Mono keeps the registry in files and writes a changed key 3 s after the change, from a
 ''' System.Threading.Timer of the domain that changed it; nothing ends that timer sooner, and one still
-''' due when the runner unloads the tests' domain can hang the runner. A test class that changes the
-''' registry (itself or through the code it tries) takes this fixture: once the class is done, it waits
-''' until those writes have run.
+''' due when the runner unloads the tests' domain can hang the runner. The "AppData" collection, and a
+''' test class outside it that changes the registry (itself or through the code it tries), take this
+''' fixture: once the collection or class is done, it waits until those writes have run.
 ''' </summary>
 Public Class RegistroGuardado
     Implements IAsyncLifetime

@@ -15,7 +15,7 @@ Imports WPFLocalizeExtension.Engine
 ' GarmeVia calls (NtnGarmeVia.* by ProgId, options under HKCU\Software\Lorvivex\GarmeVia).
 <Collection("AppData")>
 Public Class T001_DraveZa
-    Implements IDisposable, IClassFixture(Of RegistroGuardado)
+    Implements IDisposable
 
     Private ReadOnly _carpeta As String = TempFolder.Create()
     Private ReadOnly _cultura As Globalization.CultureInfo = LocalizeDictionary.Instance.Culture

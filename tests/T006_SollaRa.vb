@@ -9,8 +9,6 @@ Imports SollaRa
 ''' </summary>
 <Collection("AppData")>
 Public Class T006_SollaRa
-    Implements IClassFixture(Of RegistroGuardado)
-
     Private ReadOnly _raiz As String = TempFolder.Create()
     Private ReadOnly _conf As String
 

@@ -9,7 +9,7 @@ Imports PrileMex
 ' ConfiguracionLocal.ini is kept, is a fresh folder.
 <Collection("AppData")>
 Public Class T008_PrileMex
-    Implements IClassFixture(Of FtpServer), IDisposable, IClassFixture(Of RegistroGuardado)
+    Implements IClassFixture(Of FtpServer), IDisposable
 
     Private ReadOnly _ftp As FtpServer
     Private ReadOnly _raiz As String = TempFolder.Create()

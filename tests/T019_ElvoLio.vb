@@ -8,7 +8,7 @@ Imports ElvoLio
 ' XDG_CONFIG_HOME), where ConfiguracionLocal.ini is kept, is pointed at a fresh folder.
 <Collection("AppData")>
 Public Class T019_ElvoLio
-    Implements IClassFixture(Of FtpServer), IDisposable, IClassFixture(Of RegistroGuardado)
+    Implements IClassFixture(Of FtpServer), IDisposable
 
     Private ReadOnly _ftp As FtpServer
     Private ReadOnly _raiz As String = TempFolder.Create()

@@ -11,7 +11,7 @@ Imports TwainGarmeViaPreview
 ''' </summary>
 <Collection("AppData")>
 Public Class T020_DigitalizacionGarmeViaPreview
-    Implements IDisposable, IClassFixture(Of RegistroGuardado)
+    Implements IDisposable
 
     Private ReadOnly _carpeta As String = TempFolder.Create()
 

@@ -9,7 +9,7 @@ Imports WPFLocalizeExtension.Engine
 ' XDG_CONFIG_HOME) is pointed at a fresh folder, where HotKeys.xml is written.
 <Collection("AppData")>
 Public Class T023_LorvivexGarmeViaHotkeys
-    Implements IDisposable, IClassFixture(Of RegistroGuardado)
+    Implements IDisposable
 
     Private ReadOnly _xdg As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
     Private ReadOnly _cultura As CultureInfo = LocalizeDictionary.Instance.Culture

@@ -8,8 +8,6 @@ Imports System.IO
 ''' </summary>
 <Collection("AppData")>
 Public Class T025_PelleVan
-    Implements IClassFixture(Of RegistroGuardado)
-
     Private ReadOnly _conf As String = TempFolder.Create()
     Private ReadOnly _servidor As String = TempFolder.Create()
 

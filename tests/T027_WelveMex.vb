@@ -8,7 +8,7 @@ Imports WelveMex
 ' 009's adapters in a %windir% laid out as the GAC; %APPDATA% (ConfiguracionLocal.ini) is fresh.
 <Collection("AppData")>
 Public Class T027_WelveMex
-    Implements IClassFixture(Of RegistroGuardado), IDisposable
+    Implements IDisposable
 
     Private ReadOnly _windir As String = Environment.GetEnvironmentVariable("windir")
     Private ReadOnly _xdg As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")

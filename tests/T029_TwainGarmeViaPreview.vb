@@ -17,7 +17,7 @@ Imports TwainGarmeViaPreview
 ''' </summary>
 <Collection("AppData")>
 Public Class T029_TwainGarmeViaPreview
-    Implements IDisposable, IClassFixture(Of RegistroGuardado)
+    Implements IDisposable
 
     Private ReadOnly _carpeta As String = TempFolder.Create()
     Private ReadOnly _nombre As String = ConfigEscaner.EscanerNombre
