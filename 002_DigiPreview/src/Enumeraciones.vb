@@ -1,9 +1,10 @@
 ''' <summary>
-''' The kind of the document that was opened (MainWindow.TipoArchivoOriginal).
+''' The kind of the document that was opened (MainWindow.TipoArchivoOriginal, Indefinido until one is).
+''' TIFF is 0: the callers test the kind against 0 (a PDF is any other kind).
 ''' </summary>
 Public Enum EnumFormatosImagen
-    Indefinido
     TIFF
+    Indefinido
     PDF
     PDF_A
     PDF_OCR

@@ -35,7 +35,7 @@ Partial Public Class MainWindow
     Private _CurrentImageClone As Int32 = 0
     Private _ArchivoCargado As String
     Dim _NumTotalPaginasImagen As Integer = 0
-    Private _TipoArchOriginal As EnumFormatosImagen
+    Private _TipoArchOriginal As EnumFormatosImagen = EnumFormatosImagen.Indefinido
     Private _ColorImagenOriginal As EnumColorImagen
     Private _SonTodasPaginasBN As Boolean
     Private _PDFOriginalEstaFirmado As Boolean = False
