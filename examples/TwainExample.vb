@@ -9,20 +9,20 @@ Imports System.IO
 ''' </summary>
 Module TwainExample
     Sub Run(carpeta As String)
-        If Environment.GetEnvironmentVariable("TWAIN_SOURCES") Is Nothing Then
-            Dim fuente = Path.Combine(carpeta, "twain", "Escaner de ejemplo")
-            Directory.CreateDirectory(fuente)
-            For i = 0 To 3
-                Using hoja As New Bitmap(400, 300)
-                    Using g = Graphics.FromImage(hoja), letra As New Font(FontFamily.GenericSansSerif, 24)
-                        g.Clear(Color.White)
-                        g.DrawString(If(i = 0, "Portada", "Página " & i), letra, Brushes.Black, 20, 20)
-                    End Using
-                    hoja.Save(Path.Combine(If(i = 0, carpeta, fuente), "pagina" & i & ".png"))
+        ' The cover page (pagina0.png) is always made; the example's source only without TWAIN_SOURCES.
+        Dim propias = Environment.GetEnvironmentVariable("TWAIN_SOURCES") IsNot Nothing
+        Dim fuente = Path.Combine(carpeta, "twain", "Escaner de ejemplo")
+        Directory.CreateDirectory(fuente)
+        For i = 0 To If(propias, 0, 3)
+            Using hoja As New Bitmap(400, 300)
+                Using g = Graphics.FromImage(hoja), letra As New Font(FontFamily.GenericSansSerif, 24)
+                    g.Clear(Color.White)
+                    g.DrawString(If(i = 0, "Portada", "Página " & i), letra, Brushes.Black, 20, 20)
                 End Using
-            Next
-            Environment.SetEnvironmentVariable("TWAIN_SOURCES", Path.Combine(carpeta, "twain"))
-        End If
+                hoja.Save(Path.Combine(If(i = 0, carpeta, fuente), "pagina" & i & ".png"))
+            End Using
+        Next
+        If Not propias Then Environment.SetEnvironmentVariable("TWAIN_SOURCES", Path.Combine(carpeta, "twain"))
 
         Dim config As New TwainGarmeViaPreview.Config()
         Console.WriteLine("Scanners: " & String.Join(", ", config.ObtenerListaEscaneres()))

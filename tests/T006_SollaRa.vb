@@ -218,4 +218,16 @@ Public Class T006_SollaRa
         Assert.True(enlace.OVC.InstalarActualizar(mensaje), mensaje)
         Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
     End Sub
+
+    <Fact>
+    Public Sub ActiveX_LasUtilidadesDeInstalarSeEjecutan()
+        Dim enlace As New ClsEnlaceLorvivex(_conf)
+        Dim mensaje As String = ""
+        Dim utilidades = Path.Combine(enlace.Carpetas.Instalar.Raiz, "UtlLorvivex")
+        Directory.CreateDirectory(utilidades)
+        Assert.False(enlace.ActiveX.RegistrarControlesActiveX(mensaje))
+        Assert.Contains("RegistrarLibreriasActiveX.exe", mensaje)
+
+        UtilidadesActiveX.EjecutarConGuiones(enlace.ActiveX, utilidades, _raiz)
+    End Sub
 End Class

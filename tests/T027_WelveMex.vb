@@ -255,17 +255,26 @@ Public Class T027_WelveMex
         Directory.CreateDirectory(utilidades)
         Assert.False(enlace.ActiveX.DesactivarBloqueoImaging(mensaje))
         Assert.Contains("ControlesImaging.exe", mensaje)
+        UtilidadesActiveX.EjecutarConGuiones(enlace.ActiveX, utilidades, _raiz)
+    End Sub
+End Class
 
-        ' Scripts stand for the Windows utilities: each leaves its arguments in a file.
+''' <summary>
+''' The ActiveX utilities of 006 and 027 (the same code in both) run: scripts under utilidades stand
+''' for the Windows programs, and each leaves its arguments in a file under marcas.
+''' </summary>
+Public Module UtilidadesActiveX
+    Public Sub EjecutarConGuiones(activeX As Object, utilidades As String, marcas As String)
+        Dim mensaje As String = ""
         For Each utilidad In {"RegistrarLibreriasActiveX.exe", "ControlesImaging.exe"}
-            File.WriteAllText(Path.Combine(utilidades, utilidad), "#!/bin/sh" & vbLf & "echo ""ok $1"" > '" & Path.Combine(_raiz, utilidad & ".txt") & "'" & vbLf)
+            File.WriteAllText(Path.Combine(utilidades, utilidad), "#!/bin/sh" & vbLf & "echo ""ok $1"" > '" & Path.Combine(marcas, utilidad & ".txt") & "'" & vbLf)
             Using chmod = Process.Start("chmod", "+x '" & Path.Combine(utilidades, utilidad) & "'")
                 chmod.WaitForExit()
             End Using
         Next
-        Assert.True(enlace.ActiveX.RegistrarControlesActiveX(mensaje), mensaje)
-        Assert.True(enlace.ActiveX.DesactivarBloqueoImaging(mensaje), mensaje)
-        Assert.Equal("ok", File.ReadAllText(Path.Combine(_raiz, "RegistrarLibreriasActiveX.exe.txt")).Trim())
-        Assert.Equal("ok false", File.ReadAllText(Path.Combine(_raiz, "ControlesImaging.exe.txt")).Trim())
+        Assert.True(activeX.RegistrarControlesActiveX(mensaje), mensaje)
+        Assert.True(activeX.DesactivarBloqueoImaging(mensaje), mensaje)
+        Assert.Equal("ok", File.ReadAllText(Path.Combine(marcas, "RegistrarLibreriasActiveX.exe.txt")).Trim())
+        Assert.Equal("ok false", File.ReadAllText(Path.Combine(marcas, "ControlesImaging.exe.txt")).Trim())
     End Sub
-End Class
+End Module
