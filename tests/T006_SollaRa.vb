@@ -222,12 +222,14 @@ Public Class T006_SollaRa
     <Fact>
     Public Sub ActiveX_LasUtilidadesDeInstalarSeEjecutan()
         Dim enlace As New ClsEnlaceLorvivex(_conf)
+        ' ISollaRa's ClsActiveX lacks the two utilities: the main application reaches them late-bound.
+        Dim activeX As Object = enlace.ActiveX
         Dim mensaje As String = ""
         Dim utilidades = Path.Combine(enlace.Carpetas.Instalar.Raiz, "UtlLorvivex")
         Directory.CreateDirectory(utilidades)
-        Assert.False(enlace.ActiveX.RegistrarControlesActiveX(mensaje))
+        Assert.False(activeX.RegistrarControlesActiveX(mensaje))
         Assert.Contains("RegistrarLibreriasActiveX.exe", mensaje)
 
-        UtilidadesActiveX.EjecutarConGuiones(enlace.ActiveX, utilidades, _raiz)
+        UtilidadesActiveX.EjecutarConGuiones(activeX, utilidades, _raiz)
     End Sub
 End Class
