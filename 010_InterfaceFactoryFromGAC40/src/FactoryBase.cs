@@ -96,7 +96,7 @@ namespace InterfaceFactoryFromGAC40
                 try
                 {
                     SimpleLog.Log("Cargando ensamblado " + magicFile);
-                    Assembly asmAux = Assembly.LoadFile(magicFile);
+                    Assembly asmAux = Assembly.Load(File.ReadAllBytes(magicFile));
                     SimpleLog.Log("Ensamblado cargado");
                     string strAAssemblyName = asmAux.GetName().Name;
                     // The match is by prefix, so an assembly named "A.B" also clears entries for
@@ -372,7 +372,7 @@ namespace InterfaceFactoryFromGAC40
 
         /// <summary>
         /// Stores the chosen assembly's full display name and the class name, then saves the file
-        /// at once. An existing entry must already have both child elements.
+        /// at once. A child element missing from an existing entry is added.
         /// </summary>
         private void RegisterTypeResolution(Type interfaceType, string cteAssemblyName, string cteClassName, ref XmlNode ndResolve, Type foundType)
         {
@@ -388,8 +388,8 @@ namespace InterfaceFactoryFromGAC40
             }
             else
             {
-                XmlNode ndName = ndResolve.SelectSingleNode(cteAssemblyName);
-                XmlNode ndClassName = ndResolve.SelectSingleNode(cteClassName);
+                XmlNode ndName = ndResolve.SelectSingleNode(cteAssemblyName) ?? ndResolve.AppendChild(_xmlUsed.CreateElement(cteAssemblyName));
+                XmlNode ndClassName = ndResolve.SelectSingleNode(cteClassName) ?? ndResolve.AppendChild(_xmlUsed.CreateElement(cteClassName));
                 ndName.InnerText = asm.GetName().ToString();
                 ndClassName.InnerText = foundType.FullName;
 
@@ -448,7 +448,7 @@ namespace InterfaceFactoryFromGAC40
             int power = 3;
             foreach (string part in arrversion)
             {
-                retNumber = checked(retNumber + (ulong)Math.Round(Conversions.ToDouble(part) * Math.Pow(1000, power)));
+                retNumber = checked(retNumber + (ulong)Math.Round(Conversions.ToDouble(part) * Math.Pow(65536, power)));
                 power -= 1;
             }
 
