@@ -81,7 +81,7 @@ namespace InterfaceFactoryFromGAC40
                 while (true)
                 {
                     string parentDir = Path.GetDirectoryName(strDirPath);
-                    if (Directory.Exists(parentDir) == false)
+                    if (parentDir != null && Directory.Exists(parentDir) == false)
                     {
                         s.Push(strDirPath);
                         strDirPath = parentDir;
