@@ -106,10 +106,10 @@ namespace IVelraNo_3_0_2
                 // Intentar buscar un directorio existente
                 while (true)
                 {
-                    // Returns null at a root; Directory.Exists(null) is false, so a path whose
-                    // root does not exist pushes a null and the following create throws.
+                    // Returns null at a root; the search stops there, and the following create
+                    // throws if that root does not exist.
                     string FolderNonBubble = Path.GetDirectoryName(strDirPath);
-                    if (!Directory.Exists(FolderNonBubble))
+                    if (FolderNonBubble != null && !Directory.Exists(FolderNonBubble))
                     {
                         // El directorio 'padre' no existe aún
                         // Guardar en 'stack' la siguiente ruta para crearla gradualmente
