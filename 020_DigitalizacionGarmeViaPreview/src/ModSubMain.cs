@@ -36,9 +36,9 @@ namespace DigitalizacionGarmeViaPreview
                 objDigitalizar.EscanerMostrarFormulario = escanerMostrarFormulario;
                 objDigitalizar.EscanerMostrarVentanaConfiguracion = false;
 
-                // Hour, minute and second are not zero-padded, so 09:05:07 yields "957" and
-                // different times can produce the same name, e.g. 1:15:00 and 11:5:00.
-                sRutaCarpetaSinProcesar = Path.Combine(sRutaCarpetaSinProcesar, Strings.Format(DateAndTime.Now, "yyyyMMdd") + "-" + Conversions.ToString(DateAndTime.Hour(DateAndTime.Now)) + Conversions.ToString(DateAndTime.Minute(DateAndTime.Now)) + Conversions.ToString(DateAndTime.Second(DateAndTime.Now)) + ".tif");
+                // Hour, minute and second are zero-padded, so 09:05:07 yields "090507" and
+                // different times produce different names.
+                sRutaCarpetaSinProcesar = Path.Combine(sRutaCarpetaSinProcesar, Strings.Format(DateAndTime.Now, "yyyyMMdd-HHmmss") + ".tif");
 
                 // The path is passed by ref, so the scanner can change the name that is later
                 // handed to the viewer.
