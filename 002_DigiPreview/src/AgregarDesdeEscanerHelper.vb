@@ -63,9 +63,7 @@ Module AgregarDesdeEscanerHelper
                     'Comprobación de que no ha cambiado la configuración de escáner a SCANSNAP
                     'Rutas
                     If Main.CargadoSoloPDFSinTIF Then
-                        ' The time parts are not zero-padded, so 9:05:07 gives "957" before the
-                        ' "2.tif" suffix.
-                        ImagenTIF = Format(Now, "yyyyMMdd") & "-" & Hour(Now) & Minute(Now) & Second(Now) & "2.tif"
+                        ImagenTIF = Format(Now, "yyyyMMdd-HHmmss") & "2.tif"
                         ImagenTIF = Path.Combine(RutaSinProcesarGarmeVia, ImagenTIF)
                     Else
                         ' The whole path is lower-cased and every ".tif" gains a "2", so

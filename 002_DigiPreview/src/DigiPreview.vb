@@ -165,8 +165,7 @@ Module SolicitarNombreHelper
             Dim Nomcandidato As String
 
             If PrincipalSettings.Default.NoSolicitarNombre AndAlso PrincipalSettings.Default.NoIndexarGarmeVia Then
-                ' Hour, minute and second are not zero-padded, so 09:05:07 gives the suffix "957".
-                Nomcandidato = Format(Now, "yyyyMMdd") & "-" & Hour(Now) & Minute(Now) & Second(Now) & ".pdf"
+                Nomcandidato = Format(Now, "yyyyMMdd-HHmmss") & ".pdf"
                 RutaDocumentoProcesadoGarmeVia = String.Empty
                 IdExpediente = String.Empty
                 NombreDocumentoGarmeVia = Nomcandidato
@@ -214,7 +213,7 @@ Module SolicitarNombreHelper
                 ' NoSolicitarNombre alone skips the dialog but runs after the snapshot.
                 If PrincipalSettings.Default.NoSolicitarNombre Then
 
-                    Nomcandidato = Format(Now, "yyyyMMdd") & "-" & Hour(Now) & Minute(Now) & Second(Now) & ".pdf"
+                    Nomcandidato = Format(Now, "yyyyMMdd-HHmmss") & ".pdf"
                     RutaDocumentoProcesadoGarmeVia = String.Empty
                     IdExpediente = String.Empty
                     NombreDocumentoGarmeVia = Nomcandidato
@@ -260,7 +259,7 @@ Module SolicitarNombreHelper
 
                     End If
 
-                    Nomcandidato = Format(Now, "yyyyMMdd") & "-" & Hour(Now) & Minute(Now) & Second(Now) & ".pdf"
+                    Nomcandidato = Format(Now, "yyyyMMdd-HHmmss") & ".pdf"
                     RutaDocumentoProcesadoGarmeVia = String.Empty
                     IdExpediente = String.Empty
                     NombreDocumentoGarmeVia = Nomcandidato
@@ -301,7 +300,7 @@ Module SolicitarNombreHelper
                                         ' cancel. A first request falls back to a timestamp name,
                                         ' and a re-ask restores the snapshot.
                                         If Not Vresolicitar Then
-                                            Nomcandidato = Format(Now, "yyyyMMdd") & "-" & Hour(Now) & Minute(Now) & Second(Now) & ".pdf"
+                                            Nomcandidato = Format(Now, "yyyyMMdd-HHmmss") & ".pdf"
                                             RutaDocumentoProcesadoGarmeVia = String.Empty
                                             IdExpediente = String.Empty
                                             NombreDocumentoGarmeVia = Nomcandidato
