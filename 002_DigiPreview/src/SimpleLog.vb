@@ -35,7 +35,7 @@ Friend Class SimpleLog
         ' back down from that parent.
         While True
             Dim s = Path.GetDirectoryName(strDirPath)
-            If Not Directory.Exists(s) Then
+            If s IsNot Nothing AndAlso Not Directory.Exists(s) Then
                 st.Push(strDirPath)
                 strDirPath = s
             Else
