@@ -1,4 +1,5 @@
 using System.Windows.Controls;
+using System.Windows.Media.Imaging;
 using WPFLocalizeExtension.Extensions;
 
 namespace Lorvivex.GarmeVia.Localization
@@ -24,7 +25,8 @@ namespace Lorvivex.GarmeVia.Localization
         public static Image GetImage(string key)
         {
             string addressLoc = string.Format(_address, key);
-            Image localizedValue = LocExtension.GetLocalizedValue<Image>(addressLoc, null, null);
+            BitmapSource source = LocExtension.GetLocalizedValue<BitmapSource>(addressLoc, null, null);
+            Image localizedValue = source == null ? null : new Image { Source = source };
             return localizedValue;
         }
 
