@@ -29,7 +29,17 @@ Public Class T010_InterfaceFactoryFromGAC40
         Assert.Same(esperado, f.PopMaxVersion(candidatos))
         Assert.Equal(2, candidatos.Count)
         Assert.DoesNotContain(esperado, candidatos)
+
+        ' A build number of 1000 or more is still below a higher minor version.
+        Dim antigua = Tipo(New Version(1, 0, 2000, 0)), nueva = Tipo(New Version(1, 1, 0, 0))
+        Assert.Same(nueva, f.PopMaxVersion(New List(Of Type) From {antigua, nueva}))
     End Sub
+
+    Private Shared Function Tipo(version As Version) As Type
+        Dim nombre As New Reflection.AssemblyName("Version" & version.ToString().Replace(".", "_")) With {.Version = version}
+        Dim ensamblado = Reflection.Emit.AssemblyBuilder.DefineDynamicAssembly(nombre, Reflection.Emit.AssemblyBuilderAccess.Run)
+        Return ensamblado.DefineDynamicModule(nombre.Name).DefineType("Candidato", Reflection.TypeAttributes.Public).CreateType()
+    End Function
 
     <Fact>
     Public Sub UnEnsambladoConOtroTokenSeDescarta()
@@ -57,6 +67,11 @@ Public Class T010_InterfaceFactoryFromGAC40
         Dim nodo = Resolve("IVelraNo_3_0_2.IHash")
         Assert.Equal(GetType(BelneTro.ClsHash).Assembly.FullName, nodo.SelectSingleNode("assembly-name").InnerText)
         Assert.Equal("BelneTro.ClsHash", nodo.SelectSingleNode("class-name").InnerText)
+
+        ' An entry by assembly-path alone is renewed too, gaining its assembly-name.
+        EscribirCache("<resolve interface=""IVelraNo_3_0_2.IHash""><assembly-path>" & Path.Combine(Path.GetDirectoryName(Gac.Cache), "PrilaTec.dll") & "</assembly-path><class-name>PrilaTec.ClsHash</class-name></resolve>")
+        Assert.IsType(Of BelneTro.ClsHash)(New Factory().CreateInstance(Of IVelraNo_3_0_2.IHash)())
+        Assert.Equal(GetType(BelneTro.ClsHash).Assembly.FullName, Resolve("IVelraNo_3_0_2.IHash").SelectSingleNode("assembly-name").InnerText)
     End Sub
 
     <Fact>
