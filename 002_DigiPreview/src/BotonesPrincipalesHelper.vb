@@ -52,7 +52,7 @@ Module BotonesPrincipalesHelper
             ' paths.
             If Main.PDFOriginalEstaFirmado Then
                 Return aplicarProcesosImagenPDFFirmado(Main, vMostrarMensaje)
-            ElseIf Main.TipoArchivoOriginal Then
+            ElseIf Main.TipoArchivoOriginal <> EnumFormatosImagen.TIFF Then
                 Return aplicarProcesosImagenPDFSoloTexto(Main, vMostrarMensaje)
             End If
             Main.VisorGDPicture.DisplayFirstPage()

@@ -62,9 +62,9 @@ Public Class ntnProcesosdeImagen
                     If blnBlanco Then
                         ntnGdPicture.oGdPictureImaging.TiffDeletePage(Main.CurrentImage, i)
                         bBorrado = True
-                        ' For a non-zero TipoArchivoOriginal, the same page is removed from the
+                        ' For an original that is not a TIFF, the same page is removed from the
                         ' PDF so its numbering stays in step with the TIFF.
-                        If Not Main.TipoArchivoOriginal = 0 Then
+                        If Not Main.TipoArchivoOriginal = EnumFormatosImagen.TIFF Then
                             ntnGdPicture.oGdPicturepdf.DeletePage(i)
                         End If
                     End If
