@@ -481,6 +481,7 @@ Namespace ViewModels
         ' Privados -------------------------------------------
         Private Sub MoveNextDoc()
             ' Wraps past the end back to the start. At index 4 with 5 items, (4 + 1) Mod 5 = 0.
+            If _dataItemsSource Is Nothing OrElse _dataItemsSource.Count = 0 Then Exit Sub
             DataSelectedIndex = (DataSelectedIndex + 1) Mod (_dataItemsSource.Count)
         End Sub
 
@@ -488,6 +489,7 @@ Namespace ViewModels
             ' Count is added before subtracting 1 because VB Mod keeps the sign of the dividend.
             ' At index 0 with 5 items, (0 + 5 - 1) Mod 5 = 4, the last item, whereas (0 - 1) Mod 5
             ' would give -1.
+            If _dataItemsSource Is Nothing OrElse _dataItemsSource.Count = 0 Then Exit Sub
             DataSelectedIndex = (DataSelectedIndex + _dataItemsSource.Count - 1) Mod _dataItemsSource.Count
         End Sub
         'scrollPicture_MouseDoubleClick
@@ -589,6 +591,7 @@ Namespace ViewModels
         'LoadFileBackGround
         Public Sub LoadFileBackGround(ByVal strNameFile As String)
             Try
+                If backgroundWorkerFile.IsBusy Then Exit Sub
                 MostrarMensajeEsperando()
                 ListPagesObject = New MainViewLoadFileHelper(strNameFile)
                 ' La primera vez no se carga la UI por más que se hayan pasado carpetas por la linea de comando y que sigan indicando antes o después de la carga del archivo, ya que no todas se cargan
@@ -599,8 +602,7 @@ Namespace ViewModels
                 ' WorkerReportsProgress set to True or ReportProgress throws.
                 ListPagesObject.sBackWorker = backgroundWorkerFile 'Se suministra esta referencia para que se pueda reportar progreso
                 ' DoWork reads the ListPagesObject field, not e.Argument, so the field must not be
-                ' replaced while this worker runs. RunWorkerAsync on a busy worker throws
-                ' InvalidOperationException, which the Catch below shows.
+                ' replaced while this worker runs, so a load asked for while it is busy is skipped.
                 backgroundWorkerFile.RunWorkerAsync(ListPagesObject)
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString, Application.Current.MainWindow.Title, MessageBoxButton.OK, MessageBoxImage.Asterisk)
@@ -612,6 +614,7 @@ Namespace ViewModels
         Private Sub LoadFolder()
             'operación larga
             Try
+                If backgroundWorker.IsBusy Then Exit Sub
                 MostrarMensajeEsperando()
                 ListFilesFolderObject = New MainViewLoadFolderHelper
                 ListFilesFolderObject.DirectoryLoaded = DirectoryLoaded
@@ -697,7 +700,7 @@ Namespace ViewModels
         Public Sub InicializarListas()
             ' The list is cleared before the reference is dropped, which empties the same list any
             ' bound view still holds.
-            dataItemsSource.Clear()
+            If dataItemsSource IsNot Nothing Then dataItemsSource.Clear()
             dataItemsSource = Nothing
             ListFilesObject = Nothing
         End Sub
@@ -750,7 +753,7 @@ Namespace ViewModels
                     e.Result = result
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, Application.Current.MainWindow.Title, MessageBoxButton.OK, MessageBoxImage.Asterisk)
+                Throw
             End Try
         End Sub
 
@@ -760,7 +763,7 @@ Namespace ViewModels
                     MessageBox.Show("Cancel Process.", "LOAD", MessageBoxButton.OK, MessageBoxImage.Asterisk)
                 Else
                     If Not e.Error Is Nothing OrElse e.Result = False Then
-                        MessageBox.Show(e.Error.Message, "Error Loading")
+                        MessageBox.Show(If(e.Error Is Nothing, "Error Loading", e.Error.Message), "Error Loading")
                     End If
                 End If
                 BocataVisibility = False
@@ -804,7 +807,7 @@ Namespace ViewModels
                     e.Result = result
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, Application.Current.MainWindow.Title, MessageBoxButton.OK, MessageBoxImage.Asterisk)
+                Throw
             End Try
         End Sub
         Private Sub backgroundWorkerFile_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -814,7 +817,7 @@ Namespace ViewModels
                     BocataVisibility = False
                 Else
                     If Not e.Error Is Nothing OrElse e.Result = False Then
-                        MessageBox.Show(e.Error.Message, "Error Loading")
+                        MessageBox.Show(If(e.Error Is Nothing, "Error Loading", e.Error.Message), "Error Loading")
                     End If
                 End If
                 BocataVisibility = False
