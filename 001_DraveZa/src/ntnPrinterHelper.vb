@@ -146,7 +146,7 @@ Public Class ntnPrinterHelper
 
             ' The queue name is later compared with the WMI Name property to find the printer to
             ' make default.
-            ImpresoraSeleccionada = q.Name
+            ImpresoraSeleccionada = q.FullName
 
             blnValue = True
         Catch ex As Exception
@@ -255,7 +255,9 @@ Public Class ntnPrinterHelper
                 ' Only the first file shows the dialog. Later files print with the printer and
                 ' settings chosen there.
                 If i = 1 Then
-                    viewer.PrintDialog()
+                    If Not viewer.PrintDialog() Then
+                        Exit Try
+                    End If
                 Else
                     viewer.Print()
                 End If
@@ -340,7 +342,7 @@ Public Class ntnPrinterHelper
                     viewer.PrintSetDocumentName("GarmeVia: " & objFilesFolder.FileInfoDoc.Name)
                     If i = 1 Then
                         If Not viewer.PrintDialog() Then
-                            Return blnValue
+                            Exit Try
                         End If
                     Else
                         viewer.Print()
