@@ -325,8 +325,8 @@ Module AgregarDesdeEscanerHelper
                 Case AdquirirDesdeResponseEnum.Sobreescribir
                     If Main.CargadoSoloPDFSinTIF Then
                         MessageBox.Show("El documento original no proviene de un escáner, esta funcionalidad no está disponible" & vbCrLf & "Si lo desea, puede eliminar el documento desde el botón correspondiente y digitalizar un nuevo documento desde el escáner", "No disponible, sobreescribir desde escáner.", MessageBoxButton.OK, MessageBoxImage.Information)
-                        ' This returns True without scanning and without the success message.
-                        Return True
+                        ' This returns False without scanning and without the success message.
+                        Return False
                     Else
                         ImagenTIF = Main.ArchivoCargado
                         Dim ArchivoCargado As String = Main.ArchivoCargado
@@ -337,13 +337,14 @@ Module AgregarDesdeEscanerHelper
                         odigitalizacion.EscanerConvertirBN200dpi = True
 
                         If formato = ".PDF" Then
-                            ' Here the loaded file is the TIF behind the PDF. It is recycled and
+                            ' Here the loaded file is the TIF behind the PDF. It is set aside and
                             ' rescanned to the same path, and the PDF is then rebuilt from it.
-                            My.Computer.FileSystem.DeleteFile(ImagenTIF, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                            My.Computer.FileSystem.RenameFile(ImagenTIF, Path.GetFileName(ArchivoCargado) & ".clontif")
                             EscaneoSegundoTif = odigitalizacion.DigitalizarMultiTIFF(ImagenTIF)
 
                             If odigitalizacion.ScanSnapScanners Then
                                 MessageBox.Show("Ha cambiado de un escáner Twain a un escáner ScanSanp. Repita el proceso de digitalización", "Repita el proceso, con el nuevo escáner.", MessageBoxButton.OK, MessageBoxImage.Information)
+                                My.Computer.FileSystem.MoveFile(ArchivoCargado & ".clontif", ImagenTIF, True)
                                 Main.CargarDocumento(ArchivoCargado, False, False)
                                 Return False
                             Else
@@ -357,6 +358,7 @@ Module AgregarDesdeEscanerHelper
                                     ' The old PDF is recycled only after a successful scan. If the
                                     ' scan fails, the reload below still finds it.
                                     My.Computer.FileSystem.DeleteFile(SolicitarNombreHelper.RutaDocumentolOriginal, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                                    My.Computer.FileSystem.DeleteFile(ArchivoCargado & ".clontif", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                                     Dim pCopyFromID As Integer
                                     pCopyFromID = ntnGdPicture.oGdPictureImaging.TiffCreateMultiPageFromFile(ImagenTIF)
                                     ' The file name, NombreProfesional, folder, DateString and
@@ -365,6 +367,11 @@ Module AgregarDesdeEscanerHelper
                                     ' The multipage image is released once the PDF has been
                                     ' written.
                                     ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(pCopyFromID)
+                                Else
+                                    My.Computer.FileSystem.MoveFile(ArchivoCargado & ".clontif", ImagenTIF, True)
+                                    Main.CargarDocumento(SolicitarNombreHelper.RutaDocumentolOriginal, False, False)
+                                    MessageBox.Show(EscaneoSegundoTif.Texto, "No se ha podido completar la operación.", MessageBoxButton.OK, MessageBoxImage.Information)
+                                    Return False
                                 End If
                                 Main.CargarDocumento(SolicitarNombreHelper.RutaDocumentolOriginal, False, False)
                             End If
@@ -384,6 +391,9 @@ Module AgregarDesdeEscanerHelper
                                 My.Computer.FileSystem.DeleteFile(ArchivoCargado & ".clontif", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                             Else
                                 My.Computer.FileSystem.RenameFile(ArchivoCargado & ".clontif", Path.GetFileName(ImagenTIF))
+                                Main.CargarDocumento(ImagenTIF, False, False)
+                                MessageBox.Show(EscaneoSegundoTif.Texto, "No se ha podido completar la operación.", MessageBoxButton.OK, MessageBoxImage.Information)
+                                Return False
                             End If
 
                             Main.CargarDocumento(ImagenTIF, False, False)
@@ -410,6 +420,8 @@ Module AgregarDesdeEscanerHelper
             ' Exceptions are shown to the user and the function returns False, because the result
             ' is only set True just before the success message.
             MessageBox.Show(ex.Message.ToString, Application.Current.MainWindow.Title, MessageBoxButton.OK, MessageBoxImage.Information)
+        Finally
+            Main.Cursor = Cursors.Arrow
         End Try
         Return ResultadoFinalBool
     End Function
