@@ -70,6 +70,9 @@ Module AgregarPaginasArchivoHelper
                                         For i As Integer = 1 To PageCount
                                             GdPicturePDF.SelectPage(i)
                                             gdpic = GdPicturePDF.RenderPageToGdPictureImage(200, False)
+                                            If ntnGdPicture.oGdPictureImaging.IsBitonal(gdpic) = False Then
+                                                Main.SonTodasPaginasBN = False
+                                            End If
                                             ' Every stored page is tagged as 200 dpi whatever
                                             ' the source said. This matches the 200 dpi render
                                             ' above.
@@ -98,6 +101,7 @@ Module AgregarPaginasArchivoHelper
                                     ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(gdpic)
                                 Case Is = ".TIF", ".TIFF"
                                     gdpic = ntnGdPicture.oGdPictureImaging.TiffCreateMultiPageFromFile(ArchivoElegido)
+                                    gdres = ntnGdPicture.oGdPictureImaging.GetStat()
                                     If gdres = 0 Then
                                         Dim pageCount As Integer = ntnGdPicture.oGdPictureImaging.TiffGetPageCount(gdpic)
                                         For i As Integer = 1 To pageCount
@@ -203,6 +207,7 @@ Module AgregarPaginasArchivoHelper
                                             SolamenteImagen = SonTodasPaginasImagen
                                             gdpictureTiff(0) = ntnGdPicture.oGdPicturepdf
                                             ntnGdPicture.oGdPicturepdf = gdpictureTiff(0).MergeDocuments(gdpictureTiff)
+                                            gdpictureTiff(0).CloseDocument()
                                         Else
                                             MsgBox("No se ha podido cargar el PDF seleccionado. Compruebe sus propiedades")
                                             gdpictureTiff(1).CloseDocument()
@@ -258,6 +263,7 @@ Module AgregarPaginasArchivoHelper
                                 Case Is = ".TIF", ".TIFF"
                                     ntnGdPicture.oGdPictureImaging.TiffOpenMultiPageForWrite(False)
                                     gdpic = ntnGdPicture.oGdPictureImaging.CreateGdPictureImageFromFile(ArchivoElegido)
+                                    gdres = ntnGdPicture.oGdPictureImaging.GetStat()
 
                                     If gdres = 0 Then
                                         Dim pageCount As Integer = ntnGdPicture.oGdPictureImaging.TiffGetPageCount(gdpic)
@@ -350,7 +356,8 @@ Module AgregarPaginasArchivoHelper
                                             End If
                                             ntnGdPicture.oGdPictureImaging.SetHorizontalResolution(gdpic, 200)
                                             ntnGdPicture.oGdPictureImaging.SetVerticalResolution(gdpic, 200)
-                                            gdres = ntnGdPicture.oGdPictureImaging.TiffInsertPageFromGdPictureImage(Main.CurrentImage, PaginaInsertar, gdpic)
+                                            gdres = ntnGdPicture.oGdPictureImaging.TiffInsertPageFromGdPictureImage(Main.CurrentImage, PaginaInsertar + (i - 1), gdpic)
+                                            ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(gdpic)
                                             Main.NotificacionText.Content = ("Insertando páginas: " & i.ToString)
                                             Main.NotificacionText.Refresh()
                                             Main.progressBar.Refresh()
@@ -367,6 +374,7 @@ Module AgregarPaginasArchivoHelper
                                     ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(gdpic)
                                 Case Is = ".TIF", ".TIFF"
                                     gdpic = ntnGdPicture.oGdPictureImaging.TiffCreateMultiPageFromFile(ArchivoElegido)
+                                    gdres = ntnGdPicture.oGdPictureImaging.GetStat()
                                     If gdres = 0 Then
                                         Dim pageCount As Integer = ntnGdPicture.oGdPictureImaging.TiffGetPageCount(gdpic)
                                         For i As Integer = 1 To pageCount
@@ -376,7 +384,7 @@ Module AgregarPaginasArchivoHelper
                                             End If
                                             ntnGdPicture.oGdPictureImaging.SetHorizontalResolution(gdpic, 200)
                                             ntnGdPicture.oGdPictureImaging.SetVerticalResolution(gdpic, 200)
-                                            gdres = ntnGdPicture.oGdPictureImaging.TiffInsertPageFromGdPictureImage(Main.CurrentImage, PaginaInsertar, gdpic)
+                                            gdres = ntnGdPicture.oGdPictureImaging.TiffInsertPageFromGdPictureImage(Main.CurrentImage, PaginaInsertar + (i - 1), gdpic)
                                             Main.NotificacionText.Content = ("Insertando páginas: " & i.ToString)
                                             Main.NotificacionText.Refresh()
                                             Main.progressBar.Refresh()
@@ -489,6 +497,7 @@ Module AgregarPaginasArchivoHelper
                                     ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(gdpic)
                                 Case Is = ".TIF", ".TIFF"
                                     gdpic = ntnGdPicture.oGdPictureImaging.TiffCreateMultiPageFromFile(ArchivoElegido)
+                                    gdres = ntnGdPicture.oGdPictureImaging.GetStat()
                                     If gdres = 0 Then
                                         Dim pageCount As Integer = ntnGdPicture.oGdPictureImaging.TiffGetPageCount(gdpic)
                                         For i As Integer = 1 To pageCount
@@ -543,6 +552,7 @@ Module AgregarPaginasArchivoHelper
 
 
                                     GdPicturePDF = New GdPicturePDF
+                                    GdPicturePDF.NewPDF()
                                     GdPicturePDF.AddImageFromGdPictureImage(gdpic, False, True)
 
                                     ntnGdPicture.oGdPicturepdf.ClonePage(GdPicturePDF, 1)
@@ -589,16 +599,19 @@ Module AgregarPaginasArchivoHelper
                     Main.progressBar.Refresh()
                     Main.NotificacionText.UpdateLayout()
 
+                    ' The chosen file is first copied to a temporary path, so a failed copy
+                    ' throws into the Catch before anything is deleted.
+                    ArchivoRenombrado = IO.Path.GetTempFileName()
+                    FileSystem.FileCopy(ArchivoElegido, ArchivoRenombrado)
                     ' Both files go to the Recycle Bin rather than being deleted outright.
                     ' OnlyErrorDialogs shows a dialog only when a delete fails, and a failure
                     ' throws into the Catch.
                     My.Computer.FileSystem.DeleteFile(Main.ArchivoCargado, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                     My.Computer.FileSystem.DeleteFile(SolicitarNombreHelper.RutaDocumentolOriginal, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                     Main.progressBar.Refresh()
-                    ' The copy runs after the deletes, so it lands at the now-free
-                    ' RutaDocumentolOriginal path. If the copy throws, both old files are
-                    ' already in the Recycle Bin and the Catch reports it.
-                    FileSystem.FileCopy(ArchivoElegido, SolicitarNombreHelper.RutaDocumentolOriginal)
+                    ' The temporary copy is moved after the deletes, so it lands at the
+                    ' now-free RutaDocumentolOriginal path.
+                    My.Computer.FileSystem.MoveFile(ArchivoRenombrado, SolicitarNombreHelper.RutaDocumentolOriginal)
                     Main.progressBar.Refresh()
                     ' The replaced document is shown by reloading it from the copied path
                     ' rather than by the ShowBitmap or PDF display used by the other branches.
