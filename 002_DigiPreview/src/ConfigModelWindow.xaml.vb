@@ -240,9 +240,6 @@ Public Class ConfigModelWindow
     ''' </summary>
     Private Sub Cancelarbutton_Click(sender As Object, e As RoutedEventArgs)
 
-        ' Si hay algun cambio en la configuracion se restablece el que estaba
-        'En caso de no haber modificaciones se conserva el mismo
-        PrincipalSettings.Default.Reload()
 
         ' Hay que comprobar que existan ambas carpetas, aunque no se hayan modificado
         ' Pero antes hay que comprobar que las rutas esten informadas
@@ -277,6 +274,10 @@ Public Class ConfigModelWindow
                 Return
             End If
         End If
+
+        ' Si hay algun cambio en la configuracion se restablece el que estaba
+        'En caso de no haber modificaciones se conserva el mismo
+        PrincipalSettings.Default.Reload()
 
         Me.Close()
     End Sub
@@ -461,6 +462,7 @@ Public Class ConfigModelWindow
             If valorNuevo > 5.28 And valorNuevo < 451 Then
                 hre.Text = valorNuevo
                 PrincipalSettings.Default.AnchoFirma = valorNuevo
+                _configuracionModificada = True
             Else
                 System.Windows.MessageBox.Show("El valor introducido debe estar entre 5,29 y 450,0")
                 hre.Text = valorAntiguo
@@ -565,7 +567,11 @@ Public Class ConfigModelWindow
             ' path.
             accesos.StartInfo.Verb = "runas"
             accesos.StartInfo.Arguments = "-i"
-            accesos.Start()
+            Try
+                accesos.Start()
+            Catch ex As Exception
+                System.Windows.MessageBox.Show(ex.Message, "Lorvivex.DigiPreview", MessageBoxButton.OK, MessageBoxImage.Asterisk)
+            End Try
         End If
 
     End Sub
