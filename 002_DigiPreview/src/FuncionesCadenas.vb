@@ -218,6 +218,11 @@ EsFechaVal: MsgBox("Error " & Err().Number & ": " & Err().Description, vbCritica
                 dia = Left(cFecha, 1)
                 mes = Mid(cFecha, 3, 1)
                 Year = Right(cFecha, 2)
+                lnExp = EsNumerico(Year)
+                If lnExp = 0 Then
+                    Esfecha = 0
+                    GoTo Esfecha2
+                End If
                 If (Mid(cFecha, 2, 1) = "-" And Mid(cFecha, 4, 1) = "-") Or (Mid(cFecha, 2, 1) = "/" And Mid(cFecha, 4, 1) = "/") Then
                     'Si es correcto seguimos hacia abajo
                 Else
@@ -313,6 +318,12 @@ EsFechaVal: MsgBox("Error " & Err().Number & ": " & Err().Description, vbCritica
                 End If
                 GoTo Esfecha1
             Case 10     'dd/mm/aaaa
+                If (Mid(cFecha, 3, 1) = "/" And Mid(cFecha, 6, 1) = "/") Or (Mid(cFecha, 3, 1) = "-" And Mid(cFecha, 6, 1) = "-") Then
+                    'Si es correcto seguimos hacia abajo
+                Else
+                    Esfecha = 0
+                    GoTo Esfecha2
+                End If
                 dia = Left(cFecha, 2)
                 mes = Mid(cFecha, 4, 2)
                 Year = Right(cFecha, 4)
@@ -345,6 +356,7 @@ Esfecha1:
 Esfecha2:
 Esfecha5:  Exit Function
 Esfecha:   MsgBox("Error " & Err().Number & ": " & Err().Description, vbCritical + vbOKOnly, "FCampos.Esfecha")
+        Esfecha = 0
         Resume Esfecha5
     End Function
     Private Function EsDia(ByVal cDia As String, ByVal cMes As String, ByVal cAnno As String) As Integer
