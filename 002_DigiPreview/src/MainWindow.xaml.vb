@@ -676,8 +676,9 @@ Partial Public Class MainWindow
     Public Sub RecargarObjetoInformativoSalida()
         Try
             If System.IO.File.Exists(SolicitarNombreHelper.RutaPdfSalidaSinProcesar) Then
-                ' A count below 3 keeps Salida from being added twice after Editado and Original.
-                If ControlListaObjetosInformativos._data.Items.Count < 3 OrElse (ControlListaObjetosInformativos._data.Items.Count < 2 AndAlso CargadoSoloPDFSinTIF) Then
+                ' A count below 3 (below 2 for a PDF-only document, which has no Editado) keeps
+                ' Salida from being added twice after Editado and Original.
+                If (ControlListaObjetosInformativos._data.Items.Count < 3 AndAlso Not CargadoSoloPDFSinTIF) OrElse (ControlListaObjetosInformativos._data.Items.Count < 2 AndAlso CargadoSoloPDFSinTIF) Then
                     ControlListaObjetosInformativos._data.Items.Add(New ObjetosInformativosSalida(New FileInfo(SolicitarNombreHelper.RutaPdfSalidaSinProcesar), "Salida", CurrentImage))
                 End If
             End If
@@ -1079,8 +1080,8 @@ Partial Public Class MainWindow
                     My.Computer.FileSystem.DeleteFile(ArchivoCargado, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     ' RenameFile takes only the new file name, not a path.
                     My.Computer.FileSystem.RenameFile(ArchivoCargado & "temp.tif", Path.GetFileName(ArchivoCargado))
-                    CurrentImage = oGdPictureImaging.TiffCreateMultiPageFromFile(ArchivoCargado)
                     oGdPictureImaging.TiffOpenMultiPageForWrite(True)
+                    CurrentImage = oGdPictureImaging.TiffCreateMultiPageFromFile(ArchivoCargado)
                     oGdPictureImaging.SetHorizontalResolution(CurrentImage, 200)
                     oGdPictureImaging.SetVerticalResolution(CurrentImage, 200)
                     RecargarObjetoInformativoEditado()
