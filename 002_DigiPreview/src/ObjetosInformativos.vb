@@ -204,7 +204,7 @@ Public Class ObjetosInformativosBase
             End If
         End Get
         Set(value As String)
-            _Resolucion = value
+            _Escala = value
         End Set
     End Property
 End Class
