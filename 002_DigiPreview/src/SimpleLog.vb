@@ -68,8 +68,11 @@ Friend Class SimpleLog
                 sw = File.AppendText(LogPath)
             End If
             Dim strCadena As String = String.Format("{0} {1}", strCabecera, strMensaje)
-            sw.WriteLine(strCadena)
-            sw.Close()
+            Try
+                sw.WriteLine(strCadena)
+            Finally
+                sw.Close()
+            End Try
         Catch ex As Exception
         End Try
     End Sub
