@@ -57,7 +57,8 @@ Partial Public Class UserControlBotonesArchivoCopias
 
         ' The guard fires when pages were added or an unprocessed PDF still exists, meaning work
         ' was not published. The default answer is Yes, which cancels the open. Answering No
-        ' discards that work before the file picker appears.
+        ' discards that work once another file has been chosen in the file picker.
+        Dim descartarCambios As Boolean = False
         If (Main.SeHanAgregadoPaginas OrElse System.IO.File.Exists(SolicitarNombreHelper.RutaPdfSalidaSinProcesar)) Then
             Dim resultadoConfirmEject As MessageBoxResult = MessageBox.Show("No ha procesado el documento. Si abre otro documento, podrá peder los cambios realizados, o no tendrá copia el documento en el expediente. ¿Desea Cancelar Abrir Documento?", "¿Desea Cancelar Abrir Documento?", MessageBoxButton.YesNo, MessageBoxImage.Question, System.Windows.MessageBoxResult.Yes)
             'Si indica que desea cancelar, salir
@@ -65,24 +66,7 @@ Partial Public Class UserControlBotonesArchivoCopias
                 Exit Sub
             End If
 
-            'Eliminar el archivo original
-            If (Not String.IsNullOrEmpty(Main.ArchivoCargado) AndAlso System.IO.File.Exists(Main.ArchivoCargado) AndAlso Main.TipoArchivoOriginal <> EnumFormatosImagen.Indefinido) Then
-
-                ' The file is deleted permanently rather than sent to the Recycle Bin, and only
-                ' when the original type is known.
-                My.Computer.FileSystem.DeleteFile(Main.ArchivoCargado, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
-
-            End If
-
-            'Eliminar el PDF sin procesar
-            If (Not String.IsNullOrEmpty(SolicitarNombreHelper.RutaPdfSalidaSinProcesar) AndAlso System.IO.File.Exists(SolicitarNombreHelper.RutaPdfSalidaSinProcesar) AndAlso SolicitarNombreHelper.RutaPdfSalidaSinProcesar.ToLower() <> SolicitarNombreHelper.RutaDocumentolOriginal.ToLower()) Then
-
-                ' This deletion is skipped when the unprocessed PDF is the original document
-                ' itself, compared ignoring case, so declining to cancel never destroys the
-                ' original.
-                My.Computer.FileSystem.DeleteFile(SolicitarNombreHelper.RutaPdfSalidaSinProcesar, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
-
-            End If
+            descartarCambios = True
         End If
 
 
@@ -109,6 +93,27 @@ Partial Public Class UserControlBotonesArchivoCopias
                 Exit Sub
             End If
 
+            If descartarCambios Then
+                'Eliminar el archivo original
+                If (Not String.IsNullOrEmpty(Main.ArchivoCargado) AndAlso System.IO.File.Exists(Main.ArchivoCargado) AndAlso Main.TipoArchivoOriginal <> EnumFormatosImagen.Indefinido) Then
+
+                    ' The file is deleted permanently rather than sent to the Recycle Bin, and only
+                    ' when the original type is known.
+                    My.Computer.FileSystem.DeleteFile(Main.ArchivoCargado, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+
+                End If
+
+                'Eliminar el PDF sin procesar
+                If (Not String.IsNullOrEmpty(SolicitarNombreHelper.RutaPdfSalidaSinProcesar) AndAlso System.IO.File.Exists(SolicitarNombreHelper.RutaPdfSalidaSinProcesar) AndAlso SolicitarNombreHelper.RutaPdfSalidaSinProcesar.ToLower() <> SolicitarNombreHelper.RutaDocumentolOriginal.ToLower()) Then
+
+                    ' This deletion is skipped when the unprocessed PDF is the original document
+                    ' itself, compared ignoring case, so declining to cancel never destroys the
+                    ' original.
+                    My.Computer.FileSystem.DeleteFile(SolicitarNombreHelper.RutaPdfSalidaSinProcesar, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+
+                End If
+            End If
+
             'Especificar que no hay páginas agregadas todavía
             Main.SeHanAgregadoPaginas = False
 
@@ -128,6 +133,8 @@ Partial Public Class UserControlBotonesArchivoCopias
             Main.CargarDocumento(archivo, True, True)
 
         Catch ex As Exception
+            Main.Cursor = Cursors.Arrow
+            Main.NotificacionText.Content = ""
             SimpleLog.Log(ex.Message)
             SimpleLog.Log(ex.ToString())
             MessageBox.Show(ex.Message, "Lorvivex. DigiPreview", MessageBoxButton.OK, MessageBoxImage.Information)
@@ -250,6 +257,8 @@ Partial Public Class UserControlBotonesArchivoCopias
             Main.SeHanAgregadoPaginas = False
 
         Catch ex As Exception
+            Main.progressBar.Visibility = Visibility.Hidden
+            Main.Cursor = Cursors.Arrow
             SimpleLog.Log(ex.Message)
             SimpleLog.Log(ex.ToString())
             MessageBox.Show(ex.Message, "Lorvivex. DigiPreview", MessageBoxButton.OK, MessageBoxImage.Information)
@@ -293,6 +302,8 @@ Partial Public Class UserControlBotonesArchivoCopias
             Main.VisorGDPicture.DisplayFirstPage()
 
         Catch ex As Exception
+            Main.progressBar.Visibility = Visibility.Hidden
+            Main.Cursor = Cursors.Arrow
             SimpleLog.Log(ex.Message)
             SimpleLog.Log(ex.ToString())
             MessageBox.Show(ex.Message, "Lorvivex. DigiPreview", MessageBoxButton.OK, MessageBoxImage.Information)
@@ -751,6 +762,7 @@ Partial Public Class UserControlBotonesArchivoCopias
         ExpArchivo.IsExpanded = PrincipalSettings.Default.ExpanderArchivoExpandido
         ExpMejoraImagen.IsExpanded = PrincipalSettings.Default.ExpanderMejorarImagen
         ExpMejoraImagenAvanzadas.IsExpanded = PrincipalSettings.Default.ExpanderAvanzadoIsExpanded
+        ExpMejoraImagenBasicas.IsExpanded = PrincipalSettings.Default.ExpanderBasicasIsExpanded
         ExpProcesos.IsExpanded = PrincipalSettings.Default.ExpanderProcesosIsExpanded
         ExpPaginas.IsExpanded = PrincipalSettings.Default.ExpanderPaginasIsExpanded
     End Sub
