@@ -165,9 +165,9 @@ Partial Public Class UserControlHerramientasGdPicture
                 ' The selection is cut out by keeping the strips above and below it and stacking
                 ' them. Bottom is used here as the selection height, not a bottom edge. For
                 ' example, with Top 100, Bottom 50 and page height 1000, the lower strip starts at
-                ' row 150 and is 1000 - 100 - 50 - 1 = 849 rows tall, so the joined page is 949
+                ' row 150 and is 1000 - 100 - 50 = 850 rows tall, so the joined page is 950
                 ' rows.
-                oGdPictureImaging.Crop(NewTiff3, 0, Top + Bottom, oGdPictureImaging.GetWidth(Main.CurrentImage), oGdPictureImaging.GetHeight(Main.CurrentImage) - Top - Bottom - 1)
+                oGdPictureImaging.Crop(NewTiff3, 0, Top + Bottom, oGdPictureImaging.GetWidth(Main.CurrentImage), oGdPictureImaging.GetHeight(Main.CurrentImage) - Top - Bottom)
                 NewTiff = UnirVertical(NewTiff2, NewTiff3)
                 Dim PaginaActual As Integer
                 PaginaActual = oGdPictureImaging.TiffGetCurrentPage(Main.CurrentImage)
@@ -181,6 +181,7 @@ Partial Public Class UserControlHerramientasGdPicture
                 oGdPictureImaging.ReleaseGdPictureImage(NewTiff2)
                 oGdPictureImaging.ReleaseGdPictureImage(NewTiff3)
                 oGdPictureImaging.ReleaseGdPictureImage(NewTiff)
+                NewTiff = 0
                 ' The replaced page is shown again by index. Thumbnails are not reloaded on this
                 ' path.
                 Main.VisorGDPicture.DisplayPage(PaginaActual)
@@ -195,7 +196,9 @@ Partial Public Class UserControlHerramientasGdPicture
             SimpleLog.Log(ex.ToString)
             MessageBox.Show(ex.Message, "Lorvivex. DigiPreview", MessageBoxButton.OK, MessageBoxImage.Information)
         End Try
-        oGdPictureImaging.ReleaseGdPictureImage(NewTiff)
+        If NewTiff <> 0 Then
+            oGdPictureImaging.ReleaseGdPictureImage(NewTiff)
+        End If
     End Sub
 
     Private Sub BtnAnnadirPagina_Click(sender As Object, e As RoutedEventArgs)
@@ -293,6 +296,7 @@ Partial Public Class UserControlHerramientasGdPicture
             Main.SaveGraphicState(True)
             oGdPictureImaging.SetSaturation(Main.CurrentImage, 10)
             Main.VisorGDPicture.DisplayFromGdPictureImage(Main.CurrentImage)
+            Main.SaveGraphicState(False)
         End If
     End Sub
 
