@@ -29,7 +29,7 @@ Public Module Mapping
 	Public Function GenericMappingList(Of T, Y As New)(lstFrom As IEnumerable(Of T)) As List(Of Y)
 		Dim retorno As New List(Of Y)
 
-		For Each entity In lstFrom.AsParallel
+		For Each entity In lstFrom.AsParallel.AsOrdered
 			Dim entityTO As New Y()
 			entityTO = GenericMapping(entity, entityTO)
 
@@ -41,7 +41,7 @@ Public Module Mapping
 	Public Function GenericMappingList2(Of T, Y)(lstFrom As IEnumerable(Of T)) As List(Of Y)
 		Dim retorno As New List(Of Y)
 
-		For Each entity In lstFrom.AsParallel
+		For Each entity In lstFrom.AsParallel.AsOrdered
 			Dim entityTO As Y = Activator.CreateInstance(Of Y)()
 			entityTO = GenericMapping(entity, entityTO)
 
