@@ -81,12 +81,12 @@ Friend Class Serializer
 #Region "BinNaryFile"
 
 	Public Sub BinarySerialize(fileName As String, obj As Object) Implements ISerializer.BinarySerialize
-		Dim fs As New FileStream(fileName, FileMode.Create)
+		Using fs As New FileStream(fileName, FileMode.Create)
 
-		Dim formatter As New BinaryFormatter()
+			Dim formatter As New BinaryFormatter()
 
-		formatter.Serialize(fs, obj)
-		fs.Close()
+			formatter.Serialize(fs, obj)
+		End Using
 	End Sub
 
 	Public Function BinarySerializeToStream(obj As Object) As MemoryStream Implements ISerializer.BinarySerializeToStream
@@ -104,12 +104,13 @@ Friend Class Serializer
 	End Function
 
 	Public Function BinaryDeserialize(Of T)(fileName As String) As T Implements ISerializer.BinaryDeserialize
-		Dim fs As New FileStream(fileName, FileMode.Open)
+		Dim obj As T
+		Using fs As New FileStream(fileName, FileMode.Open)
 
-		Dim formatter As New BinaryFormatter()
+			Dim formatter As New BinaryFormatter()
 
-		Dim obj As T = DirectCast(formatter.Deserialize(fs), T)
-		fs.Close()
+			obj = DirectCast(formatter.Deserialize(fs), T)
+		End Using
 
 
 		Return obj
