@@ -105,12 +105,14 @@ Module ntnGarmeViaV3
 #Region "Nuevas funciones 29/02/12"
 
     Public Function FirmarPdf(ByVal RutaPdf As String, ImageId As Integer, ByVal PDFA As Boolean) As Boolean
+        Dim VisibleOriginal As Integer = 0
+        Dim VisibleLeido As Boolean = False
         Try
             Dim bEstado As Boolean = False
-            Dim VisibleOriginal As Integer = 0
             ' The component's visible-signature option is saved here, set from the settings, and
-            ' put back at the end of the Try.
+            ' put back at the end of the Try, or in the Catch once it has been read.
             VisibleOriginal = opcGarmeVia.GetFirmaPDFVisibleNtn()
+            VisibleLeido = True
             ' Page 1 is used unless a visible signature picks another page.
             Dim NumPagFirma As Integer = 1
 
@@ -206,6 +208,13 @@ Module ntnGarmeViaV3
                         ErrorCoordenadas = True
                     End If
 
+                    If ErrorCoordenadas Then
+                        Xpos1pulgada = 0
+                        YPos1Pulgada = 0
+                        Xpos2Pulgada = iAnchofirma
+                        YPos2Pulgada = ialtofirma
+                    End If
+
                     bEstado = clsGarmeVia.FimarUnPDFCertificadoDefectoNtn(RutaPdf, "", Xpos1pulgada, YPos1Pulgada, Xpos2Pulgada, YPos2Pulgada, NumPagFirma, PDFA)
                 Else
                     ' All four coordinates are -1 when no rectangle is computed: automatic
@@ -219,6 +228,12 @@ Module ntnGarmeViaV3
             opcGarmeVia.SetFirmaPDFVisibleNtn(VisibleOriginal)
             Return bEstado
         Catch ex As Exception
+            If VisibleLeido Then
+                Try
+                    opcGarmeVia.SetFirmaPDFVisibleNtn(VisibleOriginal)
+                Catch
+                End Try
+            End If
             Return False
         End Try
     End Function
@@ -294,10 +309,9 @@ Module ntnGarmeViaV3
 
                     Else
                         'Debemos generar un TIF temporal para corregir la extensión 
-                        stTempPdf = Replace(Main.ArchivoCargado, ".PDF", ".temp.TIF")
-                        ' Replace is case-sensitive here, so the path must contain ".PDF" in upper
-                        ' case, or the scan target stays the loaded file itself. Every ".PDF" in
-                        ' the path is replaced, folder names included.
+                        stTempPdf = Path.ChangeExtension(Main.ArchivoCargado, ".temp.TIF")
+                        ' Only the extension of the file name is changed, whatever its case, so
+                        ' folder names are kept and the scan target is never the loaded file.
                         If clsGarmeVia.DigitalizarArchivoNtn(stTempPdf, False, NtnEnumResolucion.Baja) Then
                             Select Case StrExtension
                                 Case ".PDF"
@@ -337,7 +351,7 @@ Module ntnGarmeViaV3
 
                     Else
                         'Debemos generar un TIF temporal para corregir la extensión 
-                        stTempPdf = Replace(Main.ArchivoCargado, ".PDF", ".temp.TIF")
+                        stTempPdf = Path.ChangeExtension(Main.ArchivoCargado, ".temp.TIF")
                         If clsGarmeVia.DigitalizarArchivoNtn(stTempPdf, False, NtnEnumResolucion.Baja) Then
                             Select Case StrExtension
                                 Case ".PDF"
@@ -348,12 +362,12 @@ Module ntnGarmeViaV3
                                     Dim iPag1 As Integer = intNumeroPaginaVisor
                                     'eliminar del modificado las páginas hasta la indicada
                                     For iPage = 1 To iPag1
-                                        ImagenModificado.DeletePage(iPage)
+                                        ImagenModificado.DeletePage(1)
                                     Next
                                     'Eliminar del original las páginas posteriores a la indicada
                                     Dim IPag As Integer = ntnGdPicture.oGdPicturepdf.GetPageCount()
 
-                                    For iPage = intNumeroPaginaVisor + 1 To IPag
+                                    For iPage = IPag To intNumeroPaginaVisor + 1 Step -1
                                         ImagenOriginal.DeletePage(iPage)
                                     Next
 
@@ -373,6 +387,10 @@ Module ntnGarmeViaV3
                                     ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(imageID)
                                     Kill(stTempPdf)
                                     ntnGdPicture.oGdPicturepdf.Merge2Documents(ImagenOriginal, ImagenModificado)
+                                    ImagenOriginal.CloseDocument()
+                                    ImagenModificado.CloseDocument()
+                                    ImagenOriginal.Dispose()
+                                    ImagenModificado.Dispose()
                             End Select
                         End If
 
@@ -386,7 +404,7 @@ Module ntnGarmeViaV3
                     '// Llamada al objeto garmevia digitalizar
                     If StrExtension = ".PDF" Then
 
-                        tif_NombreTifOriginal = Replace(Main.ArchivoCargado, ".PDF", ".temp.TIF")
+                        tif_NombreTifOriginal = Path.ChangeExtension(Main.ArchivoCargado, ".temp.TIF")
                         ' The original PDF is deleted only after a successful scan and is rebuilt
                         ' at the same path from the scanned TIF. If the scan fails, the original
                         ' is left in place and reloaded.
