@@ -80,9 +80,8 @@ Public Class ntnProcesosdeImagen
                     Main.SeHanAgregadoPaginas = True
                 End If
             End If
-            ' The previous clone is freed here. ClonarTIFCargado builds a new one during the page
+            ' ClonarTIFCargado frees the previous clone when it builds a new one during the page
             ' loop.
-            ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(Main.CurrentImageClone)
             '-----------------------------------------------------------------------------
 
             Dim boolConfirmoBN As Boolean
@@ -102,6 +101,7 @@ Public Class ntnProcesosdeImagen
 
                 Dim intProgress As Integer
                 Dim blnPrimerAvisoConversorBN As Boolean = False
+                Dim blnCancelado As Boolean = False
                 For iPag = 1 To Main.NumTotalPaginasImagen
                     If PrincipalSettings.Default.ProcesarParaleloMaximo Then
                         ntnGdPicture.oGdPictureImaging.TiffSelectPage(Main.CurrentImage, iPag)
@@ -109,6 +109,9 @@ Public Class ntnProcesosdeImagen
                         Main.NotificacionText.Refresh()
                         Main.NotificacionText.UpdateLayout()
                     End If
+                    ' Every page is copied into the clone before any of its tones can be
+                    ' discarded.
+                    ClonarTIFCargado(iPag)
                     Dim bisGray As Boolean = False
                     bisGray = ntnGdPicture.oGdPictureImaging.IsGrayscale(Main.CurrentImage)
 
@@ -132,6 +135,7 @@ Public Class ntnProcesosdeImagen
                                         boolConfirmoBN = False
                                     Case MessageBoxResult.Cancel
                                         blnOK = False
+                                        blnCancelado = True
                                         Exit For
                                     Case Else
                                         boolConfirmoBN = True
@@ -157,9 +161,7 @@ Public Class ntnProcesosdeImagen
                                     ntnGdPicture.oGdPictureImaging.ConvertTo1BppSauvola(Main.CurrentImage, 0.35F, 50, 2)
                                     ntnGdPicture.oGdPictureImaging.ConvertTo1BppAT(Main.CurrentImage, 65)
                                 Else
-                                    ' The page is copied into the clone before its tones are
-                                    ' discarded.
-                                    ClonarTIFCargado(iPag)
+                                    ' The clone already holds the page with its tones.
                                     ntnGdPicture.oGdPictureImaging.FxBlackNWhite(Main.CurrentImage, CType(5, BitonalReduction))
                                     ntnGdPicture.oGdPictureImaging.ConvertTo1BppAT(Main.CurrentImage, 65)
                                 End If
@@ -248,7 +250,7 @@ Public Class ntnProcesosdeImagen
                 If boolConfirmoBN Then
                     Main.SonTodasPaginasBN = True
                 End If
-                blnOK = True
+                blnOK = Not blnCancelado
             End If
             Main.NotificacionText.Content = ""
             Main.NotificacionText.Refresh()
