@@ -174,14 +174,14 @@ Public Class Class_ntnConfiguradorFoliador
             ' Stripping the nulls and trimming leaves only the stored value, so leading or
             ' trailing spaces in the INI value are lost too.
             strDespalzami_Horizontal = New String(" "c, MAX_PATH)
-            lngresultado_Despalzamiento_Horizontal = GetPrivateProfileString("Foliador", "DespalzamientoHorizontal", "0,5", strDespalzami_Horizontal, MAX_PATH, strRutaArchIni)
+            lngresultado_Despalzamiento_Horizontal = GetPrivateProfileString("Foliador", "DespalzamientoHorizontal", (0.5F).ToString(), strDespalzami_Horizontal, MAX_PATH, strRutaArchIni)
             ' The string is converted to Single with the current culture, and the write below uses
             ' ToString with that culture too, so a value round-trips only under the same culture.
-            ' The default "0,5" is written with a comma decimal separator.
+            ' The default 0.5 is formatted with the current culture as well.
             DespalzamientoHorizontal = Trim(strDespalzami_Horizontal.Replace(Chr(0), ""))
 
             strDespalzami_Vertical = New String(" "c, MAX_PATH)
-            lngresultado_Despalzamiento_Vertical = GetPrivateProfileString("Foliador", "DespalzamientoVertical", "0,5", strDespalzami_Vertical, MAX_PATH, strRutaArchIni)
+            lngresultado_Despalzamiento_Vertical = GetPrivateProfileString("Foliador", "DespalzamientoVertical", (0.5F).ToString(), strDespalzami_Vertical, MAX_PATH, strRutaArchIni)
             DespalzamientoVertical = Trim(strDespalzami_Vertical.Replace(Chr(0), ""))
 
             Incremento = GetPrivateProfileInt("Foliador", "Incremento", 1, strRutaArchIni)
