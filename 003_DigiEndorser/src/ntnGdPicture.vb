@@ -150,12 +150,18 @@ Module ntnGdPicture
                     End If
                 End If
 
-                FoliarImagenId_PDF()
+                If Not FoliarImagenId_PDF() Then
+                    oGdPicturePDF.CloseDocument()
+                    Return False
+                End If
                 oGdPicturePDF.EnableCompression(True)
 
                 ' The incremental save appends the new content after the existing bytes of the
                 ' same file.
-                oGdPicturePDF.SaveToFileInc(strPathFile)
+                If oGdPicturePDF.SaveToFileInc(strPathFile) <> GdPictureStatus.OK Then
+                    oGdPicturePDF.CloseDocument()
+                    Return False
+                End If
 
             Else
 
@@ -204,7 +210,9 @@ Module ntnGdPicture
             Dim lngPag As Integer
             For lngPag = 1 To iNumTotalPaginasPDF Step iNumTotalCarasFoliar
 
-                Call InsertarTextoFoliar(lngPag, CInt(Math.Ceiling(lngPag / iNumTotalCarasFoliar)), iNumeroTotalFolios)
+                If Not InsertarTextoFoliar(lngPag, CInt(Math.Ceiling(lngPag / iNumTotalCarasFoliar)), iNumeroTotalFolios) Then
+                    FunctionStatus = False
+                End If
 
             Next lngPag
 
@@ -439,16 +447,21 @@ Module ntnGdPicture
 
                         oGdPicturePDF.CloseDocument()
 
-                        Try
-                            Kill(InputFilePath)
-                        Catch
-                        End Try
+                        If Not String.Equals(Path.GetFullPath(FichConvert), Path.GetFullPath(InputFilePath), StringComparison.OrdinalIgnoreCase) Then
+                            Try
+                                Kill(InputFilePath)
+                            Catch
+                            End Try
+                        End If
 
 
                     Else
                         oGdPicturePDF.CloseDocument()
                     End If
 
+                Else
+                    oGdPicturePDF.CloseDocument()
+                    oGdPicturePDF.Dispose()
                 End If
             Else
                 MsgBox("Error, No se puede abrir el documento: " & InputFilePath)
