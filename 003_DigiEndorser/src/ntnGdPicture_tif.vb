@@ -23,6 +23,7 @@ Module ntnGdPicture_tif
         ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(glImageId)
         ' A returned id of 0 or less is treated below as a load failure.
         glImageId = ntnGdPicture.oGdPictureImaging.TiffCreateMultiPageFromFile(strPathFile)
+        cmdEstado = ntnGdPicture.oGdPictureImaging.GetStat()
 
         If cmdEstado = GdPictureStatus.OK And glImageId > 0 Then
             FoliarImagenId_TIf()
@@ -30,7 +31,11 @@ Module ntnGdPicture_tif
             ' compression, replacing the source file.
             ntnGdPicture.oGdPictureImaging.SetHorizontalResolution(glImageId, 200)
             ntnGdPicture.oGdPictureImaging.SetVerticalResolution(glImageId, 200)
-            ntnGdPicture.oGdPictureImaging.TiffSaveMultiPageToFile(glImageId, strPathFile, TiffCompression.TiffCompressionCCITT4)
+            cmdEstado = ntnGdPicture.oGdPictureImaging.TiffSaveMultiPageToFile(glImageId, strPathFile, TiffCompression.TiffCompressionCCITT4)
+            If cmdEstado <> GdPictureStatus.OK Then
+                ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(glImageId)
+                Err.Raise(504, , cmdEstado.ToString())
+            End If
         Else
             ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(glImageId)
             FoliarImagenId_TIFdesdeArchvio = False
@@ -70,6 +75,7 @@ Module ntnGdPicture_tif
             Dim lngPag As Integer
             For lngPag = 1 To iNumTotalPaginasTif Step iNumTotalCarasFoliar
 
+                ntnGdPicture.oGdPictureImaging.TiffSelectPage(glImageId, lngPag)
                 Call InsertarTextoFoliarTif(lngPag, CInt(Math.Ceiling(lngPag / iNumTotalCarasFoliar)), iNumeroTotalFolios, ntnGdPicture.oGdPictureImaging.GetWidth(glImageId), ntnGdPicture.oGdPictureImaging.GetHeight(glImageId))
 
             Next lngPag
@@ -169,13 +175,13 @@ Module ntnGdPicture_tif
                 Case 3
                     estilo = GdPicture9.FontStyle.FontStyleBoldItalic
                 Case 4
-                    estilo = GdPicture9.FontStyle.FontStyleStrikeout
+                    estilo = GdPicture9.FontStyle.FontStyleRegular
                 Case 5
-                    estilo = GdPicture9.FontStyle.FontStyleBold Or GdPicture9.FontStyle.FontStyleStrikeout
+                    estilo = GdPicture9.FontStyle.FontStyleBold
                 Case 6
-                    estilo = GdPicture9.FontStyle.FontStyleItalic Or GdPicture9.FontStyle.FontStyleStrikeout
+                    estilo = GdPicture9.FontStyle.FontStyleItalic
                 Case 7
-                    estilo = GdPicture9.FontStyle.FontStyleBoldItalic Or GdPicture9.FontStyle.FontStyleStrikeout
+                    estilo = GdPicture9.FontStyle.FontStyleBoldItalic
             End Select
 
             Dim strNomFuente As String = ntnGdPicture.oGdPictureImaging.FontGetName(glConfig.Fuente)
@@ -225,6 +231,7 @@ Module ntnGdPicture_tif
                 End If
             End If
 
+            ntnGdPicture.oGdPictureImaging.TiffSelectPage(glImageId, NumCaraFoliar)
             InsertarTextoFoliarTif(NumCaraFoliar, CInt(Math.Ceiling(NumCaraFoliar / iNumTotalCarasFoliar)), iNumeroTotalFolios, ntnGdPicture.oGdPictureImaging.GetWidth(glImageId), ntnGdPicture.oGdPictureImaging.GetHeight(glImageId))
 
 
