@@ -47,7 +47,7 @@ Public Class ClsActiveX
     Public Function RegistradosHoy() As Boolean
         Dim fecha As Date
         ' An empty or unparsable stored date counts as not registered today.
-        If Not Date.TryParse(FechaRegistroActiveX, fecha) Then
+        If Not Date.TryParseExact(FechaRegistroActiveX, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, fecha) Then
             Return False
         End If
         Dim difDias As TimeSpan = Date.Today.Subtract(fecha)
@@ -62,7 +62,7 @@ Public Class ClsActiveX
         Dim fecha As Date = Date.MinValue
         Dim seRegistra As Boolean = True
         Dim strFecha As String = FechaRegistroActiveX
-        If Not Date.TryParse(strFecha, fecha) Then
+        If Not Date.TryParseExact(strFecha, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, fecha) Then
             seRegistra = True
         Else
             Dim difDias As TimeSpan = Date.Today.Subtract(fecha)
@@ -71,9 +71,8 @@ Public Class ClsActiveX
             End If
         End If
         If seRegistra Then
-            ' The "/" in this pattern becomes the culture's date separator, and TryParse reads it
-            ' back with the current culture, so the day-first order must match that culture to
-            ' round-trip.
+            ' The "/" in this pattern becomes the culture's date separator, and the readers above
+            ' take the same pattern and culture, so the day-first order round-trips.
             strFecha = Date.Today.ToString("dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture)
             FechaRegistroActiveX = strFecha
         End If
@@ -93,13 +92,14 @@ Public Class ClsActiveX
                 strMensajeError = "La utilidad para registrar componentes activeX no se ha encontrado en la ubicación esperada. Si se trata de una unidad de red, verifique que la letra de unidad está funcionando correctamente" & New String(vbCr, 2) & strRuta
                 Return False
             End If
-            Dim proceso As New Process
-            proceso.StartInfo.FileName = strRuta
-            proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            proceso.Start()
-            ' Blocks until the utility exits; True only means it ran to completion, because its
-            ' exit code is not read.
-            proceso.WaitForExit()
+            Using proceso As New Process
+                proceso.StartInfo.FileName = strRuta
+                proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                proceso.Start()
+                ' Blocks until the utility exits; True only means it ran to completion, because its
+                ' exit code is not read.
+                proceso.WaitForExit()
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
@@ -122,12 +122,13 @@ Public Class ClsActiveX
                 strMensajeError = "La utilidad para desbloquear los componentes activeX de Imaging no se ha encontrado en el lugar esperado. Si se trata de una unidad de red, verifique que la letra de unidad está funcionando correctamente" & New String(vbCr, 2) & strRuta
                 Return False
             End If
-            Dim proceso As New Process
-            proceso.StartInfo.FileName = strRuta
-            proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            proceso.StartInfo.Arguments = "false"
-            proceso.Start()
-            proceso.WaitForExit()
+            Using proceso As New Process
+                proceso.StartInfo.FileName = strRuta
+                proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                proceso.StartInfo.Arguments = "false"
+                proceso.Start()
+                proceso.WaitForExit()
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
