@@ -46,7 +46,7 @@ Public Class ClsActiveX
     ''' </summary>
     Public Function RegistradosHoy() As Boolean Implements ISollaRa.ClsActiveX.RegistradosHoy
         Dim f As Date
-        If Date.TryParse(Me.FechaRegistroActiveX, f) = False Then
+        If Date.TryParseExact(Me.FechaRegistroActiveX, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, f) = False Then
             RegistradosHoy = False
         Else
             Dim span As TimeSpan = Date.Today.Subtract(f)
@@ -62,7 +62,7 @@ Public Class ClsActiveX
         Dim f As New DateTime
         Dim Asignar As Boolean = True
         Dim sFecha As String = Me.FechaRegistroActiveX
-        If Not Date.TryParse(sFecha, f) Then
+        If Not Date.TryParseExact(sFecha, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, f) Then
             Asignar = True
         Else
             If Date.Today.Subtract(f).Days <> 0 Then
@@ -71,7 +71,7 @@ Public Class ClsActiveX
         End If
         If Asignar Then
             ' The "/" in this pattern becomes the current culture's date separator, and
-            ' RegistradosHoy reads the text back with Date.TryParse under the current culture.
+            ' RegistradosHoy reads the text back with the same pattern and culture.
             sFecha = Date.Today.ToString("dd/MM/yyyy", CultureInfo.CurrentCulture)
             Me.FechaRegistroActiveX = sFecha
         End If
@@ -94,13 +94,14 @@ Public Class ClsActiveX
                 strMensajeError = "La utilidad para registrar componentes activeX no se ha encontrado en la ubicación esperada. Si se trata de una unidad de red, verifique que la letra de unidad está funcionando correctamente" & New String(Chr(13), 2) & strRuta
                 Return False
             End If
-            Dim proceso As New System.Diagnostics.Process
-            proceso.StartInfo.FileName = strRuta
-            proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            proceso.Start()
-            ' Blocks until the utility closes. Its exit code is not examined, so True only means
-            ' it ran to completion.
-            proceso.WaitForExit()
+            Using proceso As New System.Diagnostics.Process
+                proceso.StartInfo.FileName = strRuta
+                proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                proceso.Start()
+                ' Blocks until the utility closes. Its exit code is not examined, so True only means
+                ' it ran to completion.
+                proceso.WaitForExit()
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
@@ -121,13 +122,14 @@ Public Class ClsActiveX
                 strMensajeError = "La utilidad para desbloquear los componentes activeX de Imaging no se ha encontrado en el lugar esperado. Si se trata de una unidad de red, verifique que la letra de unidad está funcionando correctamente" & New String(Chr(13), 2) & strRuta
                 Return False
             End If
-            Dim proceso As New System.Diagnostics.Process
-            proceso.StartInfo.FileName = strRuta
-            proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            ' The unlocking utility is started with the single argument "false".
-            proceso.StartInfo.Arguments = "false"
-            proceso.Start()
-            proceso.WaitForExit()
+            Using proceso As New System.Diagnostics.Process
+                proceso.StartInfo.FileName = strRuta
+                proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                ' The unlocking utility is started with the single argument "false".
+                proceso.StartInfo.Arguments = "false"
+                proceso.Start()
+                proceso.WaitForExit()
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
