@@ -147,7 +147,7 @@ Public Class ClsArchivos
             ' key comes before the user key.
             For i = 0 To CheckPath.Length - 1
                 Dim vector() As Object = CheckPath(i)
-                Dim key2 As Microsoft.Win32.RegistryKey = DirectCast(vector(0), Microsoft.Win32.RegistryKey).OpenSubKey(CStr(vector(1)), False)
+                Using key2 As Microsoft.Win32.RegistryKey = DirectCast(vector(0), Microsoft.Win32.RegistryKey).OpenSubKey(CStr(vector(1)), False)
 
 
                 If Not key2 Is Nothing Then
@@ -175,6 +175,7 @@ Public Class ClsArchivos
                         End If
                     End If
                 End If
+                End Using
             Next
 
             ' ¿Lo hemos encontrado?
