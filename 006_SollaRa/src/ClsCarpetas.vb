@@ -656,9 +656,10 @@ Public Class ClsCarpetas
 	End Function
 
 	Public Sub AbrirConfDirectorios() Implements [ISollaRa].ClsCarpetas.AbrirConfDirectorios
-		Dim frmConf As frmConfDirectorios = New frmConfDirectorios(Me._parent)
-		' ShowDialog blocks until the form closes.
-		frmConf.ShowDialog()
+		Using frmConf As frmConfDirectorios = New frmConfDirectorios(Me._parent)
+			' ShowDialog blocks until the form closes.
+			frmConf.ShowDialog()
+		End Using
 	End Sub
 
 	''' <summary>
