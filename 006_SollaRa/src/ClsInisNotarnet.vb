@@ -146,8 +146,8 @@ Friend Class ClsInisNotarnet
 
 
   ''' <summary>
-  ''' Collects every public, non-indexed instance property whose declared type is exactly ClsIni; a
-  ''' property declared as a derived class is skipped.
+  ''' Collects every public, non-indexed instance property and every instance field whose declared
+  ''' type is exactly ClsIni; a member declared as a derived class is skipped.
   ''' </summary>
   Public ReadOnly Property Lista() As Generic.List(Of IBelneTro.ClsIni)
     Get
@@ -161,6 +161,12 @@ Friend Class ClsInisNotarnet
           result.Add(info.GetValue(Me, Nothing))
         End If
 
+      Next
+
+      For Each field As Reflection.FieldInfo In Me.GetType.GetFields(System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+        If field.FieldType Is GetType(IBelneTro.ClsIni) Then
+          result.Add(field.GetValue(Me))
+        End If
       Next
 
       Return result
