@@ -4,6 +4,7 @@ Imports IBelneTro
 Imports ISollaRa
 Imports Microsoft.Win32
 Imports System.IO
+Imports System.Globalization
 
 <ComClass("5C3B2B20-7403-46AE-B847-AF329577B029", "8FBA8FF4-67B8-44C8-B682-0AF8C1DE5FBF", "8D64ACA9-D349-478F-9D2B-55F75006FA82")> _
 Public Class ClsOVC
@@ -35,7 +36,7 @@ Public Class ClsOVC
     End Property
     Public Function RevisadaHoy() As Boolean Implements ISollaRa.ClsOVC.RevisadaHoy
         Dim dtmFecha As Date
-        If (Date.TryParse(FechaOvcNotarnet, dtmFecha) = False) Then
+        If (Date.TryParseExact(FechaOvcNotarnet, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, dtmFecha) = False) Then
             Return False
         End If
         Dim ts As TimeSpan = Date.Today.Subtract(dtmFecha)
@@ -50,7 +51,7 @@ Public Class ClsOVC
         Dim valor As String
         Dim sinRevision As Boolean = True
         valor = FechaOvcNotarnet
-        If (Date.TryParse(valor, dtmFecha) = False) Then
+        If (Date.TryParseExact(valor, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, dtmFecha) = False) Then
             sinRevision = True
         Else
             Dim ts As TimeSpan = Date.Today.Subtract(dtmFecha)
@@ -92,14 +93,15 @@ Public Class ClsOVC
     Public Function ObtenerVersionInstalada(ByRef strVersionInstalada As String) As Boolean Implements ISollaRa.ClsOVC.ObtenerVersionInstalada
         Try
             Dim strUninstallKey = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\NtnOVCSrvWeb_is1"
-            Dim regUninstallKey = Registry.LocalMachine.OpenSubKey(strUninstallKey, False)
-            If (regUninstallKey Is Nothing = True) Then
-                strVersionInstalada = ""
+            Using regUninstallKey = Registry.LocalMachine.OpenSubKey(strUninstallKey, False)
+                If (regUninstallKey Is Nothing = True) Then
+                    strVersionInstalada = ""
+                    Return True
+                End If
+                Dim entrada As String = "DisplayVersion"
+                strVersionInstalada = regUninstallKey.GetValue(entrada)
                 Return True
-            End If
-            Dim entrada As String = "DisplayVersion"
-            strVersionInstalada = regUninstallKey.GetValue(entrada)
-            Return True
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -153,17 +155,18 @@ Public Class ClsOVC
                 Return True
             End If
         End If
-        Dim processInfo As New Process()
-        processInfo.StartInfo.FileName = PathInstalador
-        processInfo.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-        processInfo.StartInfo.Arguments = "/SILENT"
-        processInfo.Start()
-        processInfo.WaitForExit()
-        If (processInfo.ExitCode = 0) Then
-            Return True
-        Else
-            Return False
-        End If
+        Using processInfo As New Process()
+            processInfo.StartInfo.FileName = PathInstalador
+            processInfo.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            processInfo.StartInfo.Arguments = "/SILENT"
+            processInfo.Start()
+            processInfo.WaitForExit()
+            If (processInfo.ExitCode = 0) Then
+                Return True
+            Else
+                Return False
+            End If
+        End Using
     End Function
     Public Function DescargarActualizacion(ByRef strMensajeError As String) As Boolean Implements ISollaRa.ClsOVC.DescargarActualizacion
         If (Directory.Exists(Me.CarpetaOVC) = False) Then
