@@ -319,7 +319,7 @@ Namespace Textos
                 Dim cct As ISollaRa.Textos.ClsCamposTextos = pi.GetValue(Me, Nothing)
                 ' Under Option Compare Text this match ignores case. A Nothing argument compares
                 ' equal to an empty ConstanteAsociada.
-                If cct.ConstanteAsociada = strTipoCampo Then
+                If cct IsNot Nothing AndAlso cct.ConstanteAsociada = strTipoCampo Then
                     Return cct
                 End If
             End If
