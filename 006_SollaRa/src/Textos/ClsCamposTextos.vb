@@ -50,6 +50,7 @@ Public Class ClsCamposTextos
             ' Encoding.Default is the system ANSI code page, not UTF-8.
             Dim sr As New IO.StreamReader(strPathIni, System.Text.Encoding.Default)
             Dim secActual As ClsSeccionIni = Nothing
+            Try
             While Not sr.EndOfStream
                 Dim strLinea = sr.ReadLine.Trim
                 ' Lines are trimmed, and blank lines and lines starting with ";" are skipped. A
@@ -82,7 +83,9 @@ Public Class ClsCamposTextos
                     End If
                 End If
             End While
-            sr.Close()
+            Finally
+                sr.Close()
+            End Try
             sr = Nothing
         End Sub
 
