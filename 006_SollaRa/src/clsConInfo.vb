@@ -76,7 +76,7 @@ Public Class ClsConInfo
                 Using comando As New OleDb.OleDbCommand("Select Count(*) From Escrituras", cnNotario)
                     '19/07/2013
                     'Sustituido 'ExecuteNonQuery' por 'ExecuteReader()'
-                    comando.ExecuteReader()
+                    comando.ExecuteReader().Close()
                 End Using
 
                 '16/07/2013
@@ -94,7 +94,7 @@ Public Class ClsConInfo
                 Using comando As New OleDb.OleDbCommand("Select Count(*) From NIU_ActosJuridicos", cnLorvivexConfig)
                     '19/07/2013
                     'Sustituido 'ExecuteNonQuery' por 'ExecuteReader()'
-                    comando.ExecuteReader()
+                    comando.ExecuteReader().Close()
                 End Using
 
                 Return True
@@ -256,7 +256,7 @@ Public Class ClsConInfo
                     'Significa que en el fichero ya está almacenada la versión con el formato
                     'aaaa.mm.dd.hh.mm
                     strVersion = temp
-                Else
+                ElseIf temp.Length > 0 Then
                     'Hay que transformar la versión en el formato numérico al formato textual
                     strVersion = temp.Substring(0, 4) & "." & _
                                  temp.Substring(4, 2) & "." & _
