@@ -65,11 +65,11 @@ Public Class ClsCV
         ' Jet user security.
         Dim strConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
                                             "Data Source=" & PathCvMdb & ";"
-        Dim cnCV As New OleDb.OleDbConnection(strConnectionString)
+        Using cnCV As New OleDb.OleDbConnection(strConnectionString)
         cnCV.Open()
         ' Only the first row of Opciones is ever read.
         Using cmd As New OleDb.OleDbCommand("Select TOP 1 Opciones.* From Opciones", cnCV)
-            Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader
+            Using dr As OleDb.OleDbDataReader = cmd.ExecuteReader
 
             'No tendría porque existir ningún registro en su interior, comprobar
             'que existe alguno
@@ -94,6 +94,8 @@ Public Class ClsCV
             ' The folder is appended directly after the server name with no separator, so it must
             ' carry its own leading slash.
             strUrl = "ftp://" & strUsuarioFTP & ":" & strPasswordFTP & "@" & strServidorFTP & strCarpetaActualizacionesFTP
+            End Using
+        End Using
         End Using
         Return True
     End Function
