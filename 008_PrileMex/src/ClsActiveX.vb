@@ -63,10 +63,11 @@ Public Class ClsActiveX
     ''' <remarks></remarks>
     Public Function RegistradosHoy() As Boolean Implements IPrileMex.IActiveX.RegistradosHoy
         Dim dtmRegistro As DateTime
-        ' The stored text is parsed with the current culture, which must be able to read the
-        ' day-month-year form that AsignarRegistroHoy writes. Text that cannot be parsed
+        ' The stored text is read first in the day-month-year form that AsignarRegistroHoy
+        ' writes, then with the current culture. Text that cannot be parsed
         ' counts as not registered.
-        If DateTime.TryParse(Me.FechaRegistroActiveX, dtmRegistro) = False Then Return False
+        If DateTime.TryParseExact(Me.FechaRegistroActiveX, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, dtmRegistro) = False AndAlso _
+            DateTime.TryParse(Me.FechaRegistroActiveX, dtmRegistro) = False Then Return False
         ' Today is at midnight and TimeSpan.Days truncates toward zero, so only a stored date
         ' of today gives 0. Yesterday gives 1 and tomorrow gives -1, and both return false.
         Dim lapso As TimeSpan = System.DateTime.Today.Subtract(dtmRegistro)
@@ -122,13 +123,14 @@ Public Class ClsActiveX
                 strMensajeError = "La utilidad para registrar componentes activeX no se ha encontrado en la ubicación esperada. Si se trata de una unidad de red, verifique que la letra de unidad está funcionando correctamente" & New String(vbCr, 2) & rutaInstalacion
                 Return False
             End If
-            Dim objProgramaLanzador As New System.Diagnostics.Process
-            objProgramaLanzador.StartInfo.FileName = rutaInstalacion
-            objProgramaLanzador.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            objProgramaLanzador.Start()
-            ' This blocks the caller until the utility closes. The exit code is not read, so
-            ' True only means the utility ran to its end, not that registration succeeded.
-            objProgramaLanzador.WaitForExit()
+            Using objProgramaLanzador As New System.Diagnostics.Process
+                objProgramaLanzador.StartInfo.FileName = rutaInstalacion
+                objProgramaLanzador.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                objProgramaLanzador.Start()
+                ' This blocks the caller until the utility closes. The exit code is not read, so
+                ' True only means the utility ran to its end, not that registration succeeded.
+                objProgramaLanzador.WaitForExit()
+            End Using
             ' Any message left by an earlier call is cleared, so callers get an empty text
             ' after success.
             strMensajeError = ""
@@ -160,13 +162,14 @@ Public Class ClsActiveX
                 Return False
             End If
 
-            Dim objProgramaLanzador As New System.Diagnostics.Process
-            objProgramaLanzador.StartInfo.FileName = rutaInstalacion
-            objProgramaLanzador.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            ' The utility receives the literal text false as its only argument.
-            objProgramaLanzador.StartInfo.Arguments = "false"
-            objProgramaLanzador.Start()
-            objProgramaLanzador.WaitForExit()
+            Using objProgramaLanzador As New System.Diagnostics.Process
+                objProgramaLanzador.StartInfo.FileName = rutaInstalacion
+                objProgramaLanzador.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                ' The utility receives the literal text false as its only argument.
+                objProgramaLanzador.StartInfo.Arguments = "false"
+                objProgramaLanzador.Start()
+                objProgramaLanzador.WaitForExit()
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
