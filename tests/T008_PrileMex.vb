@@ -234,7 +234,7 @@ Public Class T008_PrileMex
 
             File.Delete(instalador)
             Assert.False(db.OVC.DescargarActualizacion(mensaje))
-            Assert.Contains(db.Archivos.CvMdb, mensaje)
+            Assert.Contains(db.CV.DirectorioCv, mensaje)
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura
         End Try

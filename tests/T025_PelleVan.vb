@@ -257,7 +257,7 @@ Public Class T025_PelleVan
         Assert.StartsWith("La carpeta de la oficina virtual de catastro", mensaje)
         Directory.CreateDirectory(en.Carpetas.OVC)
         Assert.False(en.OVC.DescargarActualizacion(mensaje))
-        Assert.StartsWith("No se ha encontrado el archivo de control de versiones", mensaje)
+        Assert.StartsWith("No se ha encontrado la carpeta en la que debe residir", mensaje)
         Assert.False(en.CV.ObtenerUrlActualizaciones(url, mensaje))
         Assert.Equal("", url)
         Assert.Equal(Path.Combine(en.Carpetas.Instalar.CV, "cv.mdb"), en.CV.PathCvMdb)

@@ -50,6 +50,7 @@ Public Class ClsCV
     Function ObtenerUrlActualizaciones(ByRef strUrl As String, ByRef strMensajeError As String) As Boolean Implements ICV.ObtenerUrlActualizaciones
         If Not System.IO.Directory.Exists(DirectorioCv) Then
             strMensajeError = "No se ha encontrado la carpeta en la que debe residir el archiv odel control de versiones: " & DirectorioCv
+            Return False
         End If
         If Not System.IO.File.Exists(PathCvMdb) Then
             strMensajeError = "No se ha encontrado el archivo de control de versiones en la ubicación esperada: " & PathCvMdb
@@ -57,11 +58,11 @@ Public Class ClsCV
         Else
             ' Probamos a conectar
             Dim StrConexionCv As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PathCvMdb & ";"
-            Dim cnCv As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection(StrConexionCv)  ' Conexion ADO con la base de datos de control de versiones
+            Using cnCv As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection(StrConexionCv)  ' Conexion ADO con la base de datos de control de versiones
             cnCv.Open()
             ' TOP 1 reads only the first row of Opciones, and any further rows are ignored.
             Using cm As New System.Data.OleDb.OleDbCommand("Select TOP 1 Opciones.* From Opciones", cnCv)
-                Dim dr As System.Data.OleDb.OleDbDataReader = cm.ExecuteReader()
+                Using dr As System.Data.OleDb.OleDbDataReader = cm.ExecuteReader()
                 If Not dr.HasRows() Then
                     strMensajeError = "El archivo de control de versiones no está configurado. La tabla 'Opciones' está vacía"
                     Return False
@@ -77,7 +78,9 @@ Public Class ClsCV
                 Dim ContraseñaFTP As String = dr.GetString(dr.GetOrdinal("ContraseñaFTP"))
                 Dim CarpetaActualizacionesFTP As String = dr.GetString(dr.GetOrdinal("CarpetaActualizacionesFTP"))
                 strUrl = "ftp://" & UsuarioFTP & ":" & ContraseñaFTP & "@" & ServidorFTP & CarpetaActualizacionesFTP
+                End Using
 
+            End Using
             End Using
 
             Return True
