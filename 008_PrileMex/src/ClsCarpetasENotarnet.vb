@@ -539,7 +539,7 @@ Public Class ClsCarpetasENotarnet
         booReturn = booReturn And Me.VerificarCarpetasNoIU(CObj(_CarpetasModelos), strList_Error, strList_Aviso, strList_Ignorar)
         booReturn = booReturn And Me.VerificarCarpetasNoIU(CObj(_CarpetasParrafos), strList_Error, strList_Aviso, strList_Ignorar)
         booReturn = booReturn And Me.VerificarCarpetasNoIU(CObj(_CarpetasInstalar), strList_Error, strList_Aviso, strList_Ignorar)
-        booReturn = booReturn And Me.VerificarCarpetasNoIU(CObj(Me), strList_Error, strList_Aviso, strList_Ignorar)
+        booReturn = booReturn And Me.VerificarCarpetasNoIU(CObj(_AdmDir), strList_Error, strList_Aviso, strList_Ignorar)
 
         ' The final result depends only on whether any error was collected. The values returned by
         ' the individual calls above are overwritten here.
@@ -818,9 +818,8 @@ Public Class ClsCarpetasENotarnet
     ''' <param name="strPathRaizPuesto">Path que contiene las carpetas de Trabajo y Gestion del puesto</param>
     ''' <returns>True si ha sido asignado</returns>
     Public Function AsignarRutaRaizPuesto(ByVal strPathRaizPuesto As String) As Boolean
-        ' Whitespace-only input returns False. Calling Trim on Nothing throws a
-        ' NullReferenceException instead of returning False.
-        If strPathRaizPuesto.Trim = "" Then
+        ' Nothing and whitespace-only input return False.
+        If strPathRaizPuesto Is Nothing OrElse strPathRaizPuesto.Trim = "" Then
             Return False
         End If
 
