@@ -50,14 +50,14 @@ Public Class ClsConInfo
                 ' A successful Open does not prove the user may read the data. The test query
                 ' throws when access is denied, which moves on to the next user.
                 Using comTest As OleDbCommand = New OleDbCommand("Select Count(*) From Escrituras", cnNotario)
-                    comTest.ExecuteReader()
+                    comTest.ExecuteScalar()
                 End Using
                 cantConexionNotario = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _parent.Archivos.NotarnetConfigMdb & ";Jet OLEDB:System Database=" & _parent.Archivos.Mdw & ";User ID=" & strUsuario & ";Password=" & strPwd & ";"
                 cnNotarnetConfig = New OleDbConnection(cantConexionNotario)
                 cnNotarnetConfig.Open()
 
                 Using comTest2 As OleDbCommand = New OleDbCommand("Select Count(*) From NIU_ActosJuridicos", cnNotarnetConfig)
-                    comTest2.ExecuteReader()
+                    comTest2.ExecuteScalar()
                 End Using
                 Return True
             Catch ex As Exception
@@ -170,7 +170,7 @@ Public Class ClsConInfo
             Dim dt As DataTable = GetData(IConInfo.EnumBaseDatos.Notario, "Select Max(VersionFinal) as VersionGestion From Versiones_Historial Where Gestion = True")
             If dt.Rows.Count > 0 Then
                 Dim strIVerGestion = dt.Rows(0)("VersionGestion").ToString
-                If strIVerGestion.IndexOf(".") <> -1 Then
+                If strIVerGestion.IndexOf(".") <> -1 OrElse strIVerGestion.Length < 12 Then
                     strVerGestion = strIVerGestion
                 Else
                     ' A value without dots must have at least 12 characters and is split
