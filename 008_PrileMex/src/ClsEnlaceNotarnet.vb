@@ -325,7 +325,8 @@ Public Class ClsEnlaceNotarnet
     ''' Modal: returns only after the dialog is closed. The dialog works on this same instance.
     ''' </summary>
     Public Sub AbrirConfDirectorios() Implements IEnlaceLorvivex.AbrirConfDirectorios
-        Dim dialogo As New frmConfDirectorios(Me)
-        dialogo.ShowDialog()
+        Using dialogo As New frmConfDirectorios(Me)
+            dialogo.ShowDialog()
+        End Using
     End Sub
 End Class
