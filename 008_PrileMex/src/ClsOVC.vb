@@ -52,7 +52,7 @@ Public Class ClsOVC
         Dim daFechaActualizacionOVC As Date
         Dim ts As TimeSpan
 
-        If Not Date.TryParse(FechaOvcLorvivex, daFechaActualizacionOVC) Then
+        If Not Date.TryParseExact(FechaOvcLorvivex, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, daFechaActualizacionOVC) Then
             RevisadaHoy = False
             Exit Function
         End If
@@ -71,7 +71,7 @@ Public Class ClsOVC
         Dim strFechaRevisionOVC As String
 
         strFechaRevisionOVC = FechaOvcLorvivex
-        If Not Date.TryParse(strFechaRevisionOVC, daFechaActualizacionOVC) Then
+        If Not Date.TryParseExact(strFechaRevisionOVC, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, daFechaActualizacionOVC) Then
             blnRevision = True
         Else
             If Date.Today.Subtract(daFechaActualizacionOVC).Days <> 0 Then
@@ -127,8 +127,10 @@ Public Class ClsOVC
                 strVersionInstalada = ""
                 Return True
             End If
-            sValue = "DisplayVersion"
-            strVersionInstalada = CStr(key.GetValue(sValue))
+            Using key
+                sValue = "DisplayVersion"
+                strVersionInstalada = CStr(key.GetValue(sValue))
+            End Using
             Return True
 
         Catch ex As Exception
@@ -212,6 +214,7 @@ Public Class ClsOVC
         'Instalar/actualizar. Ejecutar el paquete de instalación de la carpeta OVC
         Dim oProcess As Process
         oProcess = New Process
+        Using oProcess
 
         oProcess.StartInfo.FileName = PathInstalador
         oProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
@@ -224,6 +227,7 @@ Public Class ClsOVC
         Else
             Return False
         End If
+        End Using
     End Function
 
 
