@@ -300,12 +300,16 @@ Public Class ClsVersionString
     End Operator
 
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
-        ' obj must be a ClsVersionString; any other type makes CType throw.
+        ' obj must be a ClsVersionString or Nothing; any other type makes CType throw.
+        If obj Is Nothing Then Return False
         Return Me = CType(obj, ClsVersionString)
     End Function
 
     Public Overrides Function GetHashCode() As Integer
-        Return MyBase.GetHashCode()
+        ' Equal versions always share their first part, so only that part is hashed.
+        Dim strPrimera As String = Split(_strVersion, ".", -1, CompareMethod.Text)(0)
+        If IsNumeric(strPrimera) Then Return Math.Round(CDbl(strPrimera)).GetHashCode()
+        Return 0
     End Function
 
 
