@@ -20,7 +20,7 @@ Public Class ClsFileOP
     ''' structure. Reordering, adding or removing a field would shift every later field the shell
     ''' reads. The strings go as UTF-16, which keeps every name of a NUL-separated list.
     ''' </summary>
-    <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential, CharSet:=System.Runtime.InteropServices.CharSet.Unicode)>
+    <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential, CharSet:=System.Runtime.InteropServices.CharSet.Unicode, Pack:=1)>
     Private Structure SHFILEOPSTRUCT
         Dim hwnd As Integer
         Dim wFunc As Integer
