@@ -40,13 +40,13 @@ Public Class ClsFtp
             request.KeepAlive = True
 
             'Turns to a Filestream for best perfomance
-            Dim stream As FileStream = File.OpenRead(strPath)
+            Using stream As FileStream = File.OpenRead(strPath)
 
             'Set the contentlength to the length of the file stream
             request.ContentLength = stream.Length
 
             'Create a reference to the stream of the ftp proccess
-            Dim requestStream As Stream = request.GetRequestStream
+            Using requestStream As Stream = request.GetRequestStream
 
             'Create a 1kb buffer
             Dim buffer(1024) As Byte
@@ -69,15 +69,18 @@ Public Class ClsFtp
             ' Closing the request stream completes the upload. GetResponse must come after it to
             ' obtain the final status.
             requestStream.Close()
+            End Using
+            End Using
 
 
             'Get the response of the server.
             'If the response code was "ClosingData" the file was successfully uploaded
-            Dim fresponse As Net.FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
+            Using fresponse As Net.FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
 
             strMensajeError = fresponse.StatusDescription
 
             Return (fresponse.StatusCode = FtpStatusCode.ClosingData)
+            End Using
         Catch ex As Exception
             ' Any exception, including a missing local file or a refused login, leaves the message
             ' empty and returns False.
@@ -125,11 +128,11 @@ Public Class ClsFtp
             ' KeepAlive False closes the control connection once the download finishes.
             request.KeepAlive = False
             'Create a reference to the ftp response and stream. The ftp response streams the ftp filestream
-            Dim response As FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
-            Dim responseStream As Stream = response.GetResponseStream()
+            Using response As FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
+            Using responseStream As Stream = response.GetResponseStream()
 
             'Create a proper filestream
-            Dim stream As FileStream = File.OpenWrite(strPath)
+            Using stream As FileStream = File.Create(strPath)
 
             'Create a 1kb buffer
             Dim buffer(1024) As Byte
@@ -150,13 +153,16 @@ Public Class ClsFtp
 
             'Close the filestream
             stream.Close()
+            End Using
 
             'Close the ftpstream
             responseStream.Close()
+            End Using
             strMensajeError = response.StatusDescription
             'if the statuscode was "ClosingData" the file was successfully downloaded
 
             Return (response.StatusCode = FtpStatusCode.ClosingData)
+            End Using
         Catch ex As Exception
             ' Unlike Upload2Ftp, the exception text is returned to the caller here.
             strMensajeError = ex.Message
