@@ -1,5 +1,6 @@
 Option Compare Text
 
+Imports System.Collections.Generic
 Imports System.IO
 Imports System.Text
 Imports System.Runtime.InteropServices
@@ -310,10 +311,14 @@ Public Class ClsIni
         If llSize > 0 Then
             ' The buffer holds "k=v" pairs ending in nulls, and the size excludes the final null.
             ' Example: "a=1\0b=2\0\0" gives 8, Substring(0, 7) = "a=1\0b=2", and the split gives
-            ' {"a","1","b","2"}. A value containing "=" adds extra elements and breaks the
-            ' key/value alternation.
+            ' {"a","1","b","2"}. Each entry is split only at its first "=", so a value containing
+            ' "=" stays whole.
             sBuffer = sBuffer.Substring(0, llSize - 1).TrimEnd
-            inip = sBuffer.Split(Chr(0), "="c)
+            Dim lista As New List(Of String)
+            For Each sEntrada As String In sBuffer.Split(Chr(0))
+                lista.AddRange(sEntrada.Split(New Char() {"="c}, 2))
+            Next
+            inip = lista.ToArray()
         End If
         ' An empty or missing section returns a one-element array whose element is Nothing.
         Return inip
