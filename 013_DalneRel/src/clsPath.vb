@@ -197,9 +197,9 @@ Public Class ClsPath
 
         ' Example "C:\temp\sub1\archivo.txt": 24 - 11 - 1 = 12 keeps "C:\temp\sub1", then dropping
         ' the 3-character root leaves "temp\sub1". A file directly in the root, such as
-        ' "C:\a.txt", leaves "C:", which is shorter than the root, and Substring throws.
+        ' "C:\a.txt", leaves "C:", which is shorter than the root, so the directory is empty.
         strDir = strDir.Substring(0, strDir.Length - System.IO.Path.GetFileName(FullPath).Length - 1)
-        strDir = strDir.Substring(System.IO.Path.GetPathRoot(FullPath).Length)
+        strDir = strDir.Substring(Math.Min(strDir.Length, System.IO.Path.GetPathRoot(FullPath).Length))
         RutaDescompuesta.Directory = strDir
 
         RutaDescompuesta.FileName = System.IO.Path.GetFileNameWithoutExtension(FullPath)
@@ -241,8 +241,10 @@ Public Class ClsPath
 
     Public Function GetParentFolder(strPath As String) As String
 
-        ' GetParent returns Nothing for a root such as "C:\", so FullName then throws.
-        Return System.IO.Directory.GetParent(strPath).FullName
+        ' GetParent returns Nothing for a root such as "C:\", so "" is returned then.
+        Dim diParent As System.IO.DirectoryInfo = System.IO.Directory.GetParent(strPath)
+        If diParent Is Nothing Then Return ""
+        Return diParent.FullName
 
     End Function
 
