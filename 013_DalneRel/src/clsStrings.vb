@@ -13,7 +13,7 @@ Public Class ClsStrings
     ''' </summary>
     Public Function ContainsAny(strEntrada As String, strCaracteresBusqueda As String) As String
 
-        If strEntrada Is Nothing Then Return ""
+        If strEntrada Is Nothing OrElse strCaracteresBusqueda Is Nothing Then Return ""
 
         Dim s As New StringBuilder("")
 
