@@ -28,10 +28,10 @@ Imports System.IO
             ftpReqst.Proxy = New WebProxy
             ftpReqst.UsePassive = True
             ftpReqst.KeepAlive = True
-            Dim fileStrm As FileStream = File.OpenRead(strPath)
+            Using fileStrm As FileStream = File.OpenRead(strPath)
             ' The server is told the full file size before any data is written.
             ftpReqst.ContentLength = fileStrm.Length
-            Dim reqStrm As Stream = ftpReqst.GetRequestStream
+            Using reqStrm As Stream = ftpReqst.GetRequestStream
             ' VB arrays take the upper bound, so this buffer holds 1025 bytes.
             Dim buffer(1024) As Byte
             Dim bytesRead As Int32
@@ -44,15 +44,18 @@ Imports System.IO
 
             fileStrm.Close()
             reqStrm.Close()
+            End Using
+            End Using
 
-            Dim respFtp As Net.FtpWebResponse = CType(ftpReqst.GetResponse, FtpWebResponse)
+            Using respFtp As Net.FtpWebResponse = CType(ftpReqst.GetResponse, FtpWebResponse)
             strMensajeError = respFtp.StatusDescription
 
             ' Success means status ClosingData (226), the transfer completed; any exception
-            ' returns False with an empty message.
+            ' returns False with the exception message.
             Return (respFtp.StatusCode = Net.FtpStatusCode.ClosingData)
+            End Using
         Catch ex As Exception
-            strMensajeError = ""
+            strMensajeError = ex.Message
             Return False
         End Try
     End Function
@@ -75,10 +78,10 @@ Imports System.IO
             ' The connection is not kept open after this download.
             ftpReqst.KeepAlive = False
 
-            Dim ftpResp As FtpWebResponse = CType(ftpReqst.GetResponse, FtpWebResponse)
-            Dim respStrm As Stream = ftpResp.GetResponseStream
+            Using ftpResp As FtpWebResponse = CType(ftpReqst.GetResponse, FtpWebResponse)
+            Using respStrm As Stream = ftpResp.GetResponseStream
 
-            Dim fileStrm As FileStream = File.OpenWrite(strPath)
+            Using fileStrm As FileStream = File.Create(strPath)
             Dim buffer(1024) As Byte
             Dim bytesRead As Int32
             While True
@@ -89,10 +92,13 @@ Imports System.IO
 
             fileStrm.Close()
             respStrm.Close()
+            End Using
+            End Using
 
             strMensajeError = ftpResp.StatusDescription
 
             Return (ftpResp.StatusCode = Net.FtpStatusCode.ClosingData)
+            End Using
 
         Catch ex As Exception
             ' Any failure, such as a bad URL or an unwritable path, returns False with the
