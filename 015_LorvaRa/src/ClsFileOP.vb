@@ -64,6 +64,7 @@ Public Class ClsFileOP
     ''' Field order mirrors the native structure the shell reads, so fields must not be reordered,
     ''' added or removed.
     ''' </summary>
+    <StructLayout(LayoutKind.Sequential, Pack:=1, CharSet:=CharSet.Ansi)> _
     Private Structure SHFILEOPSTRUCT
         Public hwnd As Integer  ' Long Integer
         Public wFunc As Integer 'Long Integer
