@@ -167,9 +167,9 @@ Public Class ClsPath
 
         'Obtenemos el directorio.
         Dim strDirectory As String = FullPath
-        ' The path needs a folder between the root and the file name. "C:\a\b\f.txt" leaves "a\b",
-        ' while "f.txt" or "C:\f.txt" makes Substring throw.
-        strDirectory = strDirectory.Substring(0, strDirectory.Length - System.IO.Path.GetFileName(FullPath).Length - 1)
+        ' The folder between the root and the file name is kept. "C:\a\b\f.txt" leaves "a\b",
+        ' while "f.txt" or "C:\f.txt" leave "".
+        strDirectory = System.IO.Path.GetDirectoryName(strDirectory)
         strDirectory = strDirectory.Substring(System.IO.Path.GetPathRoot(FullPath).Length)
         varReturn.Directory = strDirectory
 
