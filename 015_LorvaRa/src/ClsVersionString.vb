@@ -255,11 +255,14 @@ Public Class ClsVersionString
     ''' DirectCast throws InvalidCastException for an argument of any other type.
     ''' </summary>
     Public Overrides Function Equals(obj As Object) As Boolean
+        If obj Is Nothing Then Return False
         Dim pv As ClsVersionString = DirectCast(obj, ClsVersionString)
         Return Me = pv
     End Function
     Public Overrides Function GetHashCode() As Integer
-        Return MyBase.GetHashCode()
+        ' Equality ignores extra parts and compares text parts loosely, so one shared value keeps
+        ' every pair of equal versions in the same bucket.
+        Return 0
     End Function
     Public Shared Operator =(left As ClsVersionString, right As ClsVersionString) As Boolean
         Dim leftComponents As String() = Split(left._strVersion, ".")
