@@ -26,7 +26,7 @@ Public Class ActiveX
     ''' variable.
     ''' </summary>
     Public Function DesactivarBloqueoImaging(ByRef strMensajeError As String) As Boolean
-        _obj.DesactivarBloqueoImaging(strMensajeError)
+        Return _obj.DesactivarBloqueoImaging(strMensajeError)
     End Function
 
 
