@@ -70,7 +70,7 @@ Public Class CarpetasPolizas
 
     ReadOnly Property Carpetas_ComoLista(Optional ByVal strSeparador As String = ";") As String
         Get
-            Return _obj.Carpetas_ComoLista()
+            Return _obj.Carpetas_ComoLista(strSeparador)
         End Get
     End Property
 
