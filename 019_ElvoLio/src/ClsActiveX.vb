@@ -40,9 +40,9 @@ Public Class ClsActiveX
     Public Function RegistradosHoy() As Boolean
         Dim fecha_leida As String = Me.FechaRegistroActiveX
         Dim fecha As DateTime = Nothing
-        ' An empty or unparseable entry counts as not registered today. Parsing uses the current
-        ' culture, matching how the value is written.
-        If DateTime.TryParse(fecha_leida, fecha) = False Then Return False
+        ' An empty or unparseable entry counts as not registered today. Parsing uses the same
+        ' format and current culture with which the value is written.
+        If DateTime.TryParseExact(fecha_leida, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, fecha) = False Then Return False
         Dim dif As TimeSpan = DateTime.Today.Subtract(fecha)
         ' Days is 0 only for a stored date of today. Yesterday gives 1 and a future date gives a
         ' negative value, and both return False.
@@ -53,7 +53,7 @@ Public Class ClsActiveX
         Dim fecha As DateTime = Nothing
         Dim registrar As Boolean = True
         fecha_leida = Me.FechaRegistroActiveX
-        If DateTime.TryParse(fecha_leida, fecha) = False Then
+        If DateTime.TryParseExact(fecha_leida, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, fecha) = False Then
             registrar = True
         Else
             Dim dif As TimeSpan = DateTime.Today.Subtract(fecha)
@@ -83,13 +83,14 @@ Public Class ClsActiveX
                 strMensajeError = "La utilidad para registrar componentes activeX no se ha encontrado en la ubicación esperada. Si se trata de una unidad de red, verifique que la letra de unidad está funcionando correctamente" + New String(Chr(13), 2) + ruta
                 Return False
             End If
-            Dim proceso As New Process
-            proceso.StartInfo.FileName = ruta
-            proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            proceso.Start()
-            ' This blocks the caller, with no timeout, until the utility exits. The exit code is
-            ' not read, so True only means the utility started and finished.
-            proceso.WaitForExit()
+            Using proceso As New Process
+                proceso.StartInfo.FileName = ruta
+                proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                proceso.Start()
+                ' This blocks the caller, with no timeout, until the utility exits. The exit code is
+                ' not read, so True only means the utility started and finished.
+                proceso.WaitForExit()
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
@@ -113,12 +114,13 @@ Public Class ClsActiveX
                 strMensajeError = "La utilidad para desbloquear los componentes activeX de Imaging no se ha encontrado en el lugar esperado. Si se trata de una unidad de red, verifique que la letra de unidad está funcionando correctamente" + New String(Chr(13), 2) + ruta
                 Return False
             End If
-            Dim proceso As New Process
-            proceso.StartInfo.FileName = ruta
-            proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            proceso.StartInfo.Arguments = "false"
-            proceso.Start()
-            proceso.WaitForExit()
+            Using proceso As New Process
+                proceso.StartInfo.FileName = ruta
+                proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                proceso.StartInfo.Arguments = "false"
+                proceso.Start()
+                proceso.WaitForExit()
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
