@@ -123,7 +123,12 @@ Public Class ClsArchivos
             Dim MDWpath As String = ""
             ' The last dot-separated part of the CurVer value is the version number, e.g.
             ' "Access.Application.16" gives "16", which becomes "16.0" in the first two keys.
-            Dim VersionActualPath As String = My.Computer.Registry.ClassesRoot.OpenSubKey("Access.Application\CurVer").GetValue("").ToString()
+            Dim curVerKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.ClassesRoot.OpenSubKey("Access.Application\CurVer")
+            Dim VersionActualPath As String = ""
+            If curVerKey IsNot Nothing Then
+                VersionActualPath = CStr(curVerKey.GetValue("", ""))
+                curVerKey.Close()
+            End If
             Dim VersionActual As String = VersionActualPath.Substring(VersionActualPath.LastIndexOf(".") + 1)
 
             ' Search order matters: the installed Access version first, then the ACE 12.0 key,
@@ -144,6 +149,7 @@ Public Class ClsArchivos
                 Dim regKey As Microsoft.Win32.RegistryKey = CType(RutasRegistro.GetValue(i, 0), Microsoft.Win32.RegistryKey).OpenSubKey(CType(RutasRegistro.GetValue(i, 1), String), False)
                 If Not regKey Is Nothing Then
                     MDWpath = CType(regKey.GetValue(MDW_KEY, ""), String)
+                    regKey.Close()
                     If File.Exists(MDWpath) Then
                         strRes = MDWpath
                         Exit For
