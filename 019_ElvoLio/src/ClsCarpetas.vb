@@ -108,7 +108,11 @@ Public Class ClsCarpetas
     Public ReadOnly Property RaizServidor() As String
         Get
             'Sacamos el directorio padre de la carpeta de datos del servidor
-            Return System.IO.Directory.GetParent(Me.Datos).FullName
+            Dim rutaDatos As String = Me.Datos
+            If rutaDatos = "" Then Return ""
+            Dim padre As System.IO.DirectoryInfo = System.IO.Directory.GetParent(rutaDatos)
+            If padre Is Nothing Then Return ""
+            Return padre.FullName
         End Get
     End Property
     'Carpeta de datos
