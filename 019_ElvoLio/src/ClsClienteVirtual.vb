@@ -210,6 +210,7 @@ Public Class ClsOVC
 
             Dim strKey As String = "DisplayVersion"
             strVersionInstalada = CStr(registrykey.GetValue(strKey))
+            registrykey.Close()
 
 
             Return True
@@ -289,7 +290,9 @@ Public Class ClsOVC
 
         proc.Start()
         proc.WaitForExit()
-        If proc.ExitCode = 0 Then
+        Dim intExitCode As Integer = proc.ExitCode
+        proc.Dispose()
+        If intExitCode = 0 Then
             Return True
         Else
             Return False
