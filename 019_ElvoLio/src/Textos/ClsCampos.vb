@@ -393,12 +393,12 @@ Public Class ClsCampos
             If propertyInfo.PropertyType.IsSubclassOf(GetType(ClsCamposTextos)) Then
                 Dim objCampo As ClsCamposTextos
 
-                ' Every property with a ClsCamposTextos subtype must hold an instance here,
-                ' because the next line reads a member of it.
+                ' A property may hold Nothing when its loader was not built, so it is
+                ' skipped before a member of it is read.
                 objCampo = propertyInfo.GetValue(Me, Nothing)
                 ' Option Compare Text at the top of the file makes this comparison
                 ' case-insensitive, so "ABC" and "abc" select the same loader.
-                If objCampo.ConstanteAsociada = strTipoCampo Then
+                If objCampo IsNot Nothing AndAlso objCampo.ConstanteAsociada = strTipoCampo Then
                     ' The first match is returned. Reflection does not guarantee the order of
                     ' GetProperties, so two loaders sharing one ConstanteAsociada would give no
                     ' predictable result.
