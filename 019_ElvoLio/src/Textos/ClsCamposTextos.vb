@@ -216,6 +216,7 @@ Public Class ClsCamposTextos
         Public Sub New(ByVal strPathIni As String)
             ' Encoding.Default is the system ANSI code page.
             Dim lector As New IO.StreamReader(strPathIni, System.Text.Encoding.Default)
+            Try
             Dim seccionActual As ClsSeccionIni = Nothing
             While Not lector.EndOfStream
                 Dim linea As String = lector.ReadLine.Trim
@@ -250,8 +251,10 @@ Public Class ClsCamposTextos
                     End If
                 End If
             End While
+            Finally
             lector.Close()
             lector = Nothing
+            End Try
         End Sub
 
         Default Public ReadOnly Property ValorEntrada(ByVal strNombreSeccion As String, ByVal strNombreEntrada As String) As String
