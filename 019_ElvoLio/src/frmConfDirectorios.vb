@@ -90,7 +90,6 @@ Public Class frmConfDirectorios
     Private Sub btnSelDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelDirFax.Click, _
         btnSelDirProtocolos.Click, btnSelDirTextos.Click, btnSeldirGestion.Click, btnSelDirDatos.Click
         Dim inf As ClsInfoDirConfig, cuadroTexto As TextBox
-        Stop
 
         ' The indexer throws KeyNotFoundException for any button that was not registered in Load,
         ' so each button wired to this handler needs an entry there.
