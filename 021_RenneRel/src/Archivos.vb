@@ -59,7 +59,7 @@ Public Class Archivos
     ''' This is the same call as SeleccionarArchivo; only the default filter differs. A filter
     ''' is a list of description|pattern pairs joined by "|".
     ''' </summary>
-    Function SeleccionarDocumentoWord(ByVal strDirectorioInicial As String, Optional ByVal fileTypeFilter As String = "Documentos de Word (*.Doc?)|*.doc;*.docx|Todos los archivos(*.*)|", Optional ByVal strTitulo As String = "") As String
+    Function SeleccionarDocumentoWord(ByVal strDirectorioInicial As String, Optional ByVal fileTypeFilter As String = "Documentos de Word (*.Doc?)|*.doc;*.docx|Todos los archivos(*.*)|*.*", Optional ByVal strTitulo As String = "") As String
         Return _obj.SeleccionarArchivo(strDirectorioInicial, fileTypeFilter, strTitulo)
 
     End Function
