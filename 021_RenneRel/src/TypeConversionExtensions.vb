@@ -39,9 +39,13 @@ Module TypeConversionExtensions
         destination.Enabled = source.Enabled
         destination.ProcessId = source.ProcessId
         ' GetProcessById throws ArgumentException if the process has exited since the window was
-        ' listed, and that fails the whole conversion.
-        Dim p As Process = Process.GetProcessById(destination.ProcessId)
-        destination.ProcessName = p.ProcessName
+        ' listed; ProcessName is then left unset.
+        Try
+            Dim p As Process = Process.GetProcessById(destination.ProcessId)
+            destination.ProcessName = p.ProcessName
+        Catch ex As ArgumentException
+        Catch ex As InvalidOperationException
+        End Try
         Return destination
     End Function
 
