@@ -112,7 +112,14 @@ Public Class ConfigurarHotKeys
                                                        .Verb = "runas",
                                                        .Arguments = "-i"}}
 
-            shortCutCreator.Start()
+            Try
+                shortCutCreator.Start()
+            Catch ex As Win32Exception
+                System.Windows.MessageBox.Show(ex.Message,
+                                               "Aviso",
+                                               MessageBoxButton.OK,
+                                               MessageBoxImage.Warning)
+            End Try
         End If
 
     End Sub
