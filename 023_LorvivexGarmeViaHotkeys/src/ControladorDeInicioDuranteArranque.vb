@@ -41,6 +41,9 @@ Public Class ControladorDeInicioDuranteArranque
 
     Private Sub DesactivarArranque()
         Dim clave As RegistryKey = Registry.CurrentUser.OpenSubKey(CStr(_claveRegistro), True)
+        If IsNothing(clave) Then
+            Return
+        End If
         ' DeleteValue throws for a missing value, so it is only called when the value exists.
         If Not IsNothing(clave.GetValue(CStr(_appName))) Then
             clave.DeleteValue(CStr(_appName))
