@@ -100,7 +100,12 @@ Public Class HotkeyRegistrator
             ' handler, not to this caller.
             Return -1
         Else
-            Me.Registration(registration)
+            Try
+                Me.Registration(registration)
+            Catch
+                Registry.Remove(registration)
+                Throw
+            End Try
             ' Registration incremented counter, so this is the id just assigned.
             Return counter
         End If
