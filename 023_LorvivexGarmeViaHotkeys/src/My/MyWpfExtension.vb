@@ -92,7 +92,11 @@ Namespace My
                     ' Hashtable.Add throws if the type is already present. The ContainsKey check
                     ' above turns that case into a clearer message.
                     s_WindowBeingCreated.Add(GetType(T), Nothing)
-                    Return New T()
+                    Try
+                        Return New T()
+                    Finally
+                        s_WindowBeingCreated.Remove(GetType(T))
+                    End Try
                 Else
                     Return instance
                 End If
