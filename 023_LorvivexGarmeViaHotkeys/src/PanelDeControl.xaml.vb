@@ -26,7 +26,11 @@ Public Class PanelDeControl
     Private Sub Window_Loaded(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
         ' Result blocks the UI thread until the list has loaded. If loading failed, the exception
         ' is raised here, wrapped in an AggregateException.
-        accbStates.ItemsSource = _lstTask.Result
+        Try
+            accbStates.ItemsSource = _lstTask.Result
+        Catch ex As AggregateException
+            MessageBox.Show(ex.GetBaseException().Message.ToString, Application.Current.MainWindow.Title, MessageBoxButton.OK, MessageBoxImage.Information)
+        End Try
         accbStates.Focus()
     End Sub
 
@@ -123,7 +127,6 @@ Public Class PanelDeControl
             MessageBox.Show(ex.Message.ToString, Application.Current.MainWindow.Title, MessageBoxButton.OK, MessageBoxImage.Information)
             Me.Visibility = Windows.Visibility.Visible
         End Try
-        Me.Close()
     End Sub
 
     Private Sub cancelarBtn_Click(sender As Object, e As System.Windows.RoutedEventArgs)
