@@ -89,7 +89,7 @@ Module obmezaGarmeViaV3
 
         Dim openFileDialog As New System.Windows.Forms.OpenFileDialog
         openFileDialog.Filter = "Files (*.*)|*.*"
-        openFileDialog.Title = HKLocalizeResources.GetString(Localization.HotKeys.HKLocationSet.obtenerDesdeArchivo)
+        openFileDialog.Title = HKLocalizeResources.GetString(NameOf(Localization.HotKeys.HKLocationSet.obtenerDesdeArchivo))
         openFileDialog.InitialDirectory = RutaSinProcesarGarmeVia()
         ' Cancelling the dialog returns False without calling the component.
         If openFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
