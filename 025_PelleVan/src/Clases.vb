@@ -44,6 +44,7 @@ Public Class ClsCV
     Public Function ObtenerUrlActualizaciones(ByRef strUrl As String, ByRef strMensajeError As String) As Boolean
         If Not System.IO.Directory.Exists(DirectorioCv) Then
             strMensajeError = "No se ha encontrado la carpeta en la que debe residir el archiv odel control de versiones: " & DirectorioCv
+            Return False
         End If
         If Not System.IO.File.Exists(PathCvMdb) Then
             strMensajeError = "No se ha encontrado el archivo de control de versiones en la ubicación esperada: " & PathCvMdb
@@ -54,7 +55,7 @@ Public Class ClsCV
         ' depends on the process bitness.
         Dim strConex As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                 PathCvMdb & ";"
-        Dim cnGenerada As New System.Data.OleDb.OleDbConnection(strConex)
+        Using cnGenerada As New System.Data.OleDb.OleDbConnection(strConex)
         ' A missing provider, a locked file or a damaged database throws here instead of
         ' returning False. Callers need to handle both outcomes.
         cnGenerada.Open()
@@ -64,8 +65,7 @@ Public Class ClsCV
         Using cmdQry As New System.Data.OleDb.OleDbCommand( _
             "Select TOP 1 Opciones.* From Opciones", cnGenerada)
 
-            Dim Rs As System.Data.OleDb.OleDbDataReader
-            Rs = cmdQry.ExecuteReader
+            Using Rs As System.Data.OleDb.OleDbDataReader = cmdQry.ExecuteReader
 
             ' An empty Opciones table is reported through strMensajeError, and the function
             ' returns False.
@@ -90,6 +90,8 @@ Public Class ClsCV
             ' address with "srv/upd", but folder "upd" gives "srvupd". The user name and
             ' password are placed in the address exactly as stored.
             strUrl = "ftp://" & strUsuario & ":" & strContraseña & "@" & strServidorFtp & strCarpetaRemota
+            End Using
+        End Using
         End Using
 
         Return True
