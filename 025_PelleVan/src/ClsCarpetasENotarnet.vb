@@ -379,7 +379,6 @@ Public Class ClsCarpetasENotarnet
 		bolret = bolret And VerificarCarpetasNoIU(_CarpetasModelos, lstError, lstAviso, lstIgnorar)
 		bolret = bolret And VerificarCarpetasNoIU(_CarpetasParrafos, lstError, lstAviso, lstIgnorar)
 		bolret = bolret And VerificarCarpetasNoIU(_CarpetasInstalar, lstError, lstAviso, lstIgnorar)
-		bolret = bolret And VerificarCarpetasNoIU(Me, lstError, lstAviso, lstIgnorar)
 		' The return value is decided here only by whether lstError is empty. It replaces the
 		' value accumulated from the individual checks above.
 		If lstError.Count = 0 Then
