@@ -41,7 +41,7 @@ Public Class ClsOVC
 
     Public Function RevisadaHoy() As Boolean
         Dim dFecha As Date
-        If Not DateTime.TryParse(FechaOvcNotarnet, dFecha) Then Return False
+        If Not DateTime.TryParseExact(FechaOvcNotarnet, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, dFecha) Then Return False
 
         Dim tsAux As TimeSpan = Date.Today.Subtract(dFecha)
 
@@ -57,7 +57,7 @@ Public Class ClsOVC
         Dim dFechaUpdt As New Date
         Dim bRevisarHoy As Boolean = True
         Dim strFechaUpdt As String = FechaOvcNotarnet
-        If Not DateTime.TryParse(strFechaUpdt, dFechaUpdt) Then
+        If Not DateTime.TryParseExact(strFechaUpdt, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, dFechaUpdt) Then
             bRevisarHoy = True
         Else
             Dim tsAux As TimeSpan = Date.Today.Subtract(dFechaUpdt)
@@ -107,17 +107,18 @@ Public Class ClsOVC
     Public Function ObtenerVersionInstalada(ByRef strVersionInstalada As String) As Boolean
         Try
             Dim RegPath As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\NtnOVCSrvWeb_is1"
-            Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
-            If RegKey Is Nothing Then
-                ' Por si el OLS no está instalado, lanzamos el OLS
-                strVersionInstalada = ""
+            Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
+                If RegKey Is Nothing Then
+                    ' Por si el OLS no está instalado, lanzamos el OLS
+                    strVersionInstalada = ""
+                    Return True
+                End If
+
+                Dim RegValue As String = "DisplayVersion"
+
+                strVersionInstalada = RegKey.GetValue(RegValue)
                 Return True
-            End If
-
-            Dim RegValue As String = "DisplayVersion"
-
-            strVersionInstalada = RegKey.GetValue(RegValue)
-            Return True
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -185,7 +186,7 @@ Public Class ClsOVC
             End If
         End If
 
-        Dim pr As New System.Diagnostics.Process
+        Using pr As New System.Diagnostics.Process
         'Establece las propiedades del programa a ejecutar
         With pr.StartInfo
             .FileName = PathInstalador
@@ -201,6 +202,7 @@ Public Class ClsOVC
         Else
             Return False
         End If
+        End Using
 
     End Function
 
