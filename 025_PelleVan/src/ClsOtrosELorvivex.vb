@@ -559,10 +559,10 @@ Public Class ClsOtrosELorvivex
                 If IO.File.Exists(m_strCvMdb) Then
                     'Abrimos la BBDD Access y el recordset de opciones
                     Dim ConexionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_strCvMdb
-                    Dim Connection As New System.Data.OleDb.OleDbConnection(ConexionString)
+                    Using Connection As New System.Data.OleDb.OleDbConnection(ConexionString)
                     Connection.Open()
                     Dim Command As New System.Data.OleDb.OleDbCommand("Select Opciones.* from Opciones", Connection)
-                    Dim DataReader As System.Data.OleDb.OleDbDataReader = Command.ExecuteReader()
+                    Using DataReader As System.Data.OleDb.OleDbDataReader = Command.ExecuteReader()
 
                     ' Only the first row of Opciones is used.
                     If DataReader.HasRows Then
@@ -605,12 +605,15 @@ Public Class ClsOtrosELorvivex
                         FtpPass = strContraseñaFTP
                     End If
                     DataReader.Close()
+                    End Using
+                    End Using
                 End If
             Catch ex As Exception
             End Try
 
             ' The downloaded file goes to a fresh temp file and is read as an INI. The new URL is
             ' taken from key url-codigos-postales in section Opciones.
+            Try
             If ntnFtp.DownloadFromFtp(FtpUri, temp, strError, FtpUser, FtpPass) Then
                 Dim ConfFtp As New ClsIni(temp)
                 Dim nuevo As String = ConfFtp.ReadEntry("Opciones", "url-codigos-postales", "")
@@ -627,6 +630,9 @@ Public Class ClsOtrosELorvivex
                 ' again.
                 _parent.Verificaciones.FechaUrlCodigosPostales = Today.ToShortDateString()
             End If
+            Finally
+                IO.File.Delete(temp)
+            End Try
         Catch ex As Exception
 
         End Try
