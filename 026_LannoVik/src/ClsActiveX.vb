@@ -43,7 +43,7 @@ Public Class ClsActiveX
         Dim FRegistro As DateTime
         ' The value is parsed with the current culture, the same culture AsignarRegistroHoy writes
         ' with. An empty or unreadable value counts as not registered today.
-        If DateTime.TryParse(FechaRegistroActiveX, FRegistro) = False Then
+        If DateTime.TryParseExact(FechaRegistroActiveX, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, FRegistro) = False Then
             Return False
         End If
         ' Days truncates toward zero. A stored time of 18:00 the day before is 6 hours behind
@@ -60,7 +60,7 @@ Public Class ClsActiveX
         Dim FRegistro As DateTime = DateTime.MinValue
         Dim SeRegistra As Boolean = True
         Dim StrFecha As String = FechaRegistroActiveX
-        If DateTime.TryParse(StrFecha, FRegistro) = False Then
+        If DateTime.TryParseExact(StrFecha, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, FRegistro) = False Then
             SeRegistra = True
         Else
             Dim tsDiferencia As TimeSpan = DateTime.Today.Subtract(FRegistro)
@@ -70,8 +70,8 @@ Public Class ClsActiveX
         End If
 
         If SeRegistra Then
-            ' The "/" in the format becomes the current culture's date separator. The day-month
-            ' order must be one that DateTime.TryParse can read back in that culture.
+            ' The "/" in the format becomes the current culture's date separator, and the readers
+            ' above take the same format and culture.
             StrFecha = DateTime.Today.ToString("dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture)
             FechaRegistroActiveX = StrFecha
         End If
@@ -93,16 +93,17 @@ Public Class ClsActiveX
                 Return False
             End If
 
-            Dim ProcesoRegistrar As New Process
-            With ProcesoRegistrar
-                .StartInfo.FileName = RutaProgramaRegistrar
-                .StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            Using ProcesoRegistrar As New Process
+                With ProcesoRegistrar
+                    .StartInfo.FileName = RutaProgramaRegistrar
+                    .StartInfo.WindowStyle = ProcessWindowStyle.Normal
 
-                .Start()
-                ' This blocks the caller until the utility closes. The exit code is not read, so
-                ' True only means the process started and ended.
-                .WaitForExit()
-            End With
+                    .Start()
+                    ' This blocks the caller until the utility closes. The exit code is not read, so
+                    ' True only means the process started and ended.
+                    .WaitForExit()
+                End With
+            End Using
             strMensajeError = ""
             Return True
         Catch ex As Exception
@@ -130,14 +131,15 @@ Public Class ClsActiveX
                 Return False
             End If
 
-            Dim ProcesoRegistrar As New Process
-            With ProcesoRegistrar
-                .StartInfo.FileName = RutaProgramaRegistrar
-                .StartInfo.WindowStyle = ProcessWindowStyle.Normal
-                .StartInfo.Arguments = "false"
-                .Start()
-                .WaitForExit()
-            End With
+            Using ProcesoRegistrar As New Process
+                With ProcesoRegistrar
+                    .StartInfo.FileName = RutaProgramaRegistrar
+                    .StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                    .StartInfo.Arguments = "false"
+                    .Start()
+                    .WaitForExit()
+                End With
+            End Using
             strMensajeError = ""
 
             Return True
