@@ -106,7 +106,7 @@ Public Class ClsOVC
                 Dim objIniVersion As New ClsIni(strPathIni)
                 Dim strNombreArchivoIni As String = objIniVersion.ReadEntry("Principal", "Archivo", "")
                 If strNombreArchivoIni <> "" Then
-                    Dim strRutaPaquete As String = Path.Combine(CarpetaOVC, strNombreArchivoIni)
+                    Dim strRutaPaquete As String = Path.Combine(CarpetaOVC, strNombreArchivoIni.Substring(strNombreArchivoIni.LastIndexOf("/") + 1))
                     If File.Exists(strRutaPaquete) = True Then
                         strPathExe = strRutaPaquete
                     End If
@@ -125,7 +125,7 @@ Public Class ClsOVC
         Try
 
             Dim strRutaReg As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\NtnOVCSrvWeb_is1"
-            Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(strRutaReg, False)
+            Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(strRutaReg, False)
 
             If RegKey Is Nothing = True Then
                 strVersionInstalada = ""
@@ -136,6 +136,7 @@ Public Class ClsOVC
 
             strVersionInstalada = CStr(RegKey.GetValue(strClave))
             Return True
+            End Using
 
         Catch ex As Exception
             Return False
@@ -216,7 +217,7 @@ Public Class ClsOVC
             End If
         End If
 
-        Dim objInstalar As New Process
+        Using objInstalar As New Process
 
         With objInstalar.StartInfo
             .FileName = PathInstalador
@@ -232,6 +233,7 @@ Public Class ClsOVC
             Return True
 
         End If
+        End Using
 
         Return False
     End Function
