@@ -69,6 +69,7 @@ Public Class ClsCamposTextos
         Public Sub New(strPathIni As String)
             ' Leer y cargar el ini en memoria
             Dim sri As New IO.StreamReader(strPathIni, System.Text.Encoding.Default)
+            Try
             Dim seccion As ClsSeccionIni = Nothing
             While Not sri.EndOfStream
                 Dim linea As String = sri.ReadLine().Trim
@@ -111,8 +112,10 @@ Public Class ClsCamposTextos
                     Continue While
                 End If
             End While
+            Finally
             sri.Close()
             sri = Nothing
+            End Try
         End Sub
 
         ''' <summary>
