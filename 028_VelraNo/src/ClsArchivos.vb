@@ -153,6 +153,10 @@ Public Class ClsArchivos
 
             Return False
 
+        Finally
+
+            myProcess.Dispose()
+
         End Try
 
     End Function
@@ -212,7 +216,7 @@ Public Class ClsArchivos
 
         Dim i As New System.IO.FileInfo(fInfo.FullName)
 
-        i.IsReadOnly = fInfo.IsReadOnly
+        i.IsReadOnly = False
 
         If fInfo.IsHidden Then
 
@@ -229,6 +233,8 @@ Public Class ClsArchivos
         i.CreationTime = fInfo.CreationTime
         i.LastAccessTime = fInfo.LastAccessTime
         i.LastWriteTime = fInfo.LastWriteTime
+
+        i.IsReadOnly = fInfo.IsReadOnly
 
 
         Return True
