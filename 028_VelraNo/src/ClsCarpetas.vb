@@ -38,8 +38,16 @@ Public Class ClsCarpetas
 
     Public Function DirectorioPadre(ByVal strPath As String) As String
 
-        ' For a root path such as C:\ GetParent returns Nothing, and reading FullName then throws.
-        Return System.IO.Directory.GetParent(strPath).FullName
+        ' For a root path such as C:\ GetParent returns Nothing, and this function then returns Nothing.
+        Dim objPadre As System.IO.DirectoryInfo = System.IO.Directory.GetParent(strPath)
+
+        If objPadre Is Nothing Then
+
+            Return Nothing
+
+        End If
+
+        Return objPadre.FullName
 
     End Function
 
