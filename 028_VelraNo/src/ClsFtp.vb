@@ -50,6 +50,7 @@ Public Class ClsFtp
             Dim FileStream As System.IO.FileStream
             Dim requestStream As System.IO.Stream
             FileStream = System.IO.File.OpenRead(strPath)
+            Try
 
             ' The server is told the full size before any bytes are sent.
             FtpRequest.ContentLength = FileStream.Length
@@ -65,10 +66,13 @@ Public Class ClsFtp
                 bytesSent = FileStream.Read(byteBuffer, 0, byteBuffer.Length)
             End While
 
-            FileStream.Close()
+            Finally
+                FileStream.Close()
+            End Try
             requestStream.Close()
 
             Response = FtpRequest.GetResponse()
+            Try
 
             ' On a reply, the server's status text is passed back whether or not the upload counts
             ' as a success.
@@ -76,10 +80,16 @@ Public Class ClsFtp
 
             ' Only status 226 (closing data connection) counts as a completed transfer.
             Return (Response.StatusCode = FtpStatusCode.ClosingData)
+            Finally
+                Response.Close()
+            End Try
 
         Catch ex As Exception
 
-            strMensajeError = ""
+            strMensajeError = ex.Message
+
+            SimpleLog.Log(ex.Message)
+            SimpleLog.Log(ex.ToString)
 
             Return False
 
@@ -144,6 +154,7 @@ Public Class ClsFtp
             FtpRequest.Timeout = TimeOut
 
             Response = FtpRequest.GetResponse
+            Response.Close()
 
             FtpRequest = FtpWebRequest.Create(uri)
             FtpRequest.Method = "RETR"
@@ -171,6 +182,7 @@ Public Class ClsFtp
 
             ' Replaces any existing file at strPath.
             FileStream = System.IO.File.Create(strPath)
+            Try
 
             Dim byteBuffer(1024) As Byte
             Dim bytesDown As Integer = responseStream.Read(byteBuffer, 0, byteBuffer.Length)
@@ -180,9 +192,11 @@ Public Class ClsFtp
                 bytesDown = responseStream.Read(byteBuffer, 0, byteBuffer.Length)
             End While
 
-            FileStream.Close()
+            Finally
+                FileStream.Close()
 
-            responseStream.Close()
+                responseStream.Close()
+            End Try
 
             ' The status text is passed back even when the transfer does not end with 226.
             strMensajeError = Response.StatusDescription
