@@ -17,7 +17,10 @@ Public Class ListaEscaneresWindow
         Dim ui As System.Threading.Tasks.TaskScheduler = System.Threading.Tasks.TaskScheduler.FromCurrentSynchronizationContext()
         System.Threading.Tasks.Task.Factory.StartNew(Sub() loadScanList(), System.Threading.CancellationToken.None,
                                                      System.Threading.Tasks.TaskCreationOptions.None, ui).ContinueWith(
-                                                     Sub(t) checkScanListIsEmpty(), ui)
+                                                     Sub(t)
+                                                         If t.IsFaulted Then MessageBox.Show(t.Exception.GetBaseException().Message)
+                                                         checkScanListIsEmpty()
+                                                     End Sub, ui)
     End Sub
 
     Private Sub checkScanListIsEmpty()
