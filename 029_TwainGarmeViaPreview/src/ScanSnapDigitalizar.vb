@@ -49,6 +49,8 @@ Class ScanSnapDigitalizar
             ScanSnap_RegisterService.SetAplicationData(RutaIni)
             ScanSnap_RegisterService.RegistrarAplicacionEnRegistro()
 
+        Else
+            newKey.Close()
         End If
     End Sub
 
@@ -154,7 +156,7 @@ Class ScanSnapDigitalizar
 
 
             result.Codigo = EResultado.RC_FAILURE
-            result.Texto = "Error desconocido al comunicar con  ScanSnap. Pruebe a enceder el dispositivo" + vbCr + Me.ScanSnap_resul.Message
+            result.Texto = "Error desconocido al comunicar con  ScanSnap. Pruebe a enceder el dispositivo" + vbCr + ex.Message
 
         End Try
 
