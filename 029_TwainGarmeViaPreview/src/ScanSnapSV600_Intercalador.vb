@@ -15,19 +15,19 @@ Public Class ScanSnapSV600_Intercalador
         ' Moves run in order, and files already moved are not put back if a later move throws.
         Select Case comandos.Count
             Case 1
-                RutaCompletaAux = RutaCompleta & "_001" & Extension
+                RutaCompletaAux = RutaCompleta & "001" & Extension
                 Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(comandos.Item(0), RutaCompletaAux)
             Case 2
-                RutaCompletaAux = RutaCompleta & "_001" & Extension
+                RutaCompletaAux = RutaCompleta & "001" & Extension
                 Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(comandos.Item(0), RutaCompletaAux)
-                RutaCompletaAux = RutaCompleta & "_002" & Extension
+                RutaCompletaAux = RutaCompleta & "002" & Extension
                 Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(comandos.Item(1), RutaCompletaAux)
             Case 3
-                RutaCompletaAux = RutaCompleta & "_001" & Extension
+                RutaCompletaAux = RutaCompleta & "001" & Extension
                 Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(comandos.Item(0), RutaCompletaAux)
-                RutaCompletaAux = RutaCompleta & "_002" & Extension
+                RutaCompletaAux = RutaCompleta & "002" & Extension
                 Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(comandos.Item(1), RutaCompletaAux)
-                RutaCompletaAux = RutaCompleta & "_003" & Extension
+                RutaCompletaAux = RutaCompleta & "003" & Extension
                 Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(comandos.Item(2), RutaCompletaAux)
             ' An empty list also lands here. The loop does not run and the result is still
             ' Correcto.
@@ -85,14 +85,14 @@ Class obmezaRotarImagen
         Dim Extension = IO.Path.GetExtension(sRutaCompleta)
         'Rotamos la imagen
         ntnGdPicture.oGdPictureImaging.Rotate(_ImageId, System.Drawing.RotateFlipType.Rotate180FlipNone)
-        ' The comparison is exact, so any other extension is written as uncompressed TIFF.
-        If Extension = ".jpg" Then
+        ' The comparison ignores case and accepts .jpg and .jpeg; any other extension is written as uncompressed TIFF.
+        If Extension.Equals(".jpg", StringComparison.OrdinalIgnoreCase) OrElse Extension.Equals(".jpeg", StringComparison.OrdinalIgnoreCase) Then
             'Reemplazamos la imagen original
             ntnGdPicture.oGdPictureImaging.SaveAsJPEG(_ImageId, sRutaCompleta, 100)
             ' GetStat reports the last GdPicture call, so it is read straight after each save.
             If ntnGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
                 'Salvamos con otro nombre
-                Dim NewRuta As String = sRutaCompleta.Replace(".jpg", "_rotada.jpg")
+                Dim NewRuta As String = sRutaCompleta.Substring(0, sRutaCompleta.Length - Extension.Length) & "_rotada" & Extension
                 ntnGdPicture.oGdPictureImaging.SaveAsJPEG(_ImageId, NewRuta, 100)
                 If ntnGdPicture.oGdPictureImaging.GetStat <> GdPicture9.GdPictureStatus.OK Then
                     'Hay un error de lectura de la imagen con lo que la saltamos.
