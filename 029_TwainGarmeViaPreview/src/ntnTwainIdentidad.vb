@@ -118,6 +118,7 @@ Friend Class ntnTwainIdentidad
                 res.Codigo = EResultado.RC_FAILURE
                 res.Texto = oGdPictureImaging.TwainGetLastResultCode.ToString
                 LiberarRecursosEscaner()
+                Return res
             End If
 
             ' The default source is the one just picked in the dialog.
@@ -164,6 +165,7 @@ Friend Class ntnTwainIdentidad
         ' Not reset between documents, so ImageID keeps one slot per page across the whole
         ' batch, and only the very first page of the batch creates the TIFF.
         Dim imagencapturas As Integer = 0
+        Dim ImageIDAnverso As Integer = 0
         For lCounterMain = 1 To glEscanerNumeroDocumentosAProcesar
             Dim ImageToSave As Integer
             Dim intPasadas As Integer = 1
@@ -175,6 +177,10 @@ Friend Class ntnTwainIdentidad
 
                 res = OpenScanner()
                 If res.Codigo <> EResultado.Correcto Then
+                    If Not ProcesarDocumentos AndAlso imagencapturas > 0 Then
+                        oGdPictureImaging.ReleaseGdPictureImage(ImageIDAnverso)
+                        LiberarImagenes(ImageID)
+                    End If
                     LiberarRecursosEscaner()
                     Return res
                 End If
@@ -191,7 +197,6 @@ Friend Class ntnTwainIdentidad
                 End If
                 EstablecerProgreso(4)
 
-                Dim ImageIDAnverso As Integer = 0
                 For inum As Integer = 1 To intPasadas
                     ' TWAIN states above 5 mean the source still has pages ready to transfer,
                     ' so one feeder load is read page by page until it empties.
@@ -235,7 +240,7 @@ Friend Class ntnTwainIdentidad
                                 If imagencapturas = 0 Then
                                     ImageIDAnverso = ImageID(imagencapturas)
 
-                                    If (Me.ColorImagen = EnumColorImagen.EscalaGrises) Then
+                                    If (Me.ColorImagen <> EnumColorImagen.BlancoyNegro) Then
                                         'Salvar a color
                                         oGdPictureImaging.TiffSaveAsMultiPageFile(ImageID(imagencapturas), strRutaTifOut, GdPicture9.TiffCompression.TiffCompressionLZW, 80)
                                     Else
@@ -289,17 +294,11 @@ Friend Class ntnTwainIdentidad
                     End If
                 Next
 
-                ' With ProcesarDocumentos True, ImageIDAnverso is still 0 here.
-                oGdPictureImaging.ReleaseGdPictureImage(ImageIDAnverso)
-
-                If Not ProcesarDocumentos Then
-                    LiberarImagenes(ImageID)
-                    oGdPictureImaging.ClearGdPicture()
-                End If
             Catch ex As Exception
                 ' For the raised error 2, res.Texto keeps the TWAIN result code instead of the
                 ' exception message.
                 If Err.Number <> 2 AndAlso Err.Number <> 0 Then
+                    res.Codigo = EResultado.General
                     res.Texto = ex.Message.ToString
                 End If
                 ' Any failure releases every acquired image, also when ProcesarDocumentos is
@@ -309,6 +308,14 @@ Friend Class ntnTwainIdentidad
                 Return res
             End Try
         Next
+
+        ' With ProcesarDocumentos True, ImageIDAnverso is still 0 here.
+        oGdPictureImaging.ReleaseGdPictureImage(ImageIDAnverso)
+
+        If Not ProcesarDocumentos AndAlso imagencapturas > 0 Then
+            LiberarImagenes(ImageID)
+            oGdPictureImaging.ClearGdPicture()
+        End If
 
         LiberarRecursosEscaner()
         Return res
@@ -684,7 +691,7 @@ Friend Class ntnTwainIdentidad
         Try
             Dim intEstadoEscaner As Integer = oGdPictureImaging.TwainGetState()
 
-            If Not intEstadoEscaner > 3 Then
+            If intEstadoEscaner > 3 Then
                 oGdPictureImaging.TwainCloseSource()
             End If
             oGdPictureImaging.TwainUnloadSourceManager(hwnd)
