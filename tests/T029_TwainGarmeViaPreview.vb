@@ -192,7 +192,7 @@ Public Class T029_TwainGarmeViaPreview
     Public Sub Intercalador_AlternaAnversosYReversos()
         Dim intercalador As New ntnTwain_IntercaladorAnversosReversos
         Assert.Equal({1, 4, 2, 5, 3, 6}, intercalador.IntercalarArrayImagenes({1, 2, 3, 4, 5, 6}))
-        Assert.Equal({1, 3, 2, 4, 0}, intercalador.IntercalarArrayImagenes({1, 2, 3, 4, 5}))
+        Assert.Equal({1, 3, 2, 4, 5}, intercalador.IntercalarArrayImagenes({1, 2, 3, 4, 5}))
         Assert.Equal({1, 2, 3}, intercalador.IntercalarArrayImagenes({1, 2, 3}))
     End Sub
 

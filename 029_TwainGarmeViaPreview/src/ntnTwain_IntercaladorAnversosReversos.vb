@@ -9,13 +9,16 @@ Friend Class ntnTwain_IntercaladorAnversosReversos
 
         Try
             If ArrayImagenes.Length > 3 Then
-                ' For odd lengths the last slot stays 0.
+                ' For odd lengths the last ID stays in the last slot.
                 Dim bloques As Integer = CInt(Int(ArrayImagenes.Length / 2))
                 Dim pagDest(ArrayImagenes.GetUpperBound(0)) As Integer
                 For pagorigen As Integer = 0 To bloques - 1
                     pagDest((pagorigen * 2)) = ArrayImagenes(pagorigen)
                     pagDest(((pagorigen * 2) + 1)) = ArrayImagenes((pagorigen + bloques))
                 Next
+                If ArrayImagenes.Length Mod 2 = 1 Then
+                    pagDest(ArrayImagenes.GetUpperBound(0)) = ArrayImagenes(ArrayImagenes.GetUpperBound(0))
+                End If
                 Imagenes = pagDest
             End If
 
