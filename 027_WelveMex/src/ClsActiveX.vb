@@ -80,7 +80,7 @@ Public Class ClsActiveX
         '
         ' Existen registros
         '
-        If Not DateTime.TryParse(FechaRegistroActiveX, datDatexx) Then
+        If Not DateTime.TryParseExact(FechaRegistroActiveX, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, datDatexx) Then
             '
             ' No se ha encontrado un formato válido para la fecha del último registro.
             ' Siempre se debe registrar
@@ -118,7 +118,7 @@ Public Class ClsActiveX
         ' Existen registros
         '
         strDatpar = FechaRegistroActiveX
-        If Not DateTime.TryParse(strDatpar, datDatexx) Then
+        If Not DateTime.TryParseExact(strDatpar, "dd/MM/yyyy", CultureInfo.CurrentCulture, DateTimeStyles.None, datDatexx) Then
             '
             ' La cadena de la fecha no representa al formato de fecha
             '
