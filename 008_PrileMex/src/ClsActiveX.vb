@@ -85,7 +85,7 @@ Public Class ClsActiveX
         Dim dtmRegistro As DateTime = DateTime.MinValue
         Dim blnActualizar As Boolean = True
         Dim strFechaRegistro As String = Me.FechaRegistroActiveX
-        If DateTime.TryParse(strFechaRegistro, dtmRegistro) = False Then
+        If DateTime.TryParseExact(strFechaRegistro, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, dtmRegistro) = False Then
             blnActualizar = True
         Else
             Dim lapso As TimeSpan = System.DateTime.Today.Subtract(dtmRegistro)

@@ -144,7 +144,7 @@ Public Class ClsOVC
     Public Function RevisadaHoy() As Boolean
         Dim fecha As DateTime
 
-        If Not DateTime.TryParse(FechaOvcNotarnet, fecha) Then
+        If Not DateTime.TryParseExact(FechaOvcNotarnet, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, fecha) Then
             Return False
         End If
         Dim span As New TimeSpan
@@ -157,7 +157,7 @@ Public Class ClsOVC
         Dim fecha As DateTime = DateTime.MinValue
         Dim LoAsignamos As Boolean = True
         Dim strFecha As String = FechaOvcNotarnet
-        If Not DateTime.TryParse(strFecha, fecha) Then
+        If Not DateTime.TryParseExact(strFecha, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, fecha) Then
             LoAsignamos = True
         Else
             If DateTime.Today.Subtract(fecha).Days <> 0 Then

@@ -41,9 +41,9 @@ Public Class ClsActiveX
 
     Public Function RegistradosHoy() As Boolean
         Dim fecha As DateTime
-        ' The text is parsed with the current culture, the same culture used when the date was
+        ' The text is parsed with the pattern and current culture used when the date was
         ' written.
-        If DateTime.TryParse(FechaRegistroActiveX, fecha) = False Then Return False
+        If DateTime.TryParseExact(FechaRegistroActiveX, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, fecha) = False Then Return False
 
         Dim diff As TimeSpan = DateTime.Today.Subtract(fecha)
 
@@ -61,7 +61,7 @@ Public Class ClsActiveX
         Dim bEs As Boolean = True
 
         Dim strFecha As String = FechaRegistroActiveX
-        If DateTime.TryParse(strFecha, fecha) = False Then
+        If DateTime.TryParseExact(strFecha, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, fecha) = False Then
             bEs = True
         Else
             If DateTime.Today.Subtract(fecha).Days <> 0 Then

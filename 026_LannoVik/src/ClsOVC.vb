@@ -48,7 +48,7 @@ Public Class ClsOVC
     Public Function RevisadaHoy() As Boolean
         Dim datFechaOvc As DateTime
 
-        If DateTime.TryParse(FechaOvcNotarnet, datFechaOvc) = False Then
+        If DateTime.TryParseExact(FechaOvcNotarnet, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, datFechaOvc) = False Then
             Return False
         End If
 
@@ -68,7 +68,7 @@ Public Class ClsOVC
 
         Dim strFechaOvcNotarnet As String = FechaOvcNotarnet
 
-        If DateTime.TryParse(strFechaOvcNotarnet, datFechaOvc) = False Then
+        If DateTime.TryParseExact(strFechaOvcNotarnet, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, datFechaOvc) = False Then
             blnCambiar = True
         Else
             Dim DifFechas As TimeSpan = Date.Today.Subtract(datFechaOvc)

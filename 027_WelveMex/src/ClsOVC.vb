@@ -35,7 +35,7 @@ Public Class ClsOVC
     End Property
     Public Function RevisadaHoy() As Boolean Implements IWelveMex.ClsOVC.RevisadaHoy
         Dim dtmFecha As Date
-        If (Date.TryParse(FechaOvcNotarnet, dtmFecha) = False) Then
+        If (Date.TryParseExact(FechaOvcNotarnet, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, dtmFecha) = False) Then
             Return False
         End If
         Dim ts As TimeSpan = Date.Today.Subtract(dtmFecha)
@@ -50,7 +50,7 @@ Public Class ClsOVC
         Dim valor As String
         Dim sinRevision As Boolean = True
         valor = FechaOvcNotarnet
-        If (Date.TryParse(valor, dtmFecha) = False) Then
+        If (Date.TryParseExact(valor, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, dtmFecha) = False) Then
             sinRevision = True
         Else
             Dim ts As TimeSpan = Date.Today.Subtract(dtmFecha)
