@@ -40,7 +40,7 @@
 #define FOF_RENAMEONCOLLISION 0x8
 #define FOF_FILESONLY 0x80
 
-typedef struct {          /* Integer hwnd, as 013 and 015 declare it */
+typedef struct __attribute__((packed)) {  /* Integer hwnd, as 013 and 015 declare it (Pack 1) */
     int32_t hwnd;
     int32_t wFunc;
     const char *pFrom;
