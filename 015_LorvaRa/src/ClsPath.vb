@@ -213,8 +213,10 @@ Public Class ClsPath
 
     Function GetParentFolder(ByVal strPath As String) As String
         ' A trailing backslash counts as its own level, so the parent of "C:\a\" is "C:\a". A root
-        ' such as "C:\" has no parent, and FullName then throws.
-        Return System.IO.Directory.GetParent(strPath).FullName
+        ' such as "C:\" has no parent, and "" is returned then.
+        Dim diParent As System.IO.DirectoryInfo = System.IO.Directory.GetParent(strPath)
+        If diParent Is Nothing Then Return ""
+        Return diParent.FullName
     End Function
 
     Function GetFileNameWithExtension(ByVal strPath As String) As String
