@@ -99,9 +99,9 @@ Public Class ClsCarpetas
 	Public ReadOnly Property RaizServidor() As String Implements [ISollaRa].ClsCarpetas.RaizServidor
 		Get
                ' Takes the parent of the stored data folder, e.g. Datos "C:\Not\Datos" gives
-               ' "C:\Not". Throws when Datos is empty, and Log, Seguridad, CopiaSeguridad and
-               ' RaizCopiaSeguridad throw with it. A trailing backslash on Datos would return
+               ' "C:\Not". An empty Datos gives "". A trailing backslash on Datos would return
                ' Datos itself.
+               If String.IsNullOrEmpty(Me.Datos) Then Return ""
                Return IO.Directory.GetParent(Me.Datos).FullName
 		End Get
 

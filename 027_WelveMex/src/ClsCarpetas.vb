@@ -65,11 +65,12 @@ Public Class ClsCarpetas
     End Property
 
     ''' <summary>
-    ''' The parent of the data folder: Datos "C:\Not\Datos" gives "C:\Not". Throws while Datos is
-    ''' empty.
+    ''' The parent of the data folder: Datos "C:\Not\Datos" gives "C:\Not". An empty Datos gives
+    ''' "".
     ''' </summary>
     Public ReadOnly Property RaizServidor() As String Implements IWelveMex.ClsCarpetas.RaizServidor
         Get
+            If String.IsNullOrEmpty(Me.Datos) Then Return ""
             Return Directory.GetParent(Me.Datos).FullName
         End Get
     End Property
