@@ -53,6 +53,7 @@ Public Class ClsCV
         If Not IO.Directory.Exists(DirectorioCv) Then
             strMensajeError = "No se ha encontrado la carpeta en la que debe residir el archiv " & _
                               "odel control de versiones: " & DirectorioCv
+            Return False
         End If
 
         If Not IO.File.Exists(PathCvMdb) Then

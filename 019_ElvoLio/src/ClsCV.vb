@@ -47,6 +47,7 @@ Public Class ClsCV
     Function ObtenerUrlActualizaciones(ByRef strUrl As String, ByRef strMensajeError As String) As Boolean
         If Not System.IO.Directory.Exists(DirectorioCv) Then
             strMensajeError = "No se ha encontrado la carpeta en la que debe residir el archiv odel control de versiones: " & DirectorioCv
+            Return False
         End If
         If Not System.IO.File.Exists(PathCvMdb) Then
             strMensajeError = "No se ha encontrado el archivo de control de versiones en la ubicación esperada: " & PathCvMdb
