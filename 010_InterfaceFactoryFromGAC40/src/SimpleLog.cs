@@ -125,8 +125,14 @@ namespace InterfaceFactoryFromGAC40
                     objStreamWriter = File.AppendText(_logFilePath);
                 }
                 string strSalida = strQuien + " " + strMensaje;
-                objStreamWriter.WriteLine(strSalida);
-                objStreamWriter.Close();
+                try
+                {
+                    objStreamWriter.WriteLine(strSalida);
+                }
+                finally
+                {
+                    objStreamWriter.Close();
+                }
             }
             catch (Exception ex)
             {

@@ -170,8 +170,14 @@ namespace IVelraNo_3_0_2
                     logFile = File.AppendText(_logFilePath);
                 }
                 string strTrace = logMensaje + " " + strMensaje;
-                logFile.WriteLine(strTrace);
-                logFile.Close();
+                try
+                {
+                    logFile.WriteLine(strTrace);
+                }
+                finally
+                {
+                    logFile.Close();
+                }
 
             }
             catch (Exception e)
