@@ -207,7 +207,7 @@ Public Class T006_SollaRa
         Directory.CreateDirectory(enlace.OVC.CarpetaOVC)
         Dim mensaje As String = ""
         Assert.False(enlace.OVC.DescargarActualizacion(mensaje))
-        Assert.Contains(enlace.Archivos.CvMdb, mensaje)
+        Assert.Contains(Path.GetDirectoryName(enlace.Archivos.CvMdb), mensaje)
 
         ' Installing runs the package in the OVC folder silently (here a script standing for it).
         Dim marca = Path.Combine(_raiz, "instalado.txt")

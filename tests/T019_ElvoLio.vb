@@ -273,8 +273,8 @@ Public Class T019_ElvoLio
         Assert.Equal("La carpeta de la oficina virtual de catastro en el servidor no existe o no es accesible", mensaje)
         Directory.CreateDirectory(enlace.Carpetas.OVC)
         Assert.False(enlace.OVC.DescargarActualizacion(mensaje))
-        Assert.Equal("No se ha encontrado el archivo de control de versiones en la ubicación esperada: " &
-                     Path.Combine(_raiz, "Datos", "Instalar", "Notarnet", "cv.mdb"), mensaje)
+        Assert.Equal("No se ha encontrado la carpeta en la que debe residir el archiv odel control de versiones: " &
+                     Path.Combine(_raiz, "Datos", "Instalar", "Notarnet"), mensaje)
     End Sub
 
     <Fact>

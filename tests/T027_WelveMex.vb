@@ -232,7 +232,7 @@ Public Class T027_WelveMex
         Assert.Contains("no existe", mensaje)
         Directory.CreateDirectory(enlace.Carpetas.OVC)
         Assert.False(enlace.OVC.DescargarActualizacion(mensaje))
-        Assert.Equal("No se ha encontrado el archivo de control de versiones en la ubicación esperada: " & enlace.CV.PathCvMdb, mensaje)
+        Assert.Equal("No se ha encontrado la carpeta en la que debe residir el archiv odel control de versiones: " & enlace.CV.DirectorioCv, mensaje)
         Assert.False(enlace.OVC.InstalarActualizar(mensaje))
         Assert.Contains("no existe", mensaje)
 
