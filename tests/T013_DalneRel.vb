@@ -30,6 +30,8 @@ Public Class T013_DalneRel
         ini.DeleteKey("General", "Copias")
         Assert.False(ini.ExisteEntrada("General", "Copias"))
         Assert.Equal("C:\Datos", ini.ReadEntry("General", "RutaDatos"))
+        ini.WriteEntry("Impresoras", "Cadena", "Driver=PDF")
+        Assert.Equal({"Defecto", "PDF", "Cadena", "Driver=PDF"}, ini.ReadSection("Impresoras"))
         ini.DeleteKey("General")
         ini.DeleteSection("Impresoras")
         Assert.Equal(New String() {Nothing}, ini.ReadSections())
@@ -145,6 +147,7 @@ Public Class T013_DalneRel
         Assert.Equal("escritura 123", File.ReadAllText(Path.Combine(_ftp.Carpeta, "d013.txt")))
 
         Dim bajado = Path.Combine(_dir, "bajado.txt")
+        File.WriteAllText(bajado, "una descarga anterior, más larga")
         Assert.True(ftp.DownloadFromFtp(_ftp.Url("d013.txt"), bajado, mensaje, FtpServer.Usuario, FtpServer.Clave), mensaje)
         Assert.Equal("escritura 123", File.ReadAllText(bajado))
         Assert.False(ftp.DownloadFromFtp(_ftp.Url("no-existe.txt"), bajado, mensaje, FtpServer.Usuario, FtpServer.Clave))
