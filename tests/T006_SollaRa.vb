@@ -191,12 +191,14 @@ Public Class T006_SollaRa
     <Fact>
     Public Sub OVC_RevisionDelDiaDescargaQueSeDetieneSinElControlDeVersionesEInstalacion()
         Dim enlace As New ClsEnlaceLorvivex(_conf)
-        ' The date is kept as dd/MM/yyyy and read in the office's culture.
+        ' The date is kept as dd/MM/yyyy and read back in that pattern, also under a month-first culture.
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
         Try
             Assert.False(enlace.OVC.RevisadaHoy())
             enlace.OVC.AsignarRevisionHoy()
+            Assert.True(enlace.OVC.RevisadaHoy())
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
             Assert.True(enlace.OVC.RevisadaHoy())
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura

@@ -231,6 +231,8 @@ Public Class T008_PrileMex
             Assert.Equal(Date.Today.ToString("dd/MM/yyyy"), New ClsIni(Path.Combine(_datos, "Configuraciongeneral.ini")).ReadEntry("OVC-Notarnet", "Fecha"))
             db.ActiveX.AsignarRegistroHoy()
             Assert.True(db.ActiveX.RegistradosHoy())
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Assert.True(db.ActiveX.RegistradosHoy())
 
             File.Delete(instalador)
             Assert.False(db.OVC.DescargarActualizacion(mensaje))
