@@ -150,31 +150,31 @@ Public Class ClsArchivos
                 Using key2 As Microsoft.Win32.RegistryKey = DirectCast(vector(0), Microsoft.Win32.RegistryKey).OpenSubKey(CStr(vector(1)), False)
 
 
-                If Not key2 Is Nothing Then
-                    ' A key without SystemDB yields "", which File.Exists rejects, so the search
-                    ' moves on to the user-profile attempt.
-                    rutaArchivo = CStr(key2.GetValue(prmKey, ""))
+                    If Not key2 Is Nothing Then
+                        ' A key without SystemDB yields "", which File.Exists rejects, so the search
+                        ' moves on to the user-profile attempt.
+                        rutaArchivo = CStr(key2.GetValue(prmKey, ""))
 
-                    ' ¿Existe? Lo tenemos
+                        ' ¿Existe? Lo tenemos
 
-                    If File.Exists(rutaArchivo) Then
-                        val = rutaArchivo
-                        Exit For
-                    Else
-
-                        ' No existe, vemos si es por no ser absoluto
-
-                        Dim userProfile As String = Environ("USERPROFILE")
-                        ' A SystemDB value that is not found as given is retried relative to the
-                        ' user profile folder.
-                        Dim pathTry As String = NtnLibFactory.NewClsPath.Combinar2(userProfile, rutaArchivo)
-
-                        If IO.File.Exists(pathTry) Then
-                            val = pathTry
+                        If File.Exists(rutaArchivo) Then
+                            val = rutaArchivo
                             Exit For
+                        Else
+
+                            ' No existe, vemos si es por no ser absoluto
+
+                            Dim userProfile As String = Environ("USERPROFILE")
+                            ' A SystemDB value that is not found as given is retried relative to the
+                            ' user profile folder.
+                            Dim pathTry As String = NtnLibFactory.NewClsPath.Combinar2(userProfile, rutaArchivo)
+
+                            If IO.File.Exists(pathTry) Then
+                                val = pathTry
+                                Exit For
+                            End If
                         End If
                     End If
-                End If
                 End Using
             Next
 

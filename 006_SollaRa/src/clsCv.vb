@@ -67,36 +67,36 @@ Public Class ClsCV
         Dim strConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
                                             "Data Source=" & PathCvMdb & ";"
         Using cnCV As New OleDb.OleDbConnection(strConnectionString)
-        cnCV.Open()
-        ' Only the first row of Opciones is ever read.
-        Using cmd As New OleDb.OleDbCommand("Select TOP 1 Opciones.* From Opciones", cnCV)
-            Using dr As OleDb.OleDbDataReader = cmd.ExecuteReader
+            cnCV.Open()
+            ' Only the first row of Opciones is ever read.
+            Using cmd As New OleDb.OleDbCommand("Select TOP 1 Opciones.* From Opciones", cnCV)
+                Using dr As OleDb.OleDbDataReader = cmd.ExecuteReader
 
-            'No tendría porque existir ningún registro en su interior, comprobar
-            'que existe alguno
-            If Not dr.HasRows Then
-                strMensajeError = "El archivo de control de versiones no está configurado. La tabla '" & _
-                                  "Opciones' está vacía"
-                Return False
-            End If
-            'De tenerlo, extraer sus datos
-            If Not dr.Read Then
-                strMensajeError = Me.GetType().Name & ".ObtenerUrlActualizaciones: Error inesperado. " & _
-                                  "DataReader.HasRows indica true pero el método Read() falló"
-            End If
+                    'No tendría porque existir ningún registro en su interior, comprobar
+                    'que existe alguno
+                    If Not dr.HasRows Then
+                        strMensajeError = "El archivo de control de versiones no está configurado. La tabla '" & _
+                                          "Opciones' está vacía"
+                        Return False
+                    End If
+                    'De tenerlo, extraer sus datos
+                    If Not dr.Read Then
+                        strMensajeError = Me.GetType().Name & ".ObtenerUrlActualizaciones: Error inesperado. " & _
+                                          "DataReader.HasRows indica true pero el método Read() falló"
+                    End If
 
-            ' GetString needs text in the column. A Null value in any of these four columns
-            ' throws.
-            Dim strServidorFTP As String = dr.GetString(dr.GetOrdinal("ServidorFTP"))
-            Dim strUsuarioFTP As String = dr.GetString(dr.GetOrdinal("UsuarioFTP"))
-            Dim strPasswordFTP As String = dr.GetString(dr.GetOrdinal("ContraseñaFTP"))
-            Dim strCarpetaActualizacionesFTP As String = dr.GetString(dr.GetOrdinal("CarpetaActualizacionesFTP"))
+                    ' GetString needs text in the column. A Null value in any of these four columns
+                    ' throws.
+                    Dim strServidorFTP As String = dr.GetString(dr.GetOrdinal("ServidorFTP"))
+                    Dim strUsuarioFTP As String = dr.GetString(dr.GetOrdinal("UsuarioFTP"))
+                    Dim strPasswordFTP As String = dr.GetString(dr.GetOrdinal("ContraseñaFTP"))
+                    Dim strCarpetaActualizacionesFTP As String = dr.GetString(dr.GetOrdinal("CarpetaActualizacionesFTP"))
 
-            ' The folder is appended directly after the server name with no separator, so it must
-            ' carry its own leading slash.
-            strUrl = "ftp://" & strUsuarioFTP & ":" & strPasswordFTP & "@" & strServidorFTP & strCarpetaActualizacionesFTP
+                    ' The folder is appended directly after the server name with no separator, so it must
+                    ' carry its own leading slash.
+                    strUrl = "ftp://" & strUsuarioFTP & ":" & strPasswordFTP & "@" & strServidorFTP & strCarpetaActualizacionesFTP
+                End Using
             End Using
-        End Using
         End Using
         Return True
     End Function

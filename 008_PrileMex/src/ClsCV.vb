@@ -59,28 +59,28 @@ Public Class ClsCV
             ' Probamos a conectar
             Dim StrConexionCv As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & PathCvMdb & ";"
             Using cnCv As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection(StrConexionCv)  ' Conexion ADO con la base de datos de control de versiones
-            cnCv.Open()
-            ' TOP 1 reads only the first row of Opciones, and any further rows are ignored.
-            Using cm As New System.Data.OleDb.OleDbCommand("Select TOP 1 Opciones.* From Opciones", cnCv)
-                Using dr As System.Data.OleDb.OleDbDataReader = cm.ExecuteReader()
-                If Not dr.HasRows() Then
-                    strMensajeError = "El archivo de control de versiones no está configurado. La tabla 'Opciones' está vacía"
-                    Return False
-                End If
-                If Not dr.Read() Then
-                    strMensajeError = Me.GetType().Name & ".ObtenerUrlActualizaciones: Error inesperado. DataReader.HasRows indica true pero el método Read() falló"
-                End If
-                ' GetString throws when the column holds Null, so all four FTP columns must
-                ' contain text.
-                Dim ServidorFTP As String = dr.GetString(dr.GetOrdinal("ServidorFTP"))
-                Dim UsuarioFTP As String = dr.GetString(dr.GetOrdinal("UsuarioFTP"))
+                cnCv.Open()
+                ' TOP 1 reads only the first row of Opciones, and any further rows are ignored.
+                Using cm As New System.Data.OleDb.OleDbCommand("Select TOP 1 Opciones.* From Opciones", cnCv)
+                    Using dr As System.Data.OleDb.OleDbDataReader = cm.ExecuteReader()
+                        If Not dr.HasRows() Then
+                            strMensajeError = "El archivo de control de versiones no está configurado. La tabla 'Opciones' está vacía"
+                            Return False
+                        End If
+                        If Not dr.Read() Then
+                            strMensajeError = Me.GetType().Name & ".ObtenerUrlActualizaciones: Error inesperado. DataReader.HasRows indica true pero el método Read() falló"
+                        End If
+                        ' GetString throws when the column holds Null, so all four FTP columns must
+                        ' contain text.
+                        Dim ServidorFTP As String = dr.GetString(dr.GetOrdinal("ServidorFTP"))
+                        Dim UsuarioFTP As String = dr.GetString(dr.GetOrdinal("UsuarioFTP"))
 
-                Dim ContraseñaFTP As String = dr.GetString(dr.GetOrdinal("ContraseñaFTP"))
-                Dim CarpetaActualizacionesFTP As String = dr.GetString(dr.GetOrdinal("CarpetaActualizacionesFTP"))
-                strUrl = "ftp://" & UsuarioFTP & ":" & ContraseñaFTP & "@" & ServidorFTP & CarpetaActualizacionesFTP
+                        Dim ContraseñaFTP As String = dr.GetString(dr.GetOrdinal("ContraseñaFTP"))
+                        Dim CarpetaActualizacionesFTP As String = dr.GetString(dr.GetOrdinal("CarpetaActualizacionesFTP"))
+                        strUrl = "ftp://" & UsuarioFTP & ":" & ContraseñaFTP & "@" & ServidorFTP & CarpetaActualizacionesFTP
+                    End Using
+
                 End Using
-
-            End Using
             End Using
 
             Return True

@@ -216,17 +216,17 @@ Public Class ClsOVC
         oProcess = New Process
         Using oProcess
 
-        oProcess.StartInfo.FileName = PathInstalador
-        oProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-        oProcess.StartInfo.Arguments = "/SILENT"
-        oProcess.Start()
-        oProcess.WaitForExit()
+            oProcess.StartInfo.FileName = PathInstalador
+            oProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            oProcess.StartInfo.Arguments = "/SILENT"
+            oProcess.Start()
+            oProcess.WaitForExit()
 
-        If oProcess.ExitCode = 0 Then
-            Return True
-        Else
-            Return False
-        End If
+            If oProcess.ExitCode = 0 Then
+                Return True
+            Else
+                Return False
+            End If
         End Using
     End Function
 

@@ -42,34 +42,34 @@ Public Class ClsFtp
             'Turns to a Filestream for best perfomance
             Using stream As FileStream = File.OpenRead(strPath)
 
-            'Set the contentlength to the length of the file stream
-            request.ContentLength = stream.Length
+                'Set the contentlength to the length of the file stream
+                request.ContentLength = stream.Length
 
-            'Create a reference to the stream of the ftp proccess
-            Using requestStream As Stream = request.GetRequestStream
+                'Create a reference to the stream of the ftp proccess
+                Using requestStream As Stream = request.GetRequestStream
 
-            'Create a 1kb buffer
-            Dim buffer(1024) As Byte
+                    'Create a 1kb buffer
+                    Dim buffer(1024) As Byte
 
-            ''send the file to the stream 1kb at the time
-            While True
-                Dim readcount As Integer
+                    ''send the file to the stream 1kb at the time
+                    While True
+                        Dim readcount As Integer
 
-                ' buffer(1024) declares an upper bound, so Length is 1025 bytes. Read returns 0 at
-                ' end of file, which ends the loop.
-                readcount = stream.Read(buffer, 0, buffer.Length)
-                If readcount <= 0 Then
-                    Exit While
-                End If
-                requestStream.Write(buffer, 0, readcount)
-            End While
+                        ' buffer(1024) declares an upper bound, so Length is 1025 bytes. Read returns 0 at
+                        ' end of file, which ends the loop.
+                        readcount = stream.Read(buffer, 0, buffer.Length)
+                        If readcount <= 0 Then
+                            Exit While
+                        End If
+                        requestStream.Write(buffer, 0, readcount)
+                    End While
 
-            ''Close the stream
-            stream.Close()
-            ' Closing the request stream completes the upload. GetResponse must come after it to
-            ' obtain the final status.
-            requestStream.Close()
-            End Using
+                    ''Close the stream
+                    stream.Close()
+                    ' Closing the request stream completes the upload. GetResponse must come after it to
+                    ' obtain the final status.
+                    requestStream.Close()
+                End Using
             End Using
 
 
@@ -77,9 +77,9 @@ Public Class ClsFtp
             'If the response code was "ClosingData" the file was successfully uploaded
             Using fresponse As Net.FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
 
-            strMensajeError = fresponse.StatusDescription
+                strMensajeError = fresponse.StatusDescription
 
-            Return (fresponse.StatusCode = FtpStatusCode.ClosingData)
+                Return (fresponse.StatusCode = FtpStatusCode.ClosingData)
             End Using
         Catch ex As Exception
             ' Any exception, including a missing local file or a refused login, leaves the message
@@ -129,39 +129,39 @@ Public Class ClsFtp
             request.KeepAlive = False
             'Create a reference to the ftp response and stream. The ftp response streams the ftp filestream
             Using response As FtpWebResponse = CType(request.GetResponse(), Net.FtpWebResponse)
-            Using responseStream As Stream = response.GetResponseStream()
+                Using responseStream As Stream = response.GetResponseStream()
 
-            'Create a proper filestream
-            Using stream As FileStream = File.Create(strPath)
+                    'Create a proper filestream
+                    Using stream As FileStream = File.Create(strPath)
 
-            'Create a 1kb buffer
-            Dim buffer(1024) As Byte
+                        'Create a 1kb buffer
+                        Dim buffer(1024) As Byte
 
-            'Loop the ftpstream to the filestream
-            While True
-                'Read the stream and write it until it´s empty 
+                        'Loop the ftpstream to the filestream
+                        While True
+                            'Read the stream and write it until it´s empty 
 
-                Dim readcount As Integer
-                ' The data connection is read until the server closes it, which Read reports by
-                ' returning 0.
-                readcount = responseStream.Read(buffer, 0, buffer.Length)
-                If readcount <= 0 Then
-                    Exit While
-                End If
-                stream.Write(buffer, 0, readcount)
-            End While
+                            Dim readcount As Integer
+                            ' The data connection is read until the server closes it, which Read reports by
+                            ' returning 0.
+                            readcount = responseStream.Read(buffer, 0, buffer.Length)
+                            If readcount <= 0 Then
+                                Exit While
+                            End If
+                            stream.Write(buffer, 0, readcount)
+                        End While
 
-            'Close the filestream
-            stream.Close()
-            End Using
+                        'Close the filestream
+                        stream.Close()
+                    End Using
 
-            'Close the ftpstream
-            responseStream.Close()
-            End Using
-            strMensajeError = response.StatusDescription
-            'if the statuscode was "ClosingData" the file was successfully downloaded
+                    'Close the ftpstream
+                    responseStream.Close()
+                End Using
+                strMensajeError = response.StatusDescription
+                'if the statuscode was "ClosingData" the file was successfully downloaded
 
-            Return (response.StatusCode = FtpStatusCode.ClosingData)
+                Return (response.StatusCode = FtpStatusCode.ClosingData)
             End Using
         Catch ex As Exception
             ' Unlike Upload2Ftp, the exception text is returned to the caller here.

@@ -29,30 +29,30 @@ Imports System.IO
             ftpReqst.UsePassive = True
             ftpReqst.KeepAlive = True
             Using fileStrm As FileStream = File.OpenRead(strPath)
-            ' The server is told the full file size before any data is written.
-            ftpReqst.ContentLength = fileStrm.Length
-            Using reqStrm As Stream = ftpReqst.GetRequestStream
-            ' VB arrays take the upper bound, so this buffer holds 1025 bytes.
-            Dim buffer(1024) As Byte
-            Dim bytesRead As Int32
+                ' The server is told the full file size before any data is written.
+                ftpReqst.ContentLength = fileStrm.Length
+                Using reqStrm As Stream = ftpReqst.GetRequestStream
+                    ' VB arrays take the upper bound, so this buffer holds 1025 bytes.
+                    Dim buffer(1024) As Byte
+                    Dim bytesRead As Int32
 
-            While True
-                bytesRead = fileStrm.Read(buffer, 0, buffer.Length)
-                If 0 >= bytesRead Then Exit While
-                reqStrm.Write(buffer, 0, bytesRead)
-            End While
+                    While True
+                        bytesRead = fileStrm.Read(buffer, 0, buffer.Length)
+                        If 0 >= bytesRead Then Exit While
+                        reqStrm.Write(buffer, 0, bytesRead)
+                    End While
 
-            fileStrm.Close()
-            reqStrm.Close()
-            End Using
+                    fileStrm.Close()
+                    reqStrm.Close()
+                End Using
             End Using
 
             Using respFtp As Net.FtpWebResponse = CType(ftpReqst.GetResponse, FtpWebResponse)
-            strMensajeError = respFtp.StatusDescription
+                strMensajeError = respFtp.StatusDescription
 
-            ' Success means status ClosingData (226), the transfer completed; any exception
-            ' returns False with the exception message.
-            Return (respFtp.StatusCode = Net.FtpStatusCode.ClosingData)
+                ' Success means status ClosingData (226), the transfer completed; any exception
+                ' returns False with the exception message.
+                Return (respFtp.StatusCode = Net.FtpStatusCode.ClosingData)
             End Using
         Catch ex As Exception
             strMensajeError = ex.Message
@@ -79,25 +79,25 @@ Imports System.IO
             ftpReqst.KeepAlive = False
 
             Using ftpResp As FtpWebResponse = CType(ftpReqst.GetResponse, FtpWebResponse)
-            Using respStrm As Stream = ftpResp.GetResponseStream
+                Using respStrm As Stream = ftpResp.GetResponseStream
 
-            Using fileStrm As FileStream = File.Create(strPath)
-            Dim buffer(1024) As Byte
-            Dim bytesRead As Int32
-            While True
-                bytesRead = respStrm.Read(buffer, 0, buffer.Length)
-                If 0 >= bytesRead Then Exit While
-                fileStrm.Write(buffer, 0, bytesRead)
-            End While
+                    Using fileStrm As FileStream = File.Create(strPath)
+                        Dim buffer(1024) As Byte
+                        Dim bytesRead As Int32
+                        While True
+                            bytesRead = respStrm.Read(buffer, 0, buffer.Length)
+                            If 0 >= bytesRead Then Exit While
+                            fileStrm.Write(buffer, 0, bytesRead)
+                        End While
 
-            fileStrm.Close()
-            respStrm.Close()
-            End Using
-            End Using
+                        fileStrm.Close()
+                        respStrm.Close()
+                    End Using
+                End Using
 
-            strMensajeError = ftpResp.StatusDescription
+                strMensajeError = ftpResp.StatusDescription
 
-            Return (ftpResp.StatusCode = Net.FtpStatusCode.ClosingData)
+                Return (ftpResp.StatusCode = Net.FtpStatusCode.ClosingData)
             End Using
 
         Catch ex As Exception

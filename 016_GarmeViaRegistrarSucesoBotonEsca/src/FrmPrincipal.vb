@@ -19,26 +19,26 @@ Public Class FrmPrincipal
             ' Creating keys under LocalMachine needs administrator rights; without them the call
             ' throws and the Catch below reports the failure.
             Using registroAplicacionies As RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\StillImage\Registered Applications")
-            If Not registroAplicacionies Is Nothing Then
-                registroAplicacionies.SetValue("GarmeVia Digitalizar Preview", strPathfile, RegistryValueKind.String)
-            Else
-                strMensajeError = "No se ha podido escribir en el registro"
-                Return False
-            End If
+                If Not registroAplicacionies Is Nothing Then
+                    registroAplicacionies.SetValue("GarmeVia Digitalizar Preview", strPathfile, RegistryValueKind.String)
+                Else
+                    strMensajeError = "No se ha podido escribir en el registro"
+                    Return False
+                End If
             End Using
 
             Using registroSuceso As RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\StillImage\Events\STIProxyEvent\{5104557A-9B86-4126-A4A8-70869940DA0C}")
-            If Not registroSuceso Is Nothing Then
-                registroSuceso.SetValue("Desc", "GarmeVia Digitalizar Preview", RegistryValueKind.String)
-            Else
-                strMensajeError = "No se ha podido escribir en el registro"
-                Return False
-            End If
-            registroSuceso.SetValue("Name", "GarmeVia Digitalizar Preview", RegistryValueKind.String)
-            registroSuceso.SetValue("Icon", "sti.dll, 0", RegistryValueKind.String)
-            ' Cmdline must name the same file registered above.
-            registroSuceso.SetValue("Cmdline", strPathfile, RegistryValueKind.String)
-            Return True
+                If Not registroSuceso Is Nothing Then
+                    registroSuceso.SetValue("Desc", "GarmeVia Digitalizar Preview", RegistryValueKind.String)
+                Else
+                    strMensajeError = "No se ha podido escribir en el registro"
+                    Return False
+                End If
+                registroSuceso.SetValue("Name", "GarmeVia Digitalizar Preview", RegistryValueKind.String)
+                registroSuceso.SetValue("Icon", "sti.dll, 0", RegistryValueKind.String)
+                ' Cmdline must name the same file registered above.
+                registroSuceso.SetValue("Cmdline", strPathfile, RegistryValueKind.String)
+                Return True
             End Using
         Catch ex As Exception
             strMensajeError = "No se ha podido escribir en el registro"

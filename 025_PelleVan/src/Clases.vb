@@ -56,42 +56,42 @@ Public Class ClsCV
         Dim strConex As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                 PathCvMdb & ";"
         Using cnGenerada As New System.Data.OleDb.OleDbConnection(strConex)
-        ' A missing provider, a locked file or a damaged database throws here instead of
-        ' returning False. Callers need to handle both outcomes.
-        cnGenerada.Open()
+            ' A missing provider, a locked file or a damaged database throws here instead of
+            ' returning False. Callers need to handle both outcomes.
+            cnGenerada.Open()
 
-        ' Only the first row of Opciones is read. Any other rows have no effect on the
-        ' address.
-        Using cmdQry As New System.Data.OleDb.OleDbCommand( _
-            "Select TOP 1 Opciones.* From Opciones", cnGenerada)
+            ' Only the first row of Opciones is read. Any other rows have no effect on the
+            ' address.
+            Using cmdQry As New System.Data.OleDb.OleDbCommand( _
+                "Select TOP 1 Opciones.* From Opciones", cnGenerada)
 
-            Using Rs As System.Data.OleDb.OleDbDataReader = cmdQry.ExecuteReader
+                Using Rs As System.Data.OleDb.OleDbDataReader = cmdQry.ExecuteReader
 
-            ' An empty Opciones table is reported through strMensajeError, and the function
-            ' returns False.
-            If Not Rs.HasRows Then
-                strMensajeError = "El archivo de control de versiones no está configurado. La tabla 'Opciones' está vacía"
-                Return False
-            End If
-            If Not Rs.Read Then
-                strMensajeError = Me.GetType.Name & ".ObtenerUrlActualizaciones: Error inesperado. DataReader.HasRows indica true pero el método Read() falló"
-            End If
+                    ' An empty Opciones table is reported through strMensajeError, and the function
+                    ' returns False.
+                    If Not Rs.HasRows Then
+                        strMensajeError = "El archivo de control de versiones no está configurado. La tabla 'Opciones' está vacía"
+                        Return False
+                    End If
+                    If Not Rs.Read Then
+                        strMensajeError = Me.GetType.Name & ".ObtenerUrlActualizaciones: Error inesperado. DataReader.HasRows indica true pero el método Read() falló"
+                    End If
 
-            ' GetString throws if a column holds DBNull or is not text. A missing column makes
-            ' GetOrdinal throw. Either way the exception leaves the function instead of
-            ' producing False.
-            Dim strServidorFtp As String = Rs.GetString(Rs.GetOrdinal("ServidorFTP"))
-            Dim strUsuario As String = Rs.GetString(Rs.GetOrdinal("UsuarioFTP"))
-            Dim strContraseña As String = Rs.GetString(Rs.GetOrdinal("ContraseñaFTP"))
-            Dim strCarpetaRemota As String = Rs.GetString(Rs.GetOrdinal("CarpetaActualizacionesFTP"))
+                    ' GetString throws if a column holds DBNull or is not text. A missing column makes
+                    ' GetOrdinal throw. Either way the exception leaves the function instead of
+                    ' producing False.
+                    Dim strServidorFtp As String = Rs.GetString(Rs.GetOrdinal("ServidorFTP"))
+                    Dim strUsuario As String = Rs.GetString(Rs.GetOrdinal("UsuarioFTP"))
+                    Dim strContraseña As String = Rs.GetString(Rs.GetOrdinal("ContraseñaFTP"))
+                    Dim strCarpetaRemota As String = Rs.GetString(Rs.GetOrdinal("CarpetaActualizacionesFTP"))
 
-            ' The parts are joined with nothing in between. CarpetaActualizacionesFTP must
-            ' therefore start with "/". For example, server "srv" and folder "/upd" end the
-            ' address with "srv/upd", but folder "upd" gives "srvupd". The user name and
-            ' password are placed in the address exactly as stored.
-            strUrl = "ftp://" & strUsuario & ":" & strContraseña & "@" & strServidorFtp & strCarpetaRemota
+                    ' The parts are joined with nothing in between. CarpetaActualizacionesFTP must
+                    ' therefore start with "/". For example, server "srv" and folder "/upd" end the
+                    ' address with "srv/upd", but folder "upd" gives "srvupd". The user name and
+                    ' password are placed in the address exactly as stored.
+                    strUrl = "ftp://" & strUsuario & ":" & strContraseña & "@" & strServidorFtp & strCarpetaRemota
+                End Using
             End Using
-        End Using
         End Using
 
         Return True

@@ -187,21 +187,21 @@ Public Class ClsOVC
         End If
 
         Using pr As New System.Diagnostics.Process
-        'Establece las propiedades del programa a ejecutar
-        With pr.StartInfo
-            .FileName = PathInstalador
-            .WindowStyle = ProcessWindowStyle.Normal
-            .Arguments = "/SILENT"
-        End With
+            'Establece las propiedades del programa a ejecutar
+            With pr.StartInfo
+                .FileName = PathInstalador
+                .WindowStyle = ProcessWindowStyle.Normal
+                .Arguments = "/SILENT"
+            End With
 
 
-        pr.Start()
-        pr.WaitForExit()
-        If pr.ExitCode = 0 Then
-            Return True
-        Else
-            Return False
-        End If
+            pr.Start()
+            pr.WaitForExit()
+            If pr.ExitCode = 0 Then
+                Return True
+            Else
+                Return False
+            End If
         End Using
 
     End Function

@@ -560,52 +560,52 @@ Public Class ClsOtrosELorvivex
                     'Abrimos la BBDD Access y el recordset de opciones
                     Dim ConexionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_strCvMdb
                     Using Connection As New System.Data.OleDb.OleDbConnection(ConexionString)
-                    Connection.Open()
-                    Dim Command As New System.Data.OleDb.OleDbCommand("Select Opciones.* from Opciones", Connection)
-                    Using DataReader As System.Data.OleDb.OleDbDataReader = Command.ExecuteReader()
+                        Connection.Open()
+                        Dim Command As New System.Data.OleDb.OleDbCommand("Select Opciones.* from Opciones", Connection)
+                        Using DataReader As System.Data.OleDb.OleDbDataReader = Command.ExecuteReader()
 
-                    ' Only the first row of Opciones is used.
-                    If DataReader.HasRows Then
-                        DataReader.Read()
-                        Dim strServidorFTP As String = ""
-                        If Not DataReader.IsDBNull(DataReader.GetOrdinal("ServidorFTP")) Then
-                            strServidorFTP = DataReader.GetString(DataReader.GetOrdinal("ServidorFTP"))
-                        Else
-                            ' All four FTP columns must be non-null before any default is
-                            ' replaced. If one is null, the assignments further down are skipped,
-                            ' so a partial row never mixes with the defaults.
-                            Exit Try
-                        End If
-                        Dim strCarpetaActualizacionesFtp As String = ""
-                        If Not DataReader.IsDBNull(DataReader.GetOrdinal("CarpetaActualizacionesFtp")) Then
-                            strCarpetaActualizacionesFtp = DataReader.GetString(DataReader.GetOrdinal("CarpetaActualizacionesFtp"))
-                        Else
-                            Exit Try
-                        End If
-                        Dim strUsuarioFTP As String = ""
-                        If Not DataReader.IsDBNull(DataReader.GetOrdinal("UsuarioFTP")) Then
-                            strUsuarioFTP = DataReader.GetString(DataReader.GetOrdinal("UsuarioFTP"))
-                        Else
-                            Exit Try
-                        End If
-                        Dim strContraseñaFTP As String = ""
-                        If Not DataReader.IsDBNull(DataReader.GetOrdinal("ContraseñaFTP")) Then
-                            strContraseñaFTP = DataReader.GetString(DataReader.GetOrdinal("ContraseñaFTP"))
-                        Else
-                            Exit Try
-                        End If
+                            ' Only the first row of Opciones is used.
+                            If DataReader.HasRows Then
+                                DataReader.Read()
+                                Dim strServidorFTP As String = ""
+                                If Not DataReader.IsDBNull(DataReader.GetOrdinal("ServidorFTP")) Then
+                                    strServidorFTP = DataReader.GetString(DataReader.GetOrdinal("ServidorFTP"))
+                                Else
+                                    ' All four FTP columns must be non-null before any default is
+                                    ' replaced. If one is null, the assignments further down are skipped,
+                                    ' so a partial row never mixes with the defaults.
+                                    Exit Try
+                                End If
+                                Dim strCarpetaActualizacionesFtp As String = ""
+                                If Not DataReader.IsDBNull(DataReader.GetOrdinal("CarpetaActualizacionesFtp")) Then
+                                    strCarpetaActualizacionesFtp = DataReader.GetString(DataReader.GetOrdinal("CarpetaActualizacionesFtp"))
+                                Else
+                                    Exit Try
+                                End If
+                                Dim strUsuarioFTP As String = ""
+                                If Not DataReader.IsDBNull(DataReader.GetOrdinal("UsuarioFTP")) Then
+                                    strUsuarioFTP = DataReader.GetString(DataReader.GetOrdinal("UsuarioFTP"))
+                                Else
+                                    Exit Try
+                                End If
+                                Dim strContraseñaFTP As String = ""
+                                If Not DataReader.IsDBNull(DataReader.GetOrdinal("ContraseñaFTP")) Then
+                                    strContraseñaFTP = DataReader.GetString(DataReader.GetOrdinal("ContraseñaFTP"))
+                                Else
+                                    Exit Try
+                                End If
 
-                        If Not strServidorFTP.ToLower.StartsWith("ftp://") Then strServidorFTP = "ftp://" & strServidorFTP
-                        FtpUri = strServidorFTP & strCarpetaActualizacionesFtp
-                        ' Adds the trailing slash only when missing, so version.ini always lands
-                        ' as a file inside the folder.
-                        If Not FtpUri.EndsWith("/") Then FtpUri &= "/"
-                        FtpUri &= "version.ini"
-                        FtpUser = strUsuarioFTP
-                        FtpPass = strContraseñaFTP
-                    End If
-                    DataReader.Close()
-                    End Using
+                                If Not strServidorFTP.ToLower.StartsWith("ftp://") Then strServidorFTP = "ftp://" & strServidorFTP
+                                FtpUri = strServidorFTP & strCarpetaActualizacionesFtp
+                                ' Adds the trailing slash only when missing, so version.ini always lands
+                                ' as a file inside the folder.
+                                If Not FtpUri.EndsWith("/") Then FtpUri &= "/"
+                                FtpUri &= "version.ini"
+                                FtpUser = strUsuarioFTP
+                                FtpPass = strContraseñaFTP
+                            End If
+                            DataReader.Close()
+                        End Using
                     End Using
                 End If
             Catch ex As Exception
@@ -614,22 +614,22 @@ Public Class ClsOtrosELorvivex
             ' The downloaded file goes to a fresh temp file and is read as an INI. The new URL is
             ' taken from key url-codigos-postales in section Opciones.
             Try
-            If ntnFtp.DownloadFromFtp(FtpUri, temp, strError, FtpUser, FtpPass) Then
-                Dim ConfFtp As New ClsIni(temp)
-                Dim nuevo As String = ConfFtp.ReadEntry("Opciones", "url-codigos-postales", "")
-                ' An empty or missing entry in the downloaded file never clears the stored URL.
-                If nuevo <> "" Then
-                    ' Option Compare Text makes this comparison case-insensitive, so a URL that
-                    ' differs only in letter case is not written back.
-                    If vActual <> nuevo Then
-                        InisLorvivex.ConfGeneral.WriteEntry("Configuracion", "url-codigos-postales", nuevo)
+                If ntnFtp.DownloadFromFtp(FtpUri, temp, strError, FtpUser, FtpPass) Then
+                    Dim ConfFtp As New ClsIni(temp)
+                    Dim nuevo As String = ConfFtp.ReadEntry("Opciones", "url-codigos-postales", "")
+                    ' An empty or missing entry in the downloaded file never clears the stored URL.
+                    If nuevo <> "" Then
+                        ' Option Compare Text makes this comparison case-insensitive, so a URL that
+                        ' differs only in letter case is not written back.
+                        If vActual <> nuevo Then
+                            InisLorvivex.ConfGeneral.WriteEntry("Configuracion", "url-codigos-postales", nuevo)
+                        End If
                     End If
+                    ' The check date is saved only after a successful download, even if the file had
+                    ' no URL entry. A failed download leaves the date alone, so the next call tries
+                    ' again.
+                    _parent.Verificaciones.FechaUrlCodigosPostales = Today.ToShortDateString()
                 End If
-                ' The check date is saved only after a successful download, even if the file had
-                ' no URL entry. A failed download leaves the date alone, so the next call tries
-                ' again.
-                _parent.Verificaciones.FechaUrlCodigosPostales = Today.ToShortDateString()
-            End If
             Finally
                 IO.File.Delete(temp)
             End Try

@@ -127,15 +127,15 @@ Public Class ClsOVC
             Dim strRutaReg As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\NtnOVCSrvWeb_is1"
             Using RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(strRutaReg, False)
 
-            If RegKey Is Nothing = True Then
-                strVersionInstalada = ""
+                If RegKey Is Nothing = True Then
+                    strVersionInstalada = ""
+                    Return True
+                End If
+
+                Dim strClave As String = "DisplayVersion"
+
+                strVersionInstalada = CStr(RegKey.GetValue(strClave))
                 Return True
-            End If
-
-            Dim strClave As String = "DisplayVersion"
-
-            strVersionInstalada = CStr(RegKey.GetValue(strClave))
-            Return True
             End Using
 
         Catch ex As Exception
@@ -219,20 +219,20 @@ Public Class ClsOVC
 
         Using objInstalar As New Process
 
-        With objInstalar.StartInfo
-            .FileName = PathInstalador
-            .WindowStyle = ProcessWindowStyle.Normal
-            .Arguments = "/SILENT"
-        End With
+            With objInstalar.StartInfo
+                .FileName = PathInstalador
+                .WindowStyle = ProcessWindowStyle.Normal
+                .Arguments = "/SILENT"
+            End With
 
-        objInstalar.Start()
+            objInstalar.Start()
 
-        objInstalar.WaitForExit()
+            objInstalar.WaitForExit()
 
-        If objInstalar.ExitCode = 0 Then
-            Return True
+            If objInstalar.ExitCode = 0 Then
+                Return True
 
-        End If
+            End If
         End Using
 
         Return False

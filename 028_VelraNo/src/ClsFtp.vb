@@ -52,19 +52,19 @@ Public Class ClsFtp
             FileStream = System.IO.File.OpenRead(strPath)
             Try
 
-            ' The server is told the full size before any bytes are sent.
-            FtpRequest.ContentLength = FileStream.Length
+                ' The server is told the full size before any bytes are sent.
+                FtpRequest.ContentLength = FileStream.Length
 
-            requestStream = FtpRequest.GetRequestStream
+                requestStream = FtpRequest.GetRequestStream
 
-            ' VB array bounds are inclusive, so this buffer holds 1025 bytes.
-            Dim byteBuffer(1024) As Byte
-            Dim bytesSent As Integer = FileStream.Read(byteBuffer, 0, byteBuffer.Length)
+                ' VB array bounds are inclusive, so this buffer holds 1025 bytes.
+                Dim byteBuffer(1024) As Byte
+                Dim bytesSent As Integer = FileStream.Read(byteBuffer, 0, byteBuffer.Length)
 
-            While bytesSent <> 0
-                requestStream.Write(byteBuffer, 0, bytesSent)
-                bytesSent = FileStream.Read(byteBuffer, 0, byteBuffer.Length)
-            End While
+                While bytesSent <> 0
+                    requestStream.Write(byteBuffer, 0, bytesSent)
+                    bytesSent = FileStream.Read(byteBuffer, 0, byteBuffer.Length)
+                End While
 
             Finally
                 FileStream.Close()
@@ -74,12 +74,12 @@ Public Class ClsFtp
             Response = FtpRequest.GetResponse()
             Try
 
-            ' On a reply, the server's status text is passed back whether or not the upload counts
-            ' as a success.
-            strMensajeError = Response.StatusDescription
+                ' On a reply, the server's status text is passed back whether or not the upload counts
+                ' as a success.
+                strMensajeError = Response.StatusDescription
 
-            ' Only status 226 (closing data connection) counts as a completed transfer.
-            Return (Response.StatusCode = FtpStatusCode.ClosingData)
+                ' Only status 226 (closing data connection) counts as a completed transfer.
+                Return (Response.StatusCode = FtpStatusCode.ClosingData)
             Finally
                 Response.Close()
             End Try
@@ -184,13 +184,13 @@ Public Class ClsFtp
             FileStream = System.IO.File.Create(strPath)
             Try
 
-            Dim byteBuffer(1024) As Byte
-            Dim bytesDown As Integer = responseStream.Read(byteBuffer, 0, byteBuffer.Length)
+                Dim byteBuffer(1024) As Byte
+                Dim bytesDown As Integer = responseStream.Read(byteBuffer, 0, byteBuffer.Length)
 
-            While bytesDown <> 0
-                FileStream.Write(byteBuffer, 0, bytesDown)
-                bytesDown = responseStream.Read(byteBuffer, 0, byteBuffer.Length)
-            End While
+                While bytesDown <> 0
+                    FileStream.Write(byteBuffer, 0, bytesDown)
+                    bytesDown = responseStream.Read(byteBuffer, 0, byteBuffer.Length)
+                End While
 
             Finally
                 FileStream.Close()

@@ -51,38 +51,38 @@ Public Class ClsCamposTextos
             Dim sr As New IO.StreamReader(strPathIni, System.Text.Encoding.Default)
             Dim secActual As ClsSeccionIni = Nothing
             Try
-            While Not sr.EndOfStream
-                Dim strLinea = sr.ReadLine.Trim
-                ' Lines are trimmed, and blank lines and lines starting with ";" are skipped. A
-                ' key line before any section header fails, since secActual is still Nothing.
-                If strLinea <> "" AndAlso Not strLinea.StartsWith(";") Then
-                    If strLinea.StartsWith("[") And strLinea.EndsWith("]") Then
-                        Dim nSecNueva = New ClsSeccionIni(strLinea.Substring(1, strLinea.Length - 2))
-                        _Secciones.Add(nSecNueva)
-                        secActual = nSecNueva
-                    ElseIf strLinea.Contains("=") Then
-                        ' The line is split at the first "=", so a value may itself contain "=".
-                        ' Key and value are not trimmed beyond the trim of the whole line.
-                        Dim iIgual As Integer = strLinea.IndexOf("=")
-                        Dim strClave = strLinea.Substring(0, iIgual)
-                        Dim strValor = strLinea.Substring(iIgual + 1)
-                        Dim nEntrada = New ClsSeccionIni.ClsEntrada(strClave, strValor)
-                        secActual.Entradas.Add(nEntrada)
-                        ' Only numeric keys count toward UltNumCampo; "Ultimo" and other names
-                        ' fail TryParse. The first numeric key seeds the maximum instead of 0.
-                        If secActual.NombreSeccion.ToLower = "listacampos" Then
-                            Dim iValorEntrada As Integer = 0
-                            If Integer.TryParse(strClave, iValorEntrada) = True Then
-                                If Not _SecListaCamposContieneEntradas Then
-                                    _SecListaCamposContieneEntradas = True : _UltNumCampo = iValorEntrada
-                                ElseIf iValorEntrada > _UltNumCampo Then
-                                    _UltNumCampo = iValorEntrada
+                While Not sr.EndOfStream
+                    Dim strLinea = sr.ReadLine.Trim
+                    ' Lines are trimmed, and blank lines and lines starting with ";" are skipped. A
+                    ' key line before any section header fails, since secActual is still Nothing.
+                    If strLinea <> "" AndAlso Not strLinea.StartsWith(";") Then
+                        If strLinea.StartsWith("[") And strLinea.EndsWith("]") Then
+                            Dim nSecNueva = New ClsSeccionIni(strLinea.Substring(1, strLinea.Length - 2))
+                            _Secciones.Add(nSecNueva)
+                            secActual = nSecNueva
+                        ElseIf strLinea.Contains("=") Then
+                            ' The line is split at the first "=", so a value may itself contain "=".
+                            ' Key and value are not trimmed beyond the trim of the whole line.
+                            Dim iIgual As Integer = strLinea.IndexOf("=")
+                            Dim strClave = strLinea.Substring(0, iIgual)
+                            Dim strValor = strLinea.Substring(iIgual + 1)
+                            Dim nEntrada = New ClsSeccionIni.ClsEntrada(strClave, strValor)
+                            secActual.Entradas.Add(nEntrada)
+                            ' Only numeric keys count toward UltNumCampo; "Ultimo" and other names
+                            ' fail TryParse. The first numeric key seeds the maximum instead of 0.
+                            If secActual.NombreSeccion.ToLower = "listacampos" Then
+                                Dim iValorEntrada As Integer = 0
+                                If Integer.TryParse(strClave, iValorEntrada) = True Then
+                                    If Not _SecListaCamposContieneEntradas Then
+                                        _SecListaCamposContieneEntradas = True : _UltNumCampo = iValorEntrada
+                                    ElseIf iValorEntrada > _UltNumCampo Then
+                                        _UltNumCampo = iValorEntrada
+                                    End If
                                 End If
                             End If
                         End If
                     End If
-                End If
-            End While
+                End While
             Finally
                 sr.Close()
             End Try

@@ -217,43 +217,43 @@ Public Class ClsCamposTextos
             ' Encoding.Default is the system ANSI code page.
             Dim lector As New IO.StreamReader(strPathIni, System.Text.Encoding.Default)
             Try
-            Dim seccionActual As ClsSeccionIni = Nothing
-            While Not lector.EndOfStream
-                Dim linea As String = lector.ReadLine.Trim
-                If linea <> "" AndAlso Not linea.StartsWith(";") Then
-                    ' A line counts as a section header only if it both starts with "[" and ends
-                    ' with "]".
-                    If linea.StartsWith("[") And linea.EndsWith("]") Then
-                        Dim seccion As New ClsSeccionIni(linea.Substring(1, linea.Length - 2))
-                        Secciones.Add(seccion)
-                        seccionActual = seccion
-                    ElseIf linea.Contains("=") Then
-                        ' Splits at the first "=", so a value may itself contain "=".
-                        Dim posIgual As Integer = linea.IndexOf("=")
-                        Dim nombreEntrada As String = linea.Substring(0, posIgual)
-                        Dim valorEntrada As String = linea.Substring(posIgual + 1)
-                        Dim entrada As New ClsSeccionIni.ClsEntrada(nombreEntrada, valorEntrada)
-                        seccionActual.Entradas.Add(entrada)
-                        ' Tracks the highest numeric key in ListaCampos and ignores non-numeric
-                        ' keys such as Ultimo. For example, keys 0, 1, 5 and Ultimo give
-                        ' UltNumCampo 5.
-                        If seccionActual.NombreSeccion.ToLower = "listacampos" Then
-                            Dim numCampo As Integer = 0
-                            If Integer.TryParse(nombreEntrada, numCampo) Then
-                                If Not SecListaCamposContieneEntradas Then
-                                    SecListaCamposContieneEntradas = True
-                                    UltNumCampo = numCampo
-                                ElseIf numCampo > UltNumCampo Then
-                                    UltNumCampo = numCampo
+                Dim seccionActual As ClsSeccionIni = Nothing
+                While Not lector.EndOfStream
+                    Dim linea As String = lector.ReadLine.Trim
+                    If linea <> "" AndAlso Not linea.StartsWith(";") Then
+                        ' A line counts as a section header only if it both starts with "[" and ends
+                        ' with "]".
+                        If linea.StartsWith("[") And linea.EndsWith("]") Then
+                            Dim seccion As New ClsSeccionIni(linea.Substring(1, linea.Length - 2))
+                            Secciones.Add(seccion)
+                            seccionActual = seccion
+                        ElseIf linea.Contains("=") Then
+                            ' Splits at the first "=", so a value may itself contain "=".
+                            Dim posIgual As Integer = linea.IndexOf("=")
+                            Dim nombreEntrada As String = linea.Substring(0, posIgual)
+                            Dim valorEntrada As String = linea.Substring(posIgual + 1)
+                            Dim entrada As New ClsSeccionIni.ClsEntrada(nombreEntrada, valorEntrada)
+                            seccionActual.Entradas.Add(entrada)
+                            ' Tracks the highest numeric key in ListaCampos and ignores non-numeric
+                            ' keys such as Ultimo. For example, keys 0, 1, 5 and Ultimo give
+                            ' UltNumCampo 5.
+                            If seccionActual.NombreSeccion.ToLower = "listacampos" Then
+                                Dim numCampo As Integer = 0
+                                If Integer.TryParse(nombreEntrada, numCampo) Then
+                                    If Not SecListaCamposContieneEntradas Then
+                                        SecListaCamposContieneEntradas = True
+                                        UltNumCampo = numCampo
+                                    ElseIf numCampo > UltNumCampo Then
+                                        UltNumCampo = numCampo
+                                    End If
                                 End If
                             End If
                         End If
                     End If
-                End If
-            End While
+                End While
             Finally
-            lector.Close()
-            lector = Nothing
+                lector.Close()
+                lector = Nothing
             End Try
         End Sub
 

@@ -70,51 +70,51 @@ Public Class ClsCamposTextos
             ' Leer y cargar el ini en memoria
             Dim sri As New IO.StreamReader(strPathIni, System.Text.Encoding.Default)
             Try
-            Dim seccion As ClsSeccionIni = Nothing
-            While Not sri.EndOfStream
-                Dim linea As String = sri.ReadLine().Trim
-                If linea = "" Then Continue While ' Linea en blanco: la saltamos
-                If linea.StartsWith(";") Then Continue While ' Linea de comentario: la saltamos
-                If linea.StartsWith("[") And linea.EndsWith("]") Then
-                    ' Nombre de sección
-                    Dim strNomSec As String = linea.Substring(1, linea.Length - 2)
-                    Dim s As New ClsSeccionIni(strNomSec)
-                    Secciones.Add(s)
-                    seccion = s
-                    Continue While
-                End If
-                ' The line is split at the first "=", so a value may itself contain "=". Spaces
-                ' around the "=" stay part of the name and the value.
-                If linea.Contains("=") Then
-                    ' Buscamos entrada
-                    Dim pos As Integer = linea.IndexOf("=")
-                    Dim nomEntrada As String = linea.Substring(0, pos)
-                    Dim valEntrada As String = linea.Substring(pos + 1)
-                    Dim entrada As New ClsSeccionIni.ClsEntrada(nomEntrada, valEntrada)
-                    ' Entries must come after a section header, because seccion is still Nothing
-                    ' before the first header.
-                    seccion.Entradas.Add(entrada)
-                    If seccion.NombreSeccion.ToLower = "listacampos" Then
-                        Dim numCampo As Integer = 0
-                        ' Only numeric names count, so the Ultimo entry never moves UltNumCampo.
-                        If Integer.TryParse(nomEntrada, numCampo) Then
-                            ' Si resulta posible, almacenamos el último nº de campo que encontremos
-                            If Not SecListaCamposContieneEntradas Then
-                                SecListaCamposContieneEntradas = True
-                                UltNumCampo = numCampo
-                            Else
-                                If numCampo > UltNumCampo Then
+                Dim seccion As ClsSeccionIni = Nothing
+                While Not sri.EndOfStream
+                    Dim linea As String = sri.ReadLine().Trim
+                    If linea = "" Then Continue While ' Linea en blanco: la saltamos
+                    If linea.StartsWith(";") Then Continue While ' Linea de comentario: la saltamos
+                    If linea.StartsWith("[") And linea.EndsWith("]") Then
+                        ' Nombre de sección
+                        Dim strNomSec As String = linea.Substring(1, linea.Length - 2)
+                        Dim s As New ClsSeccionIni(strNomSec)
+                        Secciones.Add(s)
+                        seccion = s
+                        Continue While
+                    End If
+                    ' The line is split at the first "=", so a value may itself contain "=". Spaces
+                    ' around the "=" stay part of the name and the value.
+                    If linea.Contains("=") Then
+                        ' Buscamos entrada
+                        Dim pos As Integer = linea.IndexOf("=")
+                        Dim nomEntrada As String = linea.Substring(0, pos)
+                        Dim valEntrada As String = linea.Substring(pos + 1)
+                        Dim entrada As New ClsSeccionIni.ClsEntrada(nomEntrada, valEntrada)
+                        ' Entries must come after a section header, because seccion is still Nothing
+                        ' before the first header.
+                        seccion.Entradas.Add(entrada)
+                        If seccion.NombreSeccion.ToLower = "listacampos" Then
+                            Dim numCampo As Integer = 0
+                            ' Only numeric names count, so the Ultimo entry never moves UltNumCampo.
+                            If Integer.TryParse(nomEntrada, numCampo) Then
+                                ' Si resulta posible, almacenamos el último nº de campo que encontremos
+                                If Not SecListaCamposContieneEntradas Then
+                                    SecListaCamposContieneEntradas = True
                                     UltNumCampo = numCampo
+                                Else
+                                    If numCampo > UltNumCampo Then
+                                        UltNumCampo = numCampo
+                                    End If
                                 End If
                             End If
                         End If
+                        Continue While
                     End If
-                    Continue While
-                End If
-            End While
+                End While
             Finally
-            sri.Close()
-            sri = Nothing
+                sri.Close()
+                sri = Nothing
             End Try
         End Sub
 
