@@ -101,7 +101,6 @@ Public Class ntnProcesosdeImagen
 
                 Dim intProgress As Integer
                 Dim blnPrimerAvisoConversorBN As Boolean = False
-                Dim blnCancelado As Boolean = False
                 For iPag = 1 To Main.NumTotalPaginasImagen
                     If PrincipalSettings.Default.ProcesarParaleloMaximo Then
                         ntnGdPicture.oGdPictureImaging.TiffSelectPage(Main.CurrentImage, iPag)
@@ -135,7 +134,6 @@ Public Class ntnProcesosdeImagen
                                         boolConfirmoBN = False
                                     Case MessageBoxResult.Cancel
                                         blnOK = False
-                                        blnCancelado = True
                                         Exit For
                                     Case Else
                                         boolConfirmoBN = True
@@ -250,7 +248,6 @@ Public Class ntnProcesosdeImagen
                 If boolConfirmoBN Then
                     Main.SonTodasPaginasBN = True
                 End If
-                blnOK = Not blnCancelado
             End If
             Main.NotificacionText.Content = ""
             Main.NotificacionText.Refresh()
