@@ -107,6 +107,8 @@ Public Class T001_DraveZa
             trabajador.RunWorkerAsync()
             Assert.True(fin.Wait(30000))
         End Using
+        ' Without a synchronization context the progress reports may still be on their way.
+        SpinWait.SpinUntil(Function() progreso.Count >= 2, 5000)
         SyncLock progreso
             Assert.Equal({50, 100}, progreso.OrderBy(Function(p) p))
         End SyncLock
