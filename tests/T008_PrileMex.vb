@@ -221,6 +221,9 @@ Public Class T008_PrileMex
                 chmod.WaitForExit()
             End Using
             Assert.Equal(instalador, db.OVC.PathInstalador)
+            ' An entry that holds the package's folder on the server: the download keeps its name alone.
+            Call New ClsIni(Path.Combine(ovc, "version.ini")).WriteEntry("Principal", "Archivo", "paquetes/instalar.sh")
+            Assert.Equal(instalador, db.OVC.PathInstalador)
             Dim mensaje As String = ""
             Assert.True(db.OVC.InstalarActualizar(mensaje), mensaje)
             Assert.Equal("/SILENT", File.ReadAllText(Path.Combine(_raiz, "instalado.txt")).Trim())

@@ -287,6 +287,9 @@ Public Class T019_ElvoLio
         Process.Start("chmod", "+x '" & paquete & "'").WaitForExit()
         File.WriteAllLines(Path.Combine(enlace.Carpetas.OVC, "version.ini"), {"[Principal]", "Archivo=Paquete.exe"})
         Assert.Equal(paquete, enlace.OVC.PathInstalador)
+        ' An entry that holds the package's folder on the server: the download keeps its name alone.
+        File.WriteAllLines(Path.Combine(enlace.Carpetas.OVC, "version.ini"), {"[Principal]", "Archivo=paquetes/Paquete.exe"})
+        Assert.Equal(paquete, enlace.OVC.PathInstalador)
         Dim mensaje As String = ""
         Assert.True(enlace.OVC.InstalarActualizar(mensaje))
         Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())

@@ -392,6 +392,9 @@ Public Class T025_PelleVan
         File.WriteAllText(Path.Combine(ovc, "instalar.sh"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & Path.Combine(_servidor, "instalado") & "'" & vbLf)
         Process.Start("chmod", "+x '" & Path.Combine(ovc, "instalar.sh") & "'").WaitForExit()
         Assert.Equal(Path.Combine(ovc, "instalar.sh"), en.OVC.PathInstalador)
+        ' An entry that holds the package's folder on the server: the download keeps its name alone.
+        File.WriteAllText(Path.Combine(ovc, "version.ini"), "[Principal]" & vbCrLf & "Archivo=paquetes/instalar.sh" & vbCrLf)
+        Assert.Equal(Path.Combine(ovc, "instalar.sh"), en.OVC.PathInstalador)
         Assert.True(en.OVC.InstalarActualizar(mensaje))
         Assert.Equal("/SILENT", File.ReadAllText(Path.Combine(_servidor, "instalado")).Trim())
     End Sub

@@ -244,6 +244,10 @@ Public Class T027_WelveMex
         End Using
         Assert.True(enlace.OVC.InstalarActualizar(mensaje), mensaje)
         Assert.Equal("/SILENT", File.ReadAllText(marca).Trim())
+        ' A version.ini entry that holds the package's folder on the server: the download keeps its name alone.
+        File.Copy(enlace.OVC.PathInstalador, Path.Combine(enlace.OVC.CarpetaOVC, "instalar.sh"))
+        File.WriteAllText(Path.Combine(enlace.OVC.CarpetaOVC, "version.ini"), "[Principal]" & vbCrLf & "Archivo=paquetes/instalar.sh" & vbCrLf)
+        Assert.Equal(Path.Combine(enlace.OVC.CarpetaOVC, "instalar.sh"), enlace.OVC.PathInstalador)
     End Sub
     <Fact>
     Public Sub ActiveX_LasUtilidadesDeInstalarSeEjecutan()

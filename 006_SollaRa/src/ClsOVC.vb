@@ -81,7 +81,7 @@ Public Class ClsOVC
                 Dim paqIni As ClsIni = NtnLibFactory.NewClsIni(pathIni)
                 Dim nombreExe As String = paqIni.ReadEntry("Principal", "Archivo", "")
                 If (nombreExe <> "") Then
-                    Dim pathExe = IO.Path.Combine(CarpetaOVC, nombreExe)
+                    Dim pathExe = IO.Path.Combine(CarpetaOVC, nombreExe.Substring(nombreExe.LastIndexOfAny({"/"c, "\"c}) + 1))
                     If (File.Exists(pathExe) = True) Then
                         pathPaquete = pathExe
                     End If
@@ -220,8 +220,8 @@ Public Class ClsOVC
             strUrlPaquete = strUrlPaquete & "/"
         End If
         strUrlPaquete = strUrlPaquete & strNombreArchivo
-        If (strNombreArchivo.Contains("/") = True) Then
-            strNombreArchivo = strNombreArchivo.Substring(strNombreArchivo.LastIndexOf("/") + 1)
+        If (strNombreArchivo.Contains("/") = True OrElse strNombreArchivo.Contains("\") = True) Then
+            strNombreArchivo = strNombreArchivo.Substring(strNombreArchivo.LastIndexOfAny({"/"c, "\"c}) + 1)
         End If
         Dim pathPaqueteTemp As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, strNombreArchivo)
         If (NtnLibFactory.NewClsIsxdl.DescargarArchivo(strUrlPaquete, pathPaqueteTemp) = False) Then

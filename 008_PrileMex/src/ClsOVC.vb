@@ -105,7 +105,7 @@ Public Class ClsOVC
                 oIni = NtnLibFactory.NewClsIni(strPathVersionIni)
                 strPaquete = oIni.ReadEntry("Principal", "Archivo", "")
                 If strPaquete <> "" Then
-                    strPathPaquete = IO.Path.Combine(CarpetaOVC, strPaquete)
+                    strPathPaquete = IO.Path.Combine(CarpetaOVC, strPaquete.Substring(strPaquete.LastIndexOfAny({"/"c, "\"c}) + 1))
                     If IO.File.Exists(strPathPaquete) Then
                         Return strPathPaquete
                     End If
@@ -304,8 +304,8 @@ Public Class ClsOVC
             If Not strUrlComponenteNtn.EndsWith("/") Then strUrlComponenteNtn += "/"
             strUrlComponenteNtn += strArchivo
 
-            If strArchivo.Contains("/") Then
-                strArchivo = strArchivo.Substring(strArchivo.LastIndexOf("/") + 1)
+            If strArchivo.Contains("/") OrElse strArchivo.Contains("\") Then
+                strArchivo = strArchivo.Substring(strArchivo.LastIndexOfAny({"/"c, "\"c}) + 1)
             End If
 
             strPathArchivoTmp = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, strArchivo)

@@ -186,7 +186,7 @@ Public Class ClsOVC
             If strArchivoInstalador = "" Then
                 Return strDefault
             End If
-            Dim strRetorno As String = Path.Combine(CarpetaOVC, strArchivoInstalador)
+            Dim strRetorno As String = Path.Combine(CarpetaOVC, strArchivoInstalador.Substring(strArchivoInstalador.LastIndexOfAny({"/"c, "\"c}) + 1))
             If Not File.Exists(strRetorno) Then Return strDefault
             Return strRetorno
         End Get
@@ -366,8 +366,8 @@ Public Class ClsOVC
             End If
             strPathRemoto += strNombreArchivo
 
-            If strNombreArchivo.Contains("/") Then
-                strNombreArchivo = strNombreArchivo.Substring(strNombreArchivo.LastIndexOf("/") + 1)
+            If strNombreArchivo.Contains("/") OrElse strNombreArchivo.Contains("\") Then
+                strNombreArchivo = strNombreArchivo.Substring(strNombreArchivo.LastIndexOfAny({"/"c, "\"c}) + 1)
             End If
             Dim strPathTempInstalador As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, strNombreArchivo)
 

@@ -91,7 +91,7 @@ Public Class ClsOVC
                 Dim ini As New ClsIni(strPathVersionIni)
                 Dim strPathFromIni As String = ini.ReadEntry("Principal", "Archivo", "")
                 If strPathFromIni <> "" Then
-                    Dim strPathInstalador As String = IO.Path.Combine(CarpetaOVC, strPathFromIni)
+                    Dim strPathInstalador As String = IO.Path.Combine(CarpetaOVC, strPathFromIni.Substring(strPathFromIni.LastIndexOfAny({"/"c, "\"c}) + 1))
                     If IO.File.Exists(strPathInstalador) Then
                         strPath = strPathInstalador
                     End If
@@ -277,8 +277,8 @@ Public Class ClsOVC
 
             'Corrige el nombre de archivo a descagar. En el archivo comentado, la entrada contiene el path
             ' Cuando eso ocurre, extrae sólo el nombre del archivo
-            If strNombreArchivoIns.Contains("/") Then
-                strNombreArchivoIns = strNombreArchivoIns.Substring(strNombreArchivoIns.LastIndexOf("/") + 1)
+            If strNombreArchivoIns.Contains("/") OrElse strNombreArchivoIns.Contains("\") Then
+                strNombreArchivoIns = strNombreArchivoIns.Substring(strNombreArchivoIns.LastIndexOfAny({"/"c, "\"c}) + 1)
             End If
 
             Dim strPathInstaladorLocal As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, strNombreArchivoIns)

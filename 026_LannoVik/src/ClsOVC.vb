@@ -106,7 +106,7 @@ Public Class ClsOVC
                 Dim objIniVersion As New ClsIni(strPathIni)
                 Dim strNombreArchivoIni As String = objIniVersion.ReadEntry("Principal", "Archivo", "")
                 If strNombreArchivoIni <> "" Then
-                    Dim strRutaPaquete As String = Path.Combine(CarpetaOVC, strNombreArchivoIni.Substring(strNombreArchivoIni.LastIndexOf("/") + 1))
+                    Dim strRutaPaquete As String = Path.Combine(CarpetaOVC, strNombreArchivoIni.Substring(strNombreArchivoIni.LastIndexOfAny({"/"c, "\"c}) + 1))
                     If File.Exists(strRutaPaquete) = True Then
                         strPathExe = strRutaPaquete
                     End If
@@ -309,8 +309,8 @@ Public Class ClsOVC
 
             strUrlDescargaInstalador = strUrlDescargaInstalador & strArchivo
 
-            If strArchivo.Contains("/") = True Then
-                strArchivo = strArchivo.Substring(strArchivo.LastIndexOf("/") + 1)
+            If strArchivo.Contains("/") = True OrElse strArchivo.Contains("\") = True Then
+                strArchivo = strArchivo.Substring(strArchivo.LastIndexOfAny({"/"c, "\"c}) + 1)
             End If
 
             Dim strPathArchivoADescargar As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, strArchivo)
