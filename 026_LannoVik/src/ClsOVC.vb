@@ -322,6 +322,17 @@ Public Class ClsOVC
                 Return False
             End If
 
+            'Comprobar que el paquete descargado coincide con el publicado en el archivo "version.ini"
+            Dim strHashPublicado As String = objINI.ReadEntry("Principal", "Hash", "")
+            Dim strHashDescargado As String = New ClsHash().ComputeSha1(strPathArchivoADescargar)
+            If strHashPublicado = "" OrElse (strHashDescargado <> strHashPublicado AndAlso strHashPublicado <> strHashDescargado & "0") Then
+                If File.Exists(strPathArchivoADescargar) = True Then
+                    File.Delete(strPathArchivoADescargar)
+                End If
+                strMensajeError = "El paquete de instalación/Actualización descargado no coincide con el publicado"
+                Return False
+            End If
+
             Dim strDestinoIni As String = Path.Combine(CarpetaOVC, cteNombreIni)
             Dim strDestino As String = Path.Combine(CarpetaOVC, strArchivo)
 
