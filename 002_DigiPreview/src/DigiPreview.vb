@@ -198,7 +198,7 @@ Module SolicitarNombreHelper
 
                     RutaDocumentoProcesadoGarmeVia = ntnGarmeViaV3.ConstruirNombreCompletoProcesado(IdExpediente, NombreDocumentoGarmeVia, "pdf", False, False)
                     NombreDocumentoCompletoGarmeVia = IO.Path.GetFileName(RutaDocumentolOriginal)
-                    RutaPdfSalidaSinProcesar = System.IO.Path.Combine(RutaSinProcesar, FormatearDocumentoSinProcesar(NombreDocumentoCompletoGarmeVia))
+                    RutaPdfSalidaSinProcesar = System.IO.Path.Combine(RutaSinProcesar, FormatearDocumentoSinProcesar(IO.Path.GetFileNameWithoutExtension(NombreDocumentoCompletoGarmeVia)) & ".pdf")
                     Return True
                 Else
                     ' Snapshot of the current values, so that a cancelled re-ask can put them
