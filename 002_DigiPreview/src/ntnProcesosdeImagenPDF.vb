@@ -194,7 +194,7 @@ Public Class ntnProcesosdeImagenPDF
     Public Sub PDFCargadoAplicarCompConvSecuencial()
 
         Dim ImageId As Integer
-        Dim resolution = 72
+        Dim resolution = 200
         Dim bHayCambio As Boolean
         bHayCambio = False
         Dim ipaso = 1
@@ -247,7 +247,7 @@ Public Class ntnProcesosdeImagenPDF
 
             oGdPicturepdf.SelectPage(NumPagina)
             bEmbebidas = True
-            ' A page with a single image is rendered at 72 dpi. If the page is not just that
+            ' A page with a single image is rendered at 200 dpi. If the page is not just that
             ' image, the render is used only when its size matches the embedded image, e.g.
             ' 1700×2200 against 1700×2200. Any mismatch sends the page to the extraction path
             ' below.
