@@ -381,10 +381,11 @@ Module BotonesPrincipalesHelper
                 Main.NotificacionText.Content = "Firmando con Certificado Digital"
                 Main.NotificacionText.Refresh()
 
-                ' A failed signature only suppresses the success message below.
+                ' A failed signature suppresses the success message below and the result is False.
                 If Not ntnGarmeViaV3.FirmarPdfOriginalFirmado(SolicitarNombreHelper.RutaPdfSalidaSinProcesar, SeTieneQueConvertirPDFA(Main.TipoArchivoOriginal)) Then
                     vMostrarMensaje = False
                 Else
+                    serealizaronProcesos = True
                     ' After a successful signature both apply buttons are disabled, so the output
                     ' cannot be processed again from here.
                     Main.BotonesGenerales.Aplicar_Procesos.IsEnabled = False
@@ -402,7 +403,6 @@ Module BotonesPrincipalesHelper
                     Main.NotificacionText.Refresh()
                 End If
                 Main.NotificacionText.UpdateLayout()
-                serealizaronProcesos = True
             Else
                 ' With signing off there is nothing to do for a signed original, so False is
                 ' returned.
@@ -473,12 +473,14 @@ Module BotonesPrincipalesHelper
             ' From here on the flag means "convert to PDF/A", and it is always True for both
             ' signing and plain conversion.
             vDebeGenerarPDF = True
+            serealizaronProcesos = True
             If PrincipalSettings.Default.Firmar Then
                 Main.NotificacionText.Content = "Firmando con Certificado Digital"
                 Main.NotificacionText.Refresh()
                 Main.NotificacionText.UpdateLayout()
                 If Not ntnGarmeViaV3.FirmarPdfOriginalFirmado(SolicitarNombreHelper.RutaPdfSalidaSinProcesar, vDebeGenerarPDF) Then
                     vMostrarMensaje = False
+                    serealizaronProcesos = False
                 End If
                 Main.NotificacionText.Content = ""
                 Main.NotificacionText.Refresh()
@@ -501,7 +503,7 @@ Module BotonesPrincipalesHelper
                 Main.NotificacionText.Refresh()
             End If
             Main.NotificacionText.UpdateLayout()
-            Return True
+            Return serealizaronProcesos
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Lorvivex. DigiPreview", MessageBoxButton.OK, MessageBoxImage.Information)
 
