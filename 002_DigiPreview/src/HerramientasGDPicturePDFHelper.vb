@@ -327,6 +327,8 @@ Public Class HerramientasGdPicturePDFHelper
                 End If
             End If
         Else
+            ' Nothing is rendered, so the caller's release finds no image of an earlier command.
+            _ImageId = 0
             UsarRenderObtenerIdImagen = False
         End If
 
