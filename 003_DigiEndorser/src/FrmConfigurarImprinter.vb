@@ -661,17 +661,22 @@ Friend Class FrmConfigurarImprinter
                         ' string.
                         auxchar = auxchar.Substring(0, CInt(ObtenerDEndorse))
                         ' Only a file whose EndorseString equals strCadena has its DEndoCount
-                        ' read.
+                        ' read, and its counter ends the search like the one above.
                         If auxchar = strCadena Then
                             auxchar = "Common"
                             lpAppName = "DEndoCount"
                             ObtenerDEndorse = GetPrivateProfileInt(auxchar, lpAppName, -1, lpFileName)
+                            If ObtenerDEndorse >= 0 Then
+                                Exit Try
+                            End If
+                        Else
+                            ObtenerDEndorse = 0
                         End If
                     End If
 
                 Next
-                ' The loop leaves the value from the last file checked. If that value is 0, the
-                ' counter of the first, newest file is used instead.
+                ' Without a counter found, the last file checked leaves 0 (no matching string) or
+                ' -1. On 0, the counter of the first, newest file is used instead.
                 If ObtenerDEndorse = 0 Then
                     lpAppName = "Common"
                     auxchar = "DEndoCount"
