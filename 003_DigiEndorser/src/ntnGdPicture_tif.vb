@@ -7,7 +7,8 @@ Module ntnGdPicture_tif
 
     ''' <summary>
     ''' Stamps the TIFF and saves it back over the same path. There is no Try here, so error 504
-    ''' with the status text reaches the caller. Returns True only after the save.
+    ''' with the status text reaches the caller. Returns True only after the save; a page that
+    ''' could not be stamped returns False and nothing is saved.
     ''' </summary>
     Public Function FoliarImagenId_TIFdesdeArchvio(ByVal strPathFile As String) As Boolean
 
@@ -26,7 +27,10 @@ Module ntnGdPicture_tif
         cmdEstado = ntnGdPicture.oGdPictureImaging.GetStat()
 
         If cmdEstado = GdPictureStatus.OK And glImageId > 0 Then
-            FoliarImagenId_TIf()
+            If Not FoliarImagenId_TIf() Then
+                ntnGdPicture.oGdPictureImaging.ReleaseGdPictureImage(glImageId)
+                Return False
+            End If
             ' The page is forced to 200 dpi and written with CCITT Group 4, a bitonal-only
             ' compression, replacing the source file.
             ntnGdPicture.oGdPictureImaging.SetHorizontalResolution(glImageId, 200)
@@ -76,7 +80,9 @@ Module ntnGdPicture_tif
             For lngPag = 1 To iNumTotalPaginasTif Step iNumTotalCarasFoliar
 
                 ntnGdPicture.oGdPictureImaging.TiffSelectPage(glImageId, lngPag)
-                Call InsertarTextoFoliarTif(lngPag, CInt(Math.Ceiling(lngPag / iNumTotalCarasFoliar)), iNumeroTotalFolios, ntnGdPicture.oGdPictureImaging.GetWidth(glImageId), ntnGdPicture.oGdPictureImaging.GetHeight(glImageId))
+                If Not InsertarTextoFoliarTif(lngPag, CInt(Math.Ceiling(lngPag / iNumTotalCarasFoliar)), iNumeroTotalFolios, ntnGdPicture.oGdPictureImaging.GetWidth(glImageId), ntnGdPicture.oGdPictureImaging.GetHeight(glImageId)) Then
+                    FunctionStatus = False
+                End If
 
             Next lngPag
 
