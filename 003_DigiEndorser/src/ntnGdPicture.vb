@@ -460,6 +460,7 @@ Module ntnGdPicture
                     End If
 
                 Else
+                    MsgBox("Error, No se puede abrir la imagen: " & oGdPictureImaging.GetStat().ToString())
                     oGdPicturePDF.CloseDocument()
                     oGdPicturePDF.Dispose()
                 End If
