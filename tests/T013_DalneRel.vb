@@ -126,6 +126,7 @@ Public Class T013_DalneRel
         Assert.Equal("escritura", partes.FileName)
         Assert.Equal("doc", partes.Extension)
         Assert.Equal("/datos/notaria/escritura.doc", p.ComponerRuta(partes))
+        Assert.Equal("/datos/notaria/LEEME", p.ComponerRuta(p.DescomponerRuta("/datos/notaria/LEEME")))
         Assert.Equal("/datos", p.GetParentFolder("/datos/notaria"))
     End Sub
 

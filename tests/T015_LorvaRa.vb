@@ -50,6 +50,7 @@ Public Class T015_LorvaRa
         Dim partes = p.DescomponerRuta("/datos/notaria/escritura.doc")
         Assert.Equal("/", partes.Drive)
         Assert.Equal("/datos/notaria/escritura.doc", p.ComponerRuta(partes))
+        Assert.Equal("/datos/notaria/LEEME", p.ComponerRuta(p.DescomponerRuta("/datos/notaria/LEEME")))
         Assert.Equal("C:\x\", p.Contrabarra(False, "C:\x\\"))
 
         Using k = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\MSACCESS.EXE")

@@ -221,6 +221,8 @@ Public Class ClsPath
         ' "temp\sub1" rejoin as "C:\temp\sub1".
         Dim strRet As String = Combinar2(partesPath.Drive, partesPath.Directory)
 
+        ' A file without extension is joined without the dot CombinarDirArchExt would leave.
+        If partesPath.Extension = "" Then Return Combinar2(strRet, partesPath.FileName)
         strRet = CombinarDirArchExt(strRet, partesPath.FileName, partesPath.Extension)
 
         Return strRet

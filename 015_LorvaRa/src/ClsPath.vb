@@ -197,6 +197,8 @@ Public Class ClsPath
         Dim varResult As String
 
         varResult = Combinar2(partesPath.Drive, partesPath.Directory)
+        ' A file without extension is joined without the dot CombinarDirArchExt would leave.
+        If partesPath.Extension = "" Then Return Combinar2(varResult, partesPath.FileName)
         varResult = CombinarDirArchExt(varResult, partesPath.FileName, partesPath.Extension)
 
         Return varResult
