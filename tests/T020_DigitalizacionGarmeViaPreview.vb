@@ -36,6 +36,11 @@ Public Class T020_DigitalizacionGarmeViaPreview
         Assert.Equal("2", ini.ReadEntry("Escaner", "Documentos"))
         Assert.Equal({"Escaner", "Otros"}, ini.ReadSections())
         Assert.True(ini.ExisteSeccion("Otros"))
+
+        ' A date read before the file exists is its default, written to the new file.
+        Dim nuevo As New ClsIni(Path.Combine(_carpeta, "Nuevo.ini"))
+        Assert.Equal(New Date(2026, 1, 2), nuevo.ReadFecha("Escaner", "Fecha", New Date(2026, 1, 2)))
+        Assert.Equal("02/01/2026", nuevo.ReadEntry("Escaner", "Fecha"))
     End Sub
 
     <Fact>

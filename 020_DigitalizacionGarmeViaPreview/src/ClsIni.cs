@@ -95,9 +95,11 @@ namespace DigitalizacionGarmeViaPreview
         public virtual bool ExisteEntrada(string sSection, string sEntry)
         {
             bool valorDev = false;
-            // Reads the file directly rather than through the API, so it throws if the file is
-            // missing. Only key names are compared, case-sensitively and without trimming, so "Key
+            // Reads the file directly rather than through the API; a missing file holds no entry.
+            // Only key names are compared, case-sensitively and without trimming, so "Key
             // = x" does not match "Key".
+            if (!File.Exists(this._strIniFile))
+                return false;
             using (StreamReader file = new StreamReader(this._strIniFile, System.Text.Encoding.Default))
             {
                 bool dentroDeSeccion = false;
