@@ -239,6 +239,7 @@ Public Class T003_DigiEndorser
                 ' Files of the same day: the one whose endorse string is asked for gives the counter.
                 File.WriteAllText(Path.Combine(fjtwain, "FJTW0002.INI"), $"[Common]{vbLf}EndorseString=Notaria{vbLf}DEndoCount=77{vbLf}")
                 File.WriteAllText(Path.Combine(fjtwain, "FJTW0003.INI"), $"[Common]{vbLf}EndorseString=Registro{vbLf}")
+                File.WriteAllText(Path.Combine(fjtwain, "FJTW0004.INI"), $"[Common]{vbLf}EndorseString=Registro{vbLf}")
                 Assert.Equal(77, frm.ObtenerDEndorse("Notaria"))
                 frm.CbModoImagen.SelectedIndex = 2
                 frm.cbResolucion.SelectedIndex = 3
