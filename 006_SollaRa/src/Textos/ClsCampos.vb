@@ -126,18 +126,18 @@ Namespace Textos
 
         Try
             ' The narrow catches must come before Catch ex As Exception, which would otherwise
-            ' take them. The retry inside a Catch is not covered by its sibling catches. A second
-            ' failure, or a failure to write the file, therefore leaves New with an exception, and
-            ' the remaining sets are never loaded.
+            ' take them. The retry inside a Catch is not covered by its sibling catches: a second
+            ' failure is shown by Reintentar, but a failure to write the file leaves New with an
+            ' exception, and the remaining sets are never loaded.
             _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
         Catch excam As CamposException
             ' A missing file, or one the parser rejects with CamposException, is rebuilt from the
             ' embedded default text. It is then parsed once more through the same INI object.
             ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, compvent)
-            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
+            _Compraventas = Reintentar(_Parent.InisLorvivex.CompVent.Path, Function() New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.CompVent.Path, compvent)
-            _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent)
+            _Compraventas = Reintentar(_Parent.InisLorvivex.CompVent.Path, Function() New ClsCamposCompVent(_Parent, _Parent.InisLorvivex.CompVent))
         Catch ex As Exception
             ' Any other error only shows a modal message box. _Compraventas stays Nothing and
             ' loading goes on with the next set.
@@ -151,10 +151,10 @@ Namespace Textos
             _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, InisCamposResource.decher)
-            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+            _DecHer = Reintentar(_Parent.InisLorvivex.DecHer.Path, Function() New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.DecHer.Path, InisCamposResource.decher)
-            _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer)
+            _DecHer = Reintentar(_Parent.InisLorvivex.DecHer.Path, Function() New ClsCamposDecHer(_Parent, _Parent.InisLorvivex.DecHer))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.DecHer.Path & ": " & ex.Message)
         End Try
@@ -163,10 +163,10 @@ Namespace Textos
             _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, escrit)
-            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+            _Escrituras = Reintentar(_Parent.InisLorvivex.Escrit.Path, Function() New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Escrit.Path, escrit)
-            _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit)
+            _Escrituras = Reintentar(_Parent.InisLorvivex.Escrit.Path, Function() New ClsCamposEscrituras(_Parent, _Parent.InisLorvivex.Escrit))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Escrit.Path & ": " & ex.Message)
         End Try
@@ -175,10 +175,10 @@ Namespace Textos
             _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, InisCamposResource.legitimaciones)
-            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+            _Legitimaciones = Reintentar(_Parent.InisLorvivex.Legitimaciones.Path, Function() New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Legitimaciones.Path, InisCamposResource.legitimaciones)
-            _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones)
+            _Legitimaciones = Reintentar(_Parent.InisLorvivex.Legitimaciones.Path, Function() New ClsCamposLegitimaciones(_Parent, _Parent.InisLorvivex.Legitimaciones))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Legitimaciones.Path & ": " & ex.Message)
         End Try
@@ -187,10 +187,10 @@ Namespace Textos
             _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, InisCamposResource.m198)
-            _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
+            _M198 = Reintentar(_Parent.InisLorvivex.M198.Path, Function() New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.M198.Path, InisCamposResource.m198)
-            _M198 = New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198)
+            _M198 = Reintentar(_Parent.InisLorvivex.M198.Path, Function() New ClsCamposM198(_Parent, _Parent.InisLorvivex.M198))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.M198.Path & ": " & ex.Message)
         End Try
@@ -200,10 +200,10 @@ Namespace Textos
             _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, InisCamposResource.notaria)
-            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+            _Notaria = Reintentar(_Parent.InisLorvivex.Notaria.Path, Function() New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Notaria.Path, InisCamposResource.notaria)
-            _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria)
+            _Notaria = Reintentar(_Parent.InisLorvivex.Notaria.Path, Function() New ClsCamposNotaria(_Parent, _Parent.InisLorvivex.Notaria))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Notaria.Path & ": " & ex.Message)
         End Try
@@ -212,10 +212,10 @@ Namespace Textos
             _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, InisCamposResource.objetos)
-            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+            _Objetos = Reintentar(_Parent.InisLorvivex.Objetos.Path, Function() New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Objetos.Path, InisCamposResource.objetos)
-            _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos)
+            _Objetos = Reintentar(_Parent.InisLorvivex.Objetos.Path, Function() New ClsCamposObjetos(_Parent, _Parent.InisLorvivex.Objetos))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Objetos.Path & ": " & ex.Message)
         End Try
@@ -224,10 +224,10 @@ Namespace Textos
             _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, oper)
-            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+            _Operaciones = Reintentar(_Parent.InisLorvivex.OPER.Path, Function() New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.OPER.Path, oper)
-            _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER)
+            _Operaciones = Reintentar(_Parent.InisLorvivex.OPER.Path, Function() New ClsCamposOperaciones(_Parent, _Parent.InisLorvivex.OPER))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.OPER.Path & ": " & ex.Message)
         End Try
@@ -236,10 +236,10 @@ Namespace Textos
             _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, otorgant)
-            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+            _Otorgantes = Reintentar(_Parent.InisLorvivex.Otorgant.Path, Function() New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Otorgant.Path, otorgant)
-            _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant)
+            _Otorgantes = Reintentar(_Parent.InisLorvivex.Otorgant.Path, Function() New ClsCamposOtorgantes(_Parent, _Parent.InisLorvivex.Otorgant))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Otorgant.Path & ": " & ex.Message)
         End Try
@@ -248,10 +248,10 @@ Namespace Textos
             _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, InisCamposResource.prestamo)
-            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+            _Prestamo = Reintentar(_Parent.InisLorvivex.Prestamo.Path, Function() New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Prestamo.Path, InisCamposResource.prestamo)
-            _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo)
+            _Prestamo = Reintentar(_Parent.InisLorvivex.Prestamo.Path, Function() New ClsCamposPrestamo(_Parent, _Parent.InisLorvivex.Prestamo))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Prestamo.Path & ": " & ex.Message)
         End Try
@@ -260,10 +260,10 @@ Namespace Textos
             _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, represen)
-            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+            _Representantes = Reintentar(_Parent.InisLorvivex.Represen.Path, Function() New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Represen.Path, represen)
-            _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen)
+            _Representantes = Reintentar(_Parent.InisLorvivex.Represen.Path, Function() New ClsCamposRepresentantes(_Parent, _Parent.InisLorvivex.Represen))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Represen.Path & ": " & ex.Message)
         End Try
@@ -272,10 +272,10 @@ Namespace Textos
             _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, sociedad)
-            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+            _Sociedades = Reintentar(_Parent.InisLorvivex.Sociedad.Path, Function() New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Sociedad.Path, sociedad)
-            _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad)
+            _Sociedades = Reintentar(_Parent.InisLorvivex.Sociedad.Path, Function() New ClsCamposSociedades(_Parent, _Parent.InisLorvivex.Sociedad))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Sociedad.Path & ": " & ex.Message)
         End Try
@@ -284,10 +284,10 @@ Namespace Textos
             _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
         Catch excam As CamposException
             ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, testam)
-            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+            _Testamentos = Reintentar(_Parent.InisLorvivex.Testam.Path, Function() New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam))
         Catch exStrReader As System.IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisLorvivex.Testam.Path, testam)
-            _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam)
+            _Testamentos = Reintentar(_Parent.InisLorvivex.Testam.Path, Function() New ClsCamposTestamentos(_Parent, _Parent.InisLorvivex.Testam))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisLorvivex.Testam.Path & ": " & ex.Message)
         End Try
@@ -305,6 +305,19 @@ Namespace Textos
         ' Close flushes the text, and the file must be complete before the caller parses it again.
         sw.Close()
     End Sub
+
+    ''' <summary>
+    ''' The second try, after the defaults are written: a failure is shown like any other and
+    ''' leaves the set Nothing, so the sets after it still load.
+    ''' </summary>
+    Private Function Reintentar(Of T)(ByVal strPath As String, ByVal crear As Func(Of T)) As T
+        Try
+            Return crear()
+        Catch ex As Exception
+            MsgBox("Se ha producido un error al analizar el contenido de " & strPath & ": " & ex.Message)
+            Return Nothing
+        End Try
+    End Function
 
     Public Function DevolverObjetoCampos(ByVal strTipoCampo As String) As ISollaRa.Textos.ClsCamposTextos Implements ISollaRa.Textos.ClsCampos.DevolverObjetoCampos
         ' Only public instance properties of this class are scanned.

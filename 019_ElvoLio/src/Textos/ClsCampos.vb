@@ -65,14 +65,14 @@ Public Class ClsCampos
             ' file stays in front of the default content.
             ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
             ' This second attempt runs inside the Catch block, so the sibling Catch clauses do not
-            ' handle its exceptions. If the rebuilt file still fails, the exception leaves Sub New
-            ' and the loaders after this one are never built.
-            _Compraventas = New ClsCamposCompVent(_Parent.InisNotarnet.CompVent)
+            ' handle its exceptions. If the rebuilt file still fails, Reintentar shows the message
+            ' and the loaders after this one are still built.
+            _Compraventas = Reintentar(_Parent.InisNotarnet.CompVent.Path, Function() New ClsCamposCompVent(_Parent.InisNotarnet.CompVent))
         Catch ex As IO.FileNotFoundException
             ' When the file is missing, the append-mode writer creates it with the embedded
             ' default, and the loader is then built again.
             ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
-            _Compraventas = New ClsCamposCompVent(_Parent.InisNotarnet.CompVent)
+            _Compraventas = Reintentar(_Parent.InisNotarnet.CompVent.Path, Function() New ClsCamposCompVent(_Parent.InisNotarnet.CompVent))
         Catch ex As Exception
             ' Any other failure only shows a message box. _Compraventas stays Nothing, and the
             ' Compraventas property returns Nothing, while the blocks below still run.
@@ -85,10 +85,10 @@ Public Class ClsCampos
             _DecHer = New ClsCamposDecHer(_Parent.InisNotarnet.DecHer)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
-            _DecHer = New ClsCamposDecHer(_Parent.InisNotarnet.DecHer)
+            _DecHer = Reintentar(_Parent.InisNotarnet.DecHer.Path, Function() New ClsCamposDecHer(_Parent.InisNotarnet.DecHer))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
-            _DecHer = New ClsCamposDecHer(_Parent.InisNotarnet.DecHer)
+            _DecHer = Reintentar(_Parent.InisNotarnet.DecHer.Path, Function() New ClsCamposDecHer(_Parent.InisNotarnet.DecHer))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.DecHer.Path & ": " & ex.Message)
         End Try
@@ -97,10 +97,10 @@ Public Class ClsCampos
             _Escrituras = New ClsCamposEscrituras(_Parent.InisNotarnet.Escrit)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
-            _Escrituras = New ClsCamposEscrituras(_Parent.InisNotarnet.Escrit)
+            _Escrituras = Reintentar(_Parent.InisNotarnet.Escrit.Path, Function() New ClsCamposEscrituras(_Parent.InisNotarnet.Escrit))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
-            _Escrituras = New ClsCamposEscrituras(_Parent.InisNotarnet.Escrit)
+            _Escrituras = Reintentar(_Parent.InisNotarnet.Escrit.Path, Function() New ClsCamposEscrituras(_Parent.InisNotarnet.Escrit))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Escrit.Path & ": " & ex.Message)
         End Try
@@ -109,10 +109,10 @@ Public Class ClsCampos
             _Legitimaciones = New ClsCamposLegitimaciones(_Parent.InisNotarnet.Legitimaciones)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-            _Legitimaciones = New ClsCamposLegitimaciones(_Parent.InisNotarnet.Legitimaciones)
+            _Legitimaciones = Reintentar(_Parent.InisNotarnet.Legitimaciones.Path, Function() New ClsCamposLegitimaciones(_Parent.InisNotarnet.Legitimaciones))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-            _Legitimaciones = New ClsCamposLegitimaciones(_Parent.InisNotarnet.Legitimaciones)
+            _Legitimaciones = Reintentar(_Parent.InisNotarnet.Legitimaciones.Path, Function() New ClsCamposLegitimaciones(_Parent.InisNotarnet.Legitimaciones))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Legitimaciones.Path & ": " & ex.Message)
         End Try
@@ -121,10 +121,10 @@ Public Class ClsCampos
             _M198 = New ClsCamposM198(_Parent.InisNotarnet.M198)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
-            _M198 = New ClsCamposM198(_Parent.InisNotarnet.M198)
+            _M198 = Reintentar(_Parent.InisNotarnet.M198.Path, Function() New ClsCamposM198(_Parent.InisNotarnet.M198))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
-            _M198 = New ClsCamposM198(_Parent.InisNotarnet.M198)
+            _M198 = Reintentar(_Parent.InisNotarnet.M198.Path, Function() New ClsCamposM198(_Parent.InisNotarnet.M198))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.M198.Path & ": " & ex.Message)
         End Try
@@ -133,10 +133,10 @@ Public Class ClsCampos
             _Notaria = New ClsCamposNotaria(_Parent.InisNotarnet.Notaria)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
-            _Notaria = New ClsCamposNotaria(_Parent.InisNotarnet.Notaria)
+            _Notaria = Reintentar(_Parent.InisNotarnet.Notaria.Path, Function() New ClsCamposNotaria(_Parent.InisNotarnet.Notaria))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
-            _Notaria = New ClsCamposNotaria(_Parent.InisNotarnet.Notaria)
+            _Notaria = Reintentar(_Parent.InisNotarnet.Notaria.Path, Function() New ClsCamposNotaria(_Parent.InisNotarnet.Notaria))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Notaria.Path & ": " & ex.Message)
         End Try
@@ -145,10 +145,10 @@ Public Class ClsCampos
             _Objetos = New ClsCamposObjetos(_Parent.InisNotarnet.Objetos)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
-            _Objetos = New ClsCamposObjetos(_Parent.InisNotarnet.Objetos)
+            _Objetos = Reintentar(_Parent.InisNotarnet.Objetos.Path, Function() New ClsCamposObjetos(_Parent.InisNotarnet.Objetos))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
-            _Objetos = New ClsCamposObjetos(_Parent.InisNotarnet.Objetos)
+            _Objetos = Reintentar(_Parent.InisNotarnet.Objetos.Path, Function() New ClsCamposObjetos(_Parent.InisNotarnet.Objetos))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Objetos.Path & ": " & ex.Message)
         End Try
@@ -157,10 +157,10 @@ Public Class ClsCampos
             _Operaciones = New ClsCamposOperaciones(_Parent.InisNotarnet.OPER)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
-            _Operaciones = New ClsCamposOperaciones(_Parent.InisNotarnet.OPER)
+            _Operaciones = Reintentar(_Parent.InisNotarnet.OPER.Path, Function() New ClsCamposOperaciones(_Parent.InisNotarnet.OPER))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
-            _Operaciones = New ClsCamposOperaciones(_Parent.InisNotarnet.OPER)
+            _Operaciones = Reintentar(_Parent.InisNotarnet.OPER.Path, Function() New ClsCamposOperaciones(_Parent.InisNotarnet.OPER))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.OPER.Path & ": " & ex.Message)
         End Try
@@ -169,10 +169,10 @@ Public Class ClsCampos
             _Otorgantes = New ClsCamposOtorgantes(_Parent.InisNotarnet.Otorgant)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-            _Otorgantes = New ClsCamposOtorgantes(_Parent.InisNotarnet.Otorgant)
+            _Otorgantes = Reintentar(_Parent.InisNotarnet.Otorgant.Path, Function() New ClsCamposOtorgantes(_Parent.InisNotarnet.Otorgant))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-            _Otorgantes = New ClsCamposOtorgantes(_Parent.InisNotarnet.Otorgant)
+            _Otorgantes = Reintentar(_Parent.InisNotarnet.Otorgant.Path, Function() New ClsCamposOtorgantes(_Parent.InisNotarnet.Otorgant))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Otorgant.Path & ": " & ex.Message)
         End Try
@@ -181,10 +181,10 @@ Public Class ClsCampos
             _Prestamo = New ClsCamposPrestamo(_Parent.InisNotarnet.Prestamo)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-            _Prestamo = New ClsCamposPrestamo(_Parent.InisNotarnet.Prestamo)
+            _Prestamo = Reintentar(_Parent.InisNotarnet.Prestamo.Path, Function() New ClsCamposPrestamo(_Parent.InisNotarnet.Prestamo))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-            _Prestamo = New ClsCamposPrestamo(_Parent.InisNotarnet.Prestamo)
+            _Prestamo = Reintentar(_Parent.InisNotarnet.Prestamo.Path, Function() New ClsCamposPrestamo(_Parent.InisNotarnet.Prestamo))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Prestamo.Path & ": " & ex.Message)
         End Try
@@ -193,10 +193,10 @@ Public Class ClsCampos
             _Representantes = New ClsCamposRepresentantes(_Parent.InisNotarnet.Represen)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
-            _Representantes = New ClsCamposRepresentantes(_Parent.InisNotarnet.Represen)
+            _Representantes = Reintentar(_Parent.InisNotarnet.Represen.Path, Function() New ClsCamposRepresentantes(_Parent.InisNotarnet.Represen))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
-            _Representantes = New ClsCamposRepresentantes(_Parent.InisNotarnet.Represen)
+            _Representantes = Reintentar(_Parent.InisNotarnet.Represen.Path, Function() New ClsCamposRepresentantes(_Parent.InisNotarnet.Represen))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Represen.Path & ": " & ex.Message)
         End Try
@@ -205,10 +205,10 @@ Public Class ClsCampos
             _Sociedades = New ClsCamposSociedades(_Parent.InisNotarnet.Sociedad)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-            _Sociedades = New ClsCamposSociedades(_Parent.InisNotarnet.Sociedad)
+            _Sociedades = Reintentar(_Parent.InisNotarnet.Sociedad.Path, Function() New ClsCamposSociedades(_Parent.InisNotarnet.Sociedad))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-            _Sociedades = New ClsCamposSociedades(_Parent.InisNotarnet.Sociedad)
+            _Sociedades = Reintentar(_Parent.InisNotarnet.Sociedad.Path, Function() New ClsCamposSociedades(_Parent.InisNotarnet.Sociedad))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Sociedad.Path & ": " & ex.Message)
         End Try
@@ -217,10 +217,10 @@ Public Class ClsCampos
             _Testamentos = New ClsCamposTestamentos(_Parent.InisNotarnet.Testam)
         Catch ex As CamposException
             ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
-            _Testamentos = New ClsCamposTestamentos(_Parent.InisNotarnet.Testam)
+            _Testamentos = Reintentar(_Parent.InisNotarnet.Testam.Path, Function() New ClsCamposTestamentos(_Parent.InisNotarnet.Testam))
         Catch ex As IO.FileNotFoundException
             ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
-            _Testamentos = New ClsCamposTestamentos(_Parent.InisNotarnet.Testam)
+            _Testamentos = Reintentar(_Parent.InisNotarnet.Testam.Path, Function() New ClsCamposTestamentos(_Parent.InisNotarnet.Testam))
         Catch ex As Exception
             MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Testam.Path & ": " & ex.Message)
         End Try
@@ -245,6 +245,19 @@ Public Class ClsCampos
         fich.WriteLine(strContenido)
         fich.Close()
     End Sub
+
+    ''' <summary>
+    ''' The second try, after the defaults are written: a failure is shown like any other and
+    ''' leaves the set Nothing, so the sets after it still load.
+    ''' </summary>
+    Private Function Reintentar(Of T)(ByVal strPath As String, ByVal crear As Func(Of T)) As T
+        Try
+            Return crear()
+        Catch ex As Exception
+            MsgBox("Se ha producido un error al analizar el contenido de " & strPath & ": " & ex.Message)
+            Return Nothing
+        End Try
+    End Function
 
     ''' --------------------------------------------------------------------------------------------------------
     ''' <summary>Devuelve la clase de manipulación de campos de Compra/venta.</summary>    

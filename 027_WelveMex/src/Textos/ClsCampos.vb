@@ -23,14 +23,13 @@ Namespace Textos
                 ' and the field stays Nothing, so its property returns Nothing.
                 _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
             Catch ex As CamposException
-                ' The retry on the next line sits inside the Catch with no Try of its own. If the
-                ' rebuilt file still fails, the exception leaves the constructor and no later
-                ' field set is loaded.
+                ' The retry on the next line sits inside the Catch. If the rebuilt file still
+                ' fails, Reintentar shows the message and the later field sets still load.
                 ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
-                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
+                _Compraventas = Reintentar(_Parent.InisNotarnet.CompVent.Path, Function() New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.CompVent.Path, My.Resources.InisCamposResource.compvent)
-                _Compraventas = New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent)
+                _Compraventas = Reintentar(_Parent.InisNotarnet.CompVent.Path, Function() New ClsCamposCompVent(_Parent, _Parent.InisNotarnet.CompVent))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.CompVent.Path _
                        & ": " & ex.Message)
@@ -39,10 +38,10 @@ Namespace Textos
                 _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
+                _DecHer = Reintentar(_Parent.InisNotarnet.DecHer.Path, Function() New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.DecHer.Path, My.Resources.InisCamposResource.decher)
-                _DecHer = New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer)
+                _DecHer = Reintentar(_Parent.InisNotarnet.DecHer.Path, Function() New ClsCamposDecHer(_Parent, _Parent.InisNotarnet.DecHer))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.DecHer.Path _
                        & ": " & ex.Message)
@@ -51,10 +50,10 @@ Namespace Textos
                 _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
+                _Escrituras = Reintentar(_Parent.InisNotarnet.Escrit.Path, Function() New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Escrit.Path, My.Resources.InisCamposResource.escrit)
-                _Escrituras = New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit)
+                _Escrituras = Reintentar(_Parent.InisNotarnet.Escrit.Path, Function() New ClsCamposEscrituras(_Parent, _Parent.InisNotarnet.Escrit))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Escrit.Path _
                        & ": " & ex.Message)
@@ -63,10 +62,10 @@ Namespace Textos
                 _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
+                _Legitimaciones = Reintentar(_Parent.InisNotarnet.Legitimaciones.Path, Function() New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Legitimaciones.Path, My.Resources.InisCamposResource.legitimaciones)
-                _Legitimaciones = New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones)
+                _Legitimaciones = Reintentar(_Parent.InisNotarnet.Legitimaciones.Path, Function() New ClsCamposLegitimaciones(_Parent, _Parent.InisNotarnet.Legitimaciones))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Legitimaciones.Path _
                        & ": " & ex.Message)
@@ -75,10 +74,10 @@ Namespace Textos
                 _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
+                _M198 = Reintentar(_Parent.InisNotarnet.M198.Path, Function() New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.M198.Path, My.Resources.InisCamposResource.m198)
-                _M198 = New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198)
+                _M198 = Reintentar(_Parent.InisNotarnet.M198.Path, Function() New ClsCamposM198(_Parent, _Parent.InisNotarnet.M198))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.M198.Path _
                        & ": " & ex.Message)
@@ -87,10 +86,10 @@ Namespace Textos
                 _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
+                _Notaria = Reintentar(_Parent.InisNotarnet.Notaria.Path, Function() New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Notaria.Path, My.Resources.InisCamposResource.notaria)
-                _Notaria = New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria)
+                _Notaria = Reintentar(_Parent.InisNotarnet.Notaria.Path, Function() New ClsCamposNotaria(_Parent, _Parent.InisNotarnet.Notaria))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Notaria.Path _
                        & ": " & ex.Message)
@@ -99,10 +98,10 @@ Namespace Textos
                 _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
+                _Objetos = Reintentar(_Parent.InisNotarnet.Objetos.Path, Function() New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Objetos.Path, My.Resources.InisCamposResource.objetos)
-                _Objetos = New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos)
+                _Objetos = Reintentar(_Parent.InisNotarnet.Objetos.Path, Function() New ClsCamposObjetos(_Parent, _Parent.InisNotarnet.Objetos))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Objetos.Path _
                        & ": " & ex.Message)
@@ -111,10 +110,10 @@ Namespace Textos
                 _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
+                _Operaciones = Reintentar(_Parent.InisNotarnet.OPER.Path, Function() New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.OPER.Path, My.Resources.InisCamposResource.oper)
-                _Operaciones = New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER)
+                _Operaciones = Reintentar(_Parent.InisNotarnet.OPER.Path, Function() New ClsCamposOperaciones(_Parent, _Parent.InisNotarnet.OPER))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.OPER.Path _
                        & ": " & ex.Message)
@@ -123,10 +122,10 @@ Namespace Textos
                 _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
+                _Otorgantes = Reintentar(_Parent.InisNotarnet.Otorgant.Path, Function() New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Otorgant.Path, My.Resources.InisCamposResource.otorgant)
-                _Otorgantes = New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant)
+                _Otorgantes = Reintentar(_Parent.InisNotarnet.Otorgant.Path, Function() New ClsCamposOtorgantes(_Parent, _Parent.InisNotarnet.Otorgant))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Otorgant.Path _
                        & ": " & ex.Message)
@@ -135,10 +134,10 @@ Namespace Textos
                 _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
+                _Prestamo = Reintentar(_Parent.InisNotarnet.Prestamo.Path, Function() New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Prestamo.Path, My.Resources.InisCamposResource.prestamo)
-                _Prestamo = New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo)
+                _Prestamo = Reintentar(_Parent.InisNotarnet.Prestamo.Path, Function() New ClsCamposPrestamo(_Parent, _Parent.InisNotarnet.Prestamo))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Prestamo.Path _
                        & ": " & ex.Message)
@@ -147,10 +146,10 @@ Namespace Textos
                 _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
+                _Representantes = Reintentar(_Parent.InisNotarnet.Represen.Path, Function() New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Represen.Path, My.Resources.InisCamposResource.represen)
-                _Representantes = New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen)
+                _Representantes = Reintentar(_Parent.InisNotarnet.Represen.Path, Function() New ClsCamposRepresentantes(_Parent, _Parent.InisNotarnet.Represen))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Represen.Path _
                        & ": " & ex.Message)
@@ -159,10 +158,10 @@ Namespace Textos
                 _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
+                _Sociedades = Reintentar(_Parent.InisNotarnet.Sociedad.Path, Function() New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Sociedad.Path, My.Resources.InisCamposResource.sociedad)
-                _Sociedades = New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad)
+                _Sociedades = Reintentar(_Parent.InisNotarnet.Sociedad.Path, Function() New ClsCamposSociedades(_Parent, _Parent.InisNotarnet.Sociedad))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Sociedad.Path _
                        & ": " & ex.Message)
@@ -171,10 +170,10 @@ Namespace Textos
                 _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
             Catch ex As CamposException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+                _Testamentos = Reintentar(_Parent.InisNotarnet.Testam.Path, Function() New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam))
             Catch ex As IO.FileNotFoundException
                 ExtraerRecursoIni(_Parent.InisNotarnet.Testam.Path, My.Resources.InisCamposResource.testam)
-                _Testamentos = New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam)
+                _Testamentos = Reintentar(_Parent.InisNotarnet.Testam.Path, Function() New ClsCamposTestamentos(_Parent, _Parent.InisNotarnet.Testam))
             Catch ex As Exception
                 MsgBox("Se ha producido un error al analizar el contenido de " & _Parent.InisNotarnet.Testam.Path _
                        & ": " & ex.Message)
@@ -194,6 +193,19 @@ Namespace Textos
             io.WriteLine(strContenido)
             io.Close()
         End Sub
+
+        ''' <summary>
+        ''' The second try, after the defaults are written: a failure is shown like any other and
+        ''' leaves the set Nothing, so the sets after it still load.
+        ''' </summary>
+        Private Function Reintentar(Of T)(ByVal strPath As String, ByVal crear As Func(Of T)) As T
+            Try
+                Return crear()
+            Catch ex As Exception
+                MsgBox("Se ha producido un error al analizar el contenido de " & strPath & ": " & ex.Message)
+                Return Nothing
+            End Try
+        End Function
         Private _Compraventas As ClsCamposCompVent = Nothing
         Private _DecHer As ClsCamposDecHer = Nothing
         Private _Escrituras As ClsCamposEscrituras = Nothing
