@@ -17,11 +17,11 @@ Public Class ClsFtp
     ''' The 2.0.1 entry points take a System.Uri and reach the Uri overloads. The 3.x entry points
     ''' take a string URL and reach the string overloads, so both library overloads remain in use.
     ''' </summary>
-    Public Function DownloadFromFtp_2_0_1(uri As System.Uri, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean
+    Public Function DownloadFromFtp_2_0_1(uri As System.Uri, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean Implements IBelneTro.ClsFtp.DownloadFromFtp
         Return DownloadFromFtp(uri, strPath, strMensajeError, strUsuario, strPassword)
     End Function
 
-    Public Function Upload2Ftp_2_0_1(strPath As String, uri As System.Uri, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean
+    Public Function Upload2Ftp_2_0_1(strPath As String, uri As System.Uri, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean Implements IBelneTro.ClsFtp.Upload2Ftp
         Return Upload2Ftp(strPath, uri, strUsuario, strPassword, strMensajeError)
     End Function
 
@@ -70,31 +70,31 @@ Public Class ClsFtp
     End Function
 #End Region
 #Region "IVelraNo_3_0_0.IFtp"
-    Public Function DownloadFromFtp_3_0_0(strUrl As String, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean
+    Public Function DownloadFromFtp_3_0_0(strUrl As String, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean Implements IVelraNo_3_0_0.IFtp.DownloadFromFtp
         Return DownloadFromFtp(strUrl, strPath, strMensajeError, strUsuario, strPassword)
     End Function
 
-    Public Function Upload2Ftp_3_0_0(strPath As String, strUrl As String, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean
+    Public Function Upload2Ftp_3_0_0(strPath As String, strUrl As String, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean Implements IVelraNo_3_0_0.IFtp.Upload2Ftp
         Return Upload2Ftp(strPath, strUrl, strUsuario, strPassword, strMensajeError)
     End Function
 #End Region
 
 #Region "IVelraNo_3_0_1.IFtp"
-    Public Function DownloadFromFtp_3_0_1(strUrl As String, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean
+    Public Function DownloadFromFtp_3_0_1(strUrl As String, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean Implements IVelraNo_3_0_1.IFtp.DownloadFromFtp
         Return DownloadFromFtp(strUrl, strPath, strMensajeError, strUsuario, strPassword)
     End Function
 
-    Public Function Upload2Ftp_3_0_1(strPath As String, strUrl As String, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean
+    Public Function Upload2Ftp_3_0_1(strPath As String, strUrl As String, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean Implements IVelraNo_3_0_1.IFtp.Upload2Ftp
         Return Upload2Ftp(strPath, strUrl, strUsuario, strPassword, strMensajeError)
     End Function
 #End Region
 
 #Region "IVelraNo_3_0_2.IFtp"
-    Public Function DownloadFromFtp_3_0_2(strUrl As String, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean
+    Public Function DownloadFromFtp_3_0_2(strUrl As String, strPath As String, ByRef strMensajeError As String, Optional strUsuario As String = "", Optional strPassword As String = "") As Boolean Implements IVelraNo_3_0_2.IFtp.DownloadFromFtp
         Return DownloadFromFtp(strUrl, strPath, strMensajeError, strUsuario, strPassword)
     End Function
 
-    Public Function Upload2Ftp_3_0_2(strPath As String, strUrl As String, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean
+    Public Function Upload2Ftp_3_0_2(strPath As String, strUrl As String, strUsuario As String, strPassword As String, ByRef strMensajeError As String) As Boolean Implements IVelraNo_3_0_2.IFtp.Upload2Ftp
         Return Upload2Ftp(strPath, strUrl, strUsuario, strPassword, strMensajeError)
     End Function
 #End Region
