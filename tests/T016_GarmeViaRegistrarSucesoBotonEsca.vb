@@ -1,6 +1,9 @@
 Imports Microsoft.Win32
 Imports GarmeVia_RegistrarSucesoBotonEscaner
 
+' Its windows would stand in Application.OpenForms beside the dialogs that the AppData collection's
+' tests look for there, so it runs in that collection, not beside it.
+<Collection("AppData")>
 Public Class T016_GarmeViaRegistrarSucesoBotonEsca
     Implements IClassFixture(Of RegistroGuardado)
 
