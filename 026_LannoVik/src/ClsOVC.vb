@@ -285,12 +285,11 @@ Public Class ClsOVC
         Dim objINI As New ClsIni(strPathIniTemp)
 
         Dim blnDescargarInstalador As Boolean = False
+        Dim strHashtest As String = objINI.ReadEntry("Principal", "Hash", "")
 
         If File.Exists(PathInstalador) = False Then
             blnDescargarInstalador = True
         Else
-            Dim strHashtest As String = objINI.ReadEntry("Principal", "Hash", "")
-
             Dim strHash As String = New ClsHash().ComputeSha1(PathInstalador)
             If strHash <> strHashtest AndAlso strHashtest <> strHash & "0" Then
                 blnDescargarInstalador = True
@@ -323,9 +322,8 @@ Public Class ClsOVC
             End If
 
             'Comprobar que el paquete descargado coincide con el publicado en el archivo "version.ini"
-            Dim strHashPublicado As String = objINI.ReadEntry("Principal", "Hash", "")
             Dim strHashDescargado As String = New ClsHash().ComputeSha1(strPathArchivoADescargar)
-            If strHashPublicado = "" OrElse (strHashDescargado <> strHashPublicado AndAlso strHashPublicado <> strHashDescargado & "0") Then
+            If strHashtest = "" OrElse (strHashDescargado <> strHashtest AndAlso strHashtest <> strHashDescargado & "0") Then
                 If File.Exists(strPathArchivoADescargar) = True Then
                     File.Delete(strPathArchivoADescargar)
                 End If
